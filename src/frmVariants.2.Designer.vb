@@ -1,0 +1,54 @@
+Partial Class frmVariants
+    Inherits quaneRex.frmCommon
+
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents gvProducts2 As Telerik.WinControls.UI.RadGridView
+    Friend WithEvents lblQuaneRexHeaderId As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents txtAddNewAttribute As System.Windows.Forms.TextBox
+    Friend WithEvents txtAddNewAttributeDesc As System.Windows.Forms.TextBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents btnAddAttrClose As Telerik.WinControls.UI.RadButton
+    Friend WithEvents btnAddAttrSave As Telerik.WinControls.UI.RadButton
+    Friend WithEvents TemplateDetail As Telerik.WinControls.UI.GridViewTemplate
+    Friend WithEvents lblhdnSelectedAttributeIdForNewRow As System.Windows.Forms.Label
+    Friend WithEvents bsAttributes As System.Windows.Forms.BindingSource
+    Friend WithEvents bsProducts As System.Windows.Forms.BindingSource
+    Friend WithEvents chkApplyChildChangestoProducts As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDeletedOnly As System.Windows.Forms.CheckBox
+    Friend WithEvents btnGetProducts As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents cmbSearchBy As System.Windows.Forms.ComboBox
+    Friend WithEvents txtSearchBy As System.Windows.Forms.TextBox
+    Friend WithEvents cmbSearchCriteria As System.Windows.Forms.ComboBox
+    Friend WithEvents gvProducts As Telerik.WinControls.UI.RadGridView
+    Friend WithEvents GridViewTemplate1 As Telerik.WinControls.UI.GridViewTemplate
+    Friend WithEvents Office2010BlueTheme1 As Telerik.WinControls.Themes.Office2010BlueTheme
+    Friend WithEvents Office2010SilverTheme1 As Telerik.WinControls.Themes.Office2010SilverTheme
+    Friend WithEvents btnGvProductsRefresh As Telerik.WinControls.UI.RadButton
+    Friend WithEvents btnLoadGVProducts2 As Telerik.WinControls.UI.RadButton
+    Friend WithEvents chkApplytoAllVariants As System.Windows.Forms.CheckBox
+    Friend WithEvents lblProductAttributeId As System.Windows.Forms.Label
+    Friend WithEvents lblCellOrigValue As System.Windows.Forms.Label
+    Friend WithEvents btnLoadExisting As Telerik.WinControls.UI.RadButton
+    Friend WithEvents btnDelete As Telerik.WinControls.UI.RadButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtGroupName As System.Windows.Forms.TextBox
+    Friend WithEvents RadButton1 As Telerik.WinControls.UI.RadButton
+    Friend WithEvents btnGetGroups As Telerik.WinControls.UI.RadButton
+    Friend WithEvents lblGvProduct2Feedback As Telerik.WinControls.UI.RadLabel
+    Friend WithEvents chkSelectEachAttrGroup As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents lblPVID As System.Windows.Forms.Label
+    Friend WithEvents pnlAttributeElements As System.Windows.Forms.Panel
+    Friend WithEvents btnManageElementsClose As Telerik.WinControls.UI.RadButton
+    Friend WithEvents btnManageElementsSave As Telerik.WinControls.UI.RadButton
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents RadCheckBox1 As Telerik.WinControls.UI.RadCheckBox
+    Friend WithEvents lblValidationMinLength As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+End Class

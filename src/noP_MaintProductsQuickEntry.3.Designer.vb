@@ -1,0 +1,73 @@
+Partial Class noP_MaintProductsQuickEntry
+    Inherits quaneRex.frmCommon
+
+    Friend WithEvents chkUseDownloadURL As System.Windows.Forms.CheckBox
+    Friend WithEvents chkHasUserAgreement As System.Windows.Forms.CheckBox
+    Friend WithEvents txtDownloadExpirationDays As System.Windows.Forms.TextBox
+    Friend WithEvents txtUserAgreement As System.Windows.Forms.TextBox
+    Friend WithEvents cmbDownloadActivationType As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbGiftCardType As System.Windows.Forms.ComboBox
+    Friend WithEvents chkIsGiftCard As System.Windows.Forms.CheckBox
+    Friend WithEvents txtTotalCycles As System.Windows.Forms.TextBox
+    Friend WithEvents chkIsRecurring As System.Windows.Forms.CheckBox
+    Friend WithEvents txtCycleLength As System.Windows.Forms.TextBox
+    Friend WithEvents txtCyclePeriod As System.Windows.Forms.TextBox
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents txtMaximumCustomerEnteredPrice As System.Windows.Forms.TextBox
+    Friend WithEvents txtMinimumCustomerEnteredPrice As System.Windows.Forms.TextBox
+    Friend WithEvents chkCustomerEntersPrice As System.Windows.Forms.CheckBox
+    Friend WithEvents pgLongDesc As Telerik.WinControls.UI.RadPageViewPage
+    Friend WithEvents cmbTemplate As System.Windows.Forms.ComboBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents AdminCommentLabel1 As System.Windows.Forms.Label
+    Friend WithEvents AdminCommentTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents MetaKeywordsTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents MetaDescriptionTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents MetaTitleTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DisplayOrderTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents RadGroupBox5 As Telerik.WinControls.UI.RadGroupBox
+    Friend WithEvents RadGroupBox4 As Telerik.WinControls.UI.RadGroupBox
+    Friend WithEvents RadGroupBox3 As Telerik.WinControls.UI.RadGroupBox
+    Friend WithEvents RadGroupBox2 As Telerik.WinControls.UI.RadGroupBox
+    Friend WithEvents RadGroupBox1 As Telerik.WinControls.UI.RadGroupBox
+    Friend WithEvents txtAllowedQuantities As System.Windows.Forms.TextBox
+    Friend WithEvents StockQuantityTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents lblLimitedToStores As System.Windows.Forms.Label
+    Friend WithEvents chkLimitedToStores As System.Windows.Forms.CheckBox
+    Friend WithEvents RadGroupBox6 As Telerik.WinControls.UI.RadGroupBox
+    Friend WithEvents txtParentProductid As System.Windows.Forms.TextBox
+    Friend WithEvents cmbProductType As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents chkShowIndividually As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbVendor As System.Windows.Forms.ComboBox
+    Friend WithEvents btnReloadLongDesc As Telerik.WinControls.UI.RadButton
+    Friend WithEvents gvspecs As Telerik.WinControls.UI.RadGridView
+    Friend WithEvents lblSpecValName As System.Windows.Forms.Label
+    Friend WithEvents txtSpecVal As System.Windows.Forms.TextBox
+    Friend WithEvents ddSpecVal As System.Windows.Forms.ComboBox
+
+    Friend WithEvents lblSpecValId As System.Windows.Forms.Label
+    Friend WithEvents lblspecId As System.Windows.Forms.Label
+    Friend WithEvents lblSpec As System.Windows.Forms.Label
+    Friend WithEvents cmbWarehouse As System.Windows.Forms.ComboBox
+    Friend WithEvents cmbDeliveryDate As System.Windows.Forms.ComboBox
+    Friend WithEvents dtPreOrder As Telerik.WinControls.UI.RadDateTimePicker
+
+    Private WithEvents drSpec As Microsoft.VisualBasic.PowerPacks.DataRepeater
+    Private WithEvents ItemTemplate As Microsoft.VisualBasic.PowerPacks.DataRepeaterItem
+    Friend WithEvents chkOnlyAddExistingAttrCombos As System.Windows.Forms.CheckBox
+    Friend WithEvents RadGroupBox7 As Telerik.WinControls.UI.RadGroupBox
+    Friend WithEvents txtRentalPeriodLength As Telerik.WinControls.UI.RadSpinEditor
+    Friend WithEvents lblRentalPeriodLength As System.Windows.Forms.Label
+    Friend WithEvents lblRentalPeriodType As System.Windows.Forms.Label
+    Friend WithEvents chkIsRental As System.Windows.Forms.CheckBox
+    Friend WithEvents cmbRentalPeriodType As System.Windows.Forms.ComboBox
+    Friend WithEvents chkUseMultipleWarehouses As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIsService As System.Windows.Forms.CheckBox
+    Friend WithEvents chkShipSeparately As System.Windows.Forms.CheckBox
+    Friend WithEvents lblSEOName As System.Windows.Forms.Label
+    Friend WithEvents txtSEOName As System.Windows.Forms.TextBox
+    Friend WithEvents lbl_hdnSeoId As System.Windows.Forms.Label
+End Class
