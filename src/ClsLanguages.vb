@@ -25,7 +25,7 @@ Public Class ClsLanguages
     ''' returns cName plus CrLf and stores ctext as a new row. A non-numeric langno skips the
     ''' database and returns ctext. Open failures reach the caller.
     ''' </summary>
-    Public Function GetControlText(langno As String, formName As String, contType As String, cName As String, ctext As String) As String
+    Public Function GetControlText(langno As String, formName As String, contType As String, cName As String, Optional ctext As String = "") As String
         Dim conn As New SqlCeConnection(connectString)
         Dim rs As SqlCeResultSet
         Dim cmd As SqlCeCommand

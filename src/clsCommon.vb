@@ -209,7 +209,7 @@ Public Class clsCommon
     ''' The extension is matched without case. Any other or missing extension, such as ".bmp", gives
     ''' image/jpeg.
     ''' </summary>
-    Public Function DetermineImageMimeType(ImagePath As String)
+    Public Shared Function DetermineImageMimeType(ImagePath As String)
         Dim ImageMimeType As String = ""
 
         Dim imageExtension As String = Path.GetExtension(ImagePath.Trim)

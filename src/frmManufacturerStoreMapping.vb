@@ -13,7 +13,7 @@ Public Class frmManufacturerStoreMapping
     Dim svcCategory As New QuaneRex.BAL.Categories
 
     Private Sub noP_MaintProductStoreMapping_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        Forms.Remove(Me)
+        FormsCollection.Forms.Remove(Me)
     End Sub
 
     Private Sub ProductStore_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
@@ -23,7 +23,7 @@ Public Class frmManufacturerStoreMapping
         frmLoading.lblStatus.Text = "Loading Products and Stores"
         frmLoading.lblStatus.Refresh()
         ' The form is registered in Forms here and removed again in FormClosed.
-        Forms.Add(Me)
+        FormsCollection.Forms.Add(Me)
         Call SetTreeview()
         Call SetCatTreeview()
         frmLoading.Close()

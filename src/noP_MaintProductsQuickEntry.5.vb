@@ -312,7 +312,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             If ratioX = ratioY Then
                 newImage = oldImage.GetThumbnailImage(maxWidth, maxHeight, Nothing, New IntPtr())
             ElseIf ratioX < ratioY Then
-                Dim newWidth As Integer = Convert.ToInt32((CDec(maxHeight) / oldImage.Height) * oldImage.Width)
+                Dim newWidth As Integer = System.Convert.ToInt32((CDec(maxHeight) / oldImage.Height) * oldImage.Width)
                 ' GetThumbnailImage is used only when both bounds are 150 or less. With 140x300
                 ' the height bound is over 150, so the list thumbnails come from the Bitmap
                 ' constructor.
@@ -322,7 +322,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                     newImage = New Drawing.Bitmap(oldImage, newWidth, maxHeight)
                 End If
             Else
-                Dim newHeight As Integer = Convert.ToInt32((CDec(maxWidth) / oldImage.Width) * oldImage.Height)
+                Dim newHeight As Integer = System.Convert.ToInt32((CDec(maxWidth) / oldImage.Width) * oldImage.Height)
                 If (maxWidth <= 150 AndAlso maxHeight <= 150) Then
                     newImage = oldImage.GetThumbnailImage(maxWidth, newHeight, Nothing, New IntPtr())
                 Else
@@ -391,7 +391,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                     If gblMediaStoreInDb Then
                         Dim Picture As New DAL.Picture()
                         Picture.PictureBinary = byteArray
-                        Picture.MimeType = DetermineImageMimeType(fName)
+                        Picture.MimeType = clsCommon.DetermineImageMimeType(fName)
                         Picture.IsNew = False
                         NewPictureId = svcProduct.InsertPicture(Picture)
                     Else
@@ -450,7 +450,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                     If gblMediaStoreInDb Then
                         Dim Picture As New DAL.Picture()
                         Picture.PictureBinary = byteArray
-                        Picture.MimeType = DetermineImageMimeType(fName(index - 1))
+                        Picture.MimeType = clsCommon.DetermineImageMimeType(fName(index - 1))
                         Picture.IsNew = False
                         NewPictureId = svcProduct.InsertPicture(Picture)
                     Else

@@ -67,8 +67,8 @@ Namespace register.quanerex.com
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")>  _
     Public Class svcSoapClient
-        Inherits System.ServiceModel.ClientBase(Of quaneRex.register.quanerex.com.svcSoap)
-        Implements quaneRex.register.quanerex.com.svcSoap
+        Inherits System.ServiceModel.ClientBase(Of Global.quaneRex.register.quanerex.com.svcSoap)
+        Implements Global.quaneRex.register.quanerex.com.svcSoap
         
         ''' <summary>
         ''' Uses this contract's endpoint from the application configuration. WCF throws if there is
@@ -110,22 +110,22 @@ Namespace register.quanerex.com
         ''' Callers normally use the overload below.
         ''' </summary>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function HelloWorld(ByVal request As quaneRex.register.quanerex.com.HelloWorldRequest) As quaneRex.register.quanerex.com.HelloWorldResponse Implements quaneRex.register.quanerex.com.svcSoap.HelloWorld
+        Public Function HelloWorld(ByVal request As Global.quaneRex.register.quanerex.com.HelloWorldRequest) As Global.quaneRex.register.quanerex.com.HelloWorldResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.HelloWorld
             Return MyBase.Channel.HelloWorld(request)
         End Function
         
         Public Function HelloWorld() As String
-            Dim inValue As quaneRex.register.quanerex.com.HelloWorldRequest = New quaneRex.register.quanerex.com.HelloWorldRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.HelloWorldRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.HelloWorldRequest = New Global.quaneRex.register.quanerex.com.HelloWorldRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.HelloWorldRequestBody()
             ' The call goes through the svcSoap interface, so it reaches whichever member
             ' implements svcSoap.HelloWorld, whatever that member's public name. The other
             ' overloads rely on the same cast.
-            Dim retVal As quaneRex.register.quanerex.com.HelloWorldResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).HelloWorld(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.HelloWorldResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).HelloWorld(inValue)
             Return retVal.Body.HelloWorldResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function VerifyOrderNumber(ByVal request As quaneRex.register.quanerex.com.VerifyOrderNumberRequest) As quaneRex.register.quanerex.com.VerifyOrderNumberResponse Implements quaneRex.register.quanerex.com.svcSoap.VerifyOrderNumber
+        Public Function VerifyOrderNumber(ByVal request As Global.quaneRex.register.quanerex.com.VerifyOrderNumberRequest) As Global.quaneRex.register.quanerex.com.VerifyOrderNumberResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.VerifyOrderNumber
             Return MyBase.Channel.VerifyOrderNumber(request)
         End Function
         
@@ -134,16 +134,16 @@ Namespace register.quanerex.com
         ''' thrown, never turned into False.
         ''' </summary>
         Public Function VerifyOrderNumber(ByVal orderno As String, ByVal custemail As String) As Boolean
-            Dim inValue As quaneRex.register.quanerex.com.VerifyOrderNumberRequest = New quaneRex.register.quanerex.com.VerifyOrderNumberRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.VerifyOrderNumberRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.VerifyOrderNumberRequest = New Global.quaneRex.register.quanerex.com.VerifyOrderNumberRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.VerifyOrderNumberRequestBody()
             inValue.Body.orderno = orderno
             inValue.Body.custemail = custemail
-            Dim retVal As quaneRex.register.quanerex.com.VerifyOrderNumberResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).VerifyOrderNumber(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.VerifyOrderNumberResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).VerifyOrderNumber(inValue)
             Return retVal.Body.VerifyOrderNumberResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function GetNumberOfLicensesUsingOrderNoandEmail(ByVal request As quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequest) As quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailResponse Implements quaneRex.register.quanerex.com.svcSoap.GetNumberOfLicensesUsingOrderNoandEmail
+        Public Function GetNumberOfLicensesUsingOrderNoandEmail(ByVal request As Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequest) As Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetNumberOfLicensesUsingOrderNoandEmail
             Return MyBase.Channel.GetNumberOfLicensesUsingOrderNoandEmail(request)
         End Function
         
@@ -152,39 +152,39 @@ Namespace register.quanerex.com
         ''' value that does not parse.
         ''' </summary>
         Public Function GetNumberOfLicensesUsingOrderNoandEmail(ByVal orderno As String, ByVal custemail As String) As String
-            Dim inValue As quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequest = New quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequest = New Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailRequestBody()
             inValue.Body.orderno = orderno
             inValue.Body.custemail = custemail
-            Dim retVal As quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).GetNumberOfLicensesUsingOrderNoandEmail(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.GetNumberOfLicensesUsingOrderNoandEmailResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).GetNumberOfLicensesUsingOrderNoandEmail(inValue)
             Return retVal.Body.GetNumberOfLicensesUsingOrderNoandEmailResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function GetRegCodeUsingOrderNoandEmail(ByVal request As quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequest) As quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailResponse Implements quaneRex.register.quanerex.com.svcSoap.GetRegCodeUsingOrderNoandEmail
+        Public Function GetRegCodeUsingOrderNoandEmail(ByVal request As Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequest) As Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetRegCodeUsingOrderNoandEmail
             Return MyBase.Channel.GetRegCodeUsingOrderNoandEmail(request)
         End Function
         
         Public Function GetRegCodeUsingOrderNoandEmail(ByVal orderno As String, ByVal custemail As String) As String
-            Dim inValue As quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequest = New quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequest = New Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailRequestBody()
             inValue.Body.orderno = orderno
             inValue.Body.custemail = custemail
-            Dim retVal As quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).GetRegCodeUsingOrderNoandEmail(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.GetRegCodeUsingOrderNoandEmailResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).GetRegCodeUsingOrderNoandEmail(inValue)
             Return retVal.Body.GetRegCodeUsingOrderNoandEmailResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function GetVersionNumberUsingOrderNoandEmail(ByVal request As quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequest) As quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailResponse Implements quaneRex.register.quanerex.com.svcSoap.GetVersionNumberUsingOrderNoandEmail
+        Public Function GetVersionNumberUsingOrderNoandEmail(ByVal request As Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequest) As Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetVersionNumberUsingOrderNoandEmail
             Return MyBase.Channel.GetVersionNumberUsingOrderNoandEmail(request)
         End Function
         
         Public Function GetVersionNumberUsingOrderNoandEmail(ByVal orderno As String, ByVal custemail As String) As String
-            Dim inValue As quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequest = New quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequest = New Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailRequestBody()
             inValue.Body.orderno = orderno
             inValue.Body.custemail = custemail
-            Dim retVal As quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).GetVersionNumberUsingOrderNoandEmail(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.GetVersionNumberUsingOrderNoandEmailResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).GetVersionNumberUsingOrderNoandEmail(inValue)
             Return retVal.Body.GetVersionNumberUsingOrderNoandEmailResult
         End Function
         
@@ -194,7 +194,7 @@ Namespace register.quanerex.com
         ''' the name, binds it to the contract, so any rename must keep that clause.
         ''' </summary>
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function register_quanerex_com_svcSoap_GetProductRegNumber(ByVal request As quaneRex.register.quanerex.com.GetProductRegNumberRequest) As quaneRex.register.quanerex.com.GetProductRegNumberResponse Implements quaneRex.register.quanerex.com.svcSoap.GetProductRegNumber
+        Public Function register_quanerex_com_svcSoap_GetProductRegNumber(ByVal request As Global.quaneRex.register.quanerex.com.GetProductRegNumberRequest) As Global.quaneRex.register.quanerex.com.GetProductRegNumberResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetProductRegNumber
             Return MyBase.Channel.GetProductRegNumber(request)
         End Function
         
@@ -203,15 +203,15 @@ Namespace register.quanerex.com
         ''' differ.
         ''' </summary>
         Public Function GetProductRegNumber(ByVal productnumber As String) As String
-            Dim inValue As quaneRex.register.quanerex.com.GetProductRegNumberRequest = New quaneRex.register.quanerex.com.GetProductRegNumberRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.GetProductRegNumberRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.GetProductRegNumberRequest = New Global.quaneRex.register.quanerex.com.GetProductRegNumberRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.GetProductRegNumberRequestBody()
             inValue.Body.productnumber = productnumber
-            Dim retVal As quaneRex.register.quanerex.com.GetProductRegNumberResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).GetProductRegNumber(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.GetProductRegNumberResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).GetProductRegNumber(inValue)
             Return retVal.Body.GetProductRegNumberResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function register_quanerex_com_svcSoap_GetNoOfLicenses(ByVal request As quaneRex.register.quanerex.com.GetNoOfLicensesRequest) As quaneRex.register.quanerex.com.GetNoOfLicensesResponse Implements quaneRex.register.quanerex.com.svcSoap.GetNoOfLicenses
+        Public Function register_quanerex_com_svcSoap_GetNoOfLicenses(ByVal request As Global.quaneRex.register.quanerex.com.GetNoOfLicensesRequest) As Global.quaneRex.register.quanerex.com.GetNoOfLicensesResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetNoOfLicenses
             Return MyBase.Channel.GetNoOfLicenses(request)
         End Function
         
@@ -220,15 +220,15 @@ Namespace register.quanerex.com
         ''' Integer.
         ''' </summary>
         Public Function GetNoOfLicenses(ByVal productnumber As String) As Integer
-            Dim inValue As quaneRex.register.quanerex.com.GetNoOfLicensesRequest = New quaneRex.register.quanerex.com.GetNoOfLicensesRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.GetNoOfLicensesRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.GetNoOfLicensesRequest = New Global.quaneRex.register.quanerex.com.GetNoOfLicensesRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.GetNoOfLicensesRequestBody()
             inValue.Body.productnumber = productnumber
-            Dim retVal As quaneRex.register.quanerex.com.GetNoOfLicensesResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).GetNoOfLicenses(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.GetNoOfLicensesResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).GetNoOfLicenses(inValue)
             Return retVal.Body.GetNoOfLicensesResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function InsertURLs(ByVal request As quaneRex.register.quanerex.com.InsertURLsRequest) As quaneRex.register.quanerex.com.InsertURLsResponse Implements quaneRex.register.quanerex.com.svcSoap.InsertURLs
+        Public Function InsertURLs(ByVal request As Global.quaneRex.register.quanerex.com.InsertURLsRequest) As Global.quaneRex.register.quanerex.com.InsertURLsResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.InsertURLs
             Return MyBase.Channel.InsertURLs(request)
         End Function
         
@@ -237,16 +237,16 @@ Namespace register.quanerex.com
         ''' throwing, and a normal return says nothing more.
         ''' </summary>
         Public Sub InsertURLs(ByVal orderID As String, ByVal testURL As String, ByVal prodURL As String)
-            Dim inValue As quaneRex.register.quanerex.com.InsertURLsRequest = New quaneRex.register.quanerex.com.InsertURLsRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.InsertURLsRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.InsertURLsRequest = New Global.quaneRex.register.quanerex.com.InsertURLsRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.InsertURLsRequestBody()
             inValue.Body.orderID = orderID
             inValue.Body.testURL = testURL
             inValue.Body.prodURL = prodURL
-            CType(Me,quaneRex.register.quanerex.com.svcSoap).InsertURLs(inValue)
+            CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).InsertURLs(inValue)
         End Sub
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function VerifyURLandOrder(ByVal request As quaneRex.register.quanerex.com.VerifyURLandOrderRequest) As quaneRex.register.quanerex.com.VerifyURLandOrderResponse Implements quaneRex.register.quanerex.com.svcSoap.VerifyURLandOrder
+        Public Function VerifyURLandOrder(ByVal request As Global.quaneRex.register.quanerex.com.VerifyURLandOrderRequest) As Global.quaneRex.register.quanerex.com.VerifyURLandOrderResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.VerifyURLandOrder
             Return MyBase.Channel.VerifyURLandOrder(request)
         End Function
         
@@ -254,59 +254,59 @@ Namespace register.quanerex.com
         ''' Returns the Integer result unchanged. Its values are defined by the service.
         ''' </summary>
         Public Function VerifyURLandOrder(ByVal orderID As String, ByVal URL As String) As Integer
-            Dim inValue As quaneRex.register.quanerex.com.VerifyURLandOrderRequest = New quaneRex.register.quanerex.com.VerifyURLandOrderRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.VerifyURLandOrderRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.VerifyURLandOrderRequest = New Global.quaneRex.register.quanerex.com.VerifyURLandOrderRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.VerifyURLandOrderRequestBody()
             inValue.Body.orderID = orderID
             inValue.Body.URL = URL
-            Dim retVal As quaneRex.register.quanerex.com.VerifyURLandOrderResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).VerifyURLandOrder(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.VerifyURLandOrderResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).VerifyURLandOrder(inValue)
             Return retVal.Body.VerifyURLandOrderResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function DetermineIfMachineIsRegistered(ByVal request As quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredRequest) As quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredResponse Implements quaneRex.register.quanerex.com.svcSoap.DetermineIfMachineIsRegistered
+        Public Function DetermineIfMachineIsRegistered(ByVal request As Global.quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredRequest) As Global.quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.DetermineIfMachineIsRegistered
             Return MyBase.Channel.DetermineIfMachineIsRegistered(request)
         End Function
         
         Public Function DetermineIfMachineIsRegistered(ByVal orderno As String, ByVal machinename As String) As Boolean
-            Dim inValue As quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredRequest = New quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredRequest = New Global.quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredRequestBody()
             inValue.Body.orderno = orderno
             inValue.Body.machinename = machinename
-            Dim retVal As quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).DetermineIfMachineIsRegistered(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.DetermineIfMachineIsRegisteredResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).DetermineIfMachineIsRegistered(inValue)
             Return retVal.Body.DetermineIfMachineIsRegisteredResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function register_quanerex_com_svcSoap_GetProductionURLsByOrder(ByVal request As quaneRex.register.quanerex.com.GetProductionURLsByOrderRequest) As quaneRex.register.quanerex.com.GetProductionURLsByOrderResponse Implements quaneRex.register.quanerex.com.svcSoap.GetProductionURLsByOrder
+        Public Function register_quanerex_com_svcSoap_GetProductionURLsByOrder(ByVal request As Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderRequest) As Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetProductionURLsByOrder
             Return MyBase.Channel.GetProductionURLsByOrder(request)
         End Function
         
         ''' <summary>
         ''' Returns the ArrayOfString object exactly as the service response holds it.
         ''' </summary>
-        Public Function GetProductionURLsByOrder(ByVal orderID As String) As quaneRex.register.quanerex.com.ArrayOfString
-            Dim inValue As quaneRex.register.quanerex.com.GetProductionURLsByOrderRequest = New quaneRex.register.quanerex.com.GetProductionURLsByOrderRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.GetProductionURLsByOrderRequestBody()
+        Public Function GetProductionURLsByOrder(ByVal orderID As String) As Global.quaneRex.register.quanerex.com.ArrayOfString
+            Dim inValue As Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderRequest = New Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderRequestBody()
             inValue.Body.orderID = orderID
-            Dim retVal As quaneRex.register.quanerex.com.GetProductionURLsByOrderResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).GetProductionURLsByOrder(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.GetProductionURLsByOrderResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).GetProductionURLsByOrder(inValue)
             Return retVal.Body.GetProductionURLsByOrderResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function register_quanerex_com_svcSoap_GetTestURLsByOrder(ByVal request As quaneRex.register.quanerex.com.GetTestURLsByOrderRequest) As quaneRex.register.quanerex.com.GetTestURLsByOrderResponse Implements quaneRex.register.quanerex.com.svcSoap.GetTestURLsByOrder
+        Public Function register_quanerex_com_svcSoap_GetTestURLsByOrder(ByVal request As Global.quaneRex.register.quanerex.com.GetTestURLsByOrderRequest) As Global.quaneRex.register.quanerex.com.GetTestURLsByOrderResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetTestURLsByOrder
             Return MyBase.Channel.GetTestURLsByOrder(request)
         End Function
         
-        Public Function GetTestURLsByOrder(ByVal orderID As String) As quaneRex.register.quanerex.com.ArrayOfString
-            Dim inValue As quaneRex.register.quanerex.com.GetTestURLsByOrderRequest = New quaneRex.register.quanerex.com.GetTestURLsByOrderRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.GetTestURLsByOrderRequestBody()
+        Public Function GetTestURLsByOrder(ByVal orderID As String) As Global.quaneRex.register.quanerex.com.ArrayOfString
+            Dim inValue As Global.quaneRex.register.quanerex.com.GetTestURLsByOrderRequest = New Global.quaneRex.register.quanerex.com.GetTestURLsByOrderRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.GetTestURLsByOrderRequestBody()
             inValue.Body.orderID = orderID
-            Dim retVal As quaneRex.register.quanerex.com.GetTestURLsByOrderResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).GetTestURLsByOrder(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.GetTestURLsByOrderResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).GetTestURLsByOrder(inValue)
             Return retVal.Body.GetTestURLsByOrderResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function GetNotifications(ByVal request As quaneRex.register.quanerex.com.GetNotificationsRequest) As quaneRex.register.quanerex.com.GetNotificationsResponse Implements quaneRex.register.quanerex.com.svcSoap.GetNotifications
+        Public Function GetNotifications(ByVal request As Global.quaneRex.register.quanerex.com.GetNotificationsRequest) As Global.quaneRex.register.quanerex.com.GetNotificationsResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetNotifications
             Return MyBase.Channel.GetNotifications(request)
         End Function
         
@@ -315,32 +315,32 @@ Namespace register.quanerex.com
         ''' false. tmpActiveInd is always sent, including when it is False.
         ''' </summary>
         Public Function GetNotifications(ByVal SoftwareCode As String, ByVal SoftwareVersion As String, ByVal PageCode As String, ByVal SoftwareProductCode As String, ByVal tmpActiveInd As Boolean) As String
-            Dim inValue As quaneRex.register.quanerex.com.GetNotificationsRequest = New quaneRex.register.quanerex.com.GetNotificationsRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.GetNotificationsRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.GetNotificationsRequest = New Global.quaneRex.register.quanerex.com.GetNotificationsRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.GetNotificationsRequestBody()
             inValue.Body.SoftwareCode = SoftwareCode
             inValue.Body.SoftwareVersion = SoftwareVersion
             inValue.Body.PageCode = PageCode
             inValue.Body.SoftwareProductCode = SoftwareProductCode
             inValue.Body.tmpActiveInd = tmpActiveInd
-            Dim retVal As quaneRex.register.quanerex.com.GetNotificationsResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).GetNotifications(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.GetNotificationsResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).GetNotifications(inValue)
             Return retVal.Body.GetNotificationsResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function register_quanerex_com_svcSoap_GetMachinesRegisteredByOrderNo(ByVal request As quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoRequest) As quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoResponse Implements quaneRex.register.quanerex.com.svcSoap.GetMachinesRegisteredByOrderNo
+        Public Function register_quanerex_com_svcSoap_GetMachinesRegisteredByOrderNo(ByVal request As Global.quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoRequest) As Global.quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.GetMachinesRegisteredByOrderNo
             Return MyBase.Channel.GetMachinesRegisteredByOrderNo(request)
         End Function
         
         Public Function GetMachinesRegisteredByOrderNo(ByVal OrderNo As String) As Integer
-            Dim inValue As quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoRequest = New quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoRequest = New Global.quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoRequestBody()
             inValue.Body.OrderNo = OrderNo
-            Dim retVal As quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoResponse = CType(Me,quaneRex.register.quanerex.com.svcSoap).GetMachinesRegisteredByOrderNo(inValue)
+            Dim retVal As Global.quaneRex.register.quanerex.com.GetMachinesRegisteredByOrderNoResponse = CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).GetMachinesRegisteredByOrderNo(inValue)
             Return retVal.Body.GetMachinesRegisteredByOrderNoResult
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function InsertMachine(ByVal request As quaneRex.register.quanerex.com.InsertMachineRequest) As quaneRex.register.quanerex.com.InsertMachineResponse Implements quaneRex.register.quanerex.com.svcSoap.InsertMachine
+        Public Function InsertMachine(ByVal request As Global.quaneRex.register.quanerex.com.InsertMachineRequest) As Global.quaneRex.register.quanerex.com.InsertMachineResponse Implements Global.quaneRex.register.quanerex.com.svcSoap.InsertMachine
             Return MyBase.Channel.InsertMachine(request)
         End Function
         
@@ -348,12 +348,12 @@ Namespace register.quanerex.com
         ''' As with InsertURLs, the response is discarded, so only an exception signals failure.
         ''' </summary>
         Public Sub InsertMachine(ByVal OrderNo As String, ByVal MachineName As String, ByVal nopCVersion As String)
-            Dim inValue As quaneRex.register.quanerex.com.InsertMachineRequest = New quaneRex.register.quanerex.com.InsertMachineRequest()
-            inValue.Body = New quaneRex.register.quanerex.com.InsertMachineRequestBody()
+            Dim inValue As Global.quaneRex.register.quanerex.com.InsertMachineRequest = New Global.quaneRex.register.quanerex.com.InsertMachineRequest()
+            inValue.Body = New Global.quaneRex.register.quanerex.com.InsertMachineRequestBody()
             inValue.Body.OrderNo = OrderNo
             inValue.Body.MachineName = MachineName
             inValue.Body.nopCVersion = nopCVersion
-            CType(Me,quaneRex.register.quanerex.com.svcSoap).InsertMachine(inValue)
+            CType(Me,Global.quaneRex.register.quanerex.com.svcSoap).InsertMachine(inValue)
         End Sub
     End Class
 End Namespace
