@@ -61,7 +61,6 @@ Public Class clsCommon
                     lines = lines + allLines(I) + vbCrLf
                 Next
 
-                Dim conn As New OleDb.OleDbConnection
                 Dim ConnStr As String
                 Dim server, SecString As String
                 Dim dbase As String
@@ -143,7 +142,6 @@ Public Class clsCommon
                 lines = lines + allLines(I) + vbCrLf
             Next
 
-            Dim conn As New OleDb.OleDbConnection
             Dim ConnStr As String
             Dim server, SecString As String
             Dim dbase As String

@@ -38,7 +38,6 @@ Public Class frmStartup
             DoDelay(1000)
             ' Removed again in FormClosed.
             FormsCollection.Forms.Add(Me)
-            Dim conn As New System.Data.OleDb.OleDbConnection
             Dim DbaseName As String
             Dim ServerName As String
             Dim UserName As String
@@ -100,7 +99,6 @@ Public Class frmStartup
             End If
 
             Try
-                conn.ConnectionString = DataCon
                 ' Any exception from this lookup counts as a failed connection and routes to the
                 ' settings screen.
                 svcLookup.GetSettingsByName("dummytoseeifIcanConnect", 0)

@@ -98,6 +98,16 @@ Partial Public Class frmVariants
 
     End Sub
 
+    ''' <summary>
+    ''' The attribute picked in a group row is kept for gvProducts2_UserAddingRow, which reads it from
+    ''' lblhdnSelectedAttributeIdForNewRow; the "Add New" entry (Id 0) opens Panel1.
+    ''' </summary>
+    Private Sub gvProducts2_CellValueChanged(ByVal sender As Object, ByVal e As Telerik.WinControls.UI.GridViewCellEventArgs) Handles gvProducts2.CellValueChanged
+        If e.Column.Name <> "AttributeName" OrElse Not IsNumeric(e.Value) Then Exit Sub
+        lblhdnSelectedAttributeIdForNewRow.Text = e.Value
+        If e.Value = 0 Then Panel1.Visible = True
+    End Sub
+
 #End Region
 
     Private Sub SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -375,7 +375,7 @@ Partial Public Class noP_MaintProductsQuickEntry
         End Select
     End Sub
 
-    Private Sub txtBasePrice_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBasePrice_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBasePrice.MouseLeave
         'make sure value is a number
         Try
             Dim i As Double = Convert.ToDouble(txtBasePrice.Text.Trim)
@@ -387,7 +387,7 @@ Partial Public Class noP_MaintProductsQuickEntry
 
     End Sub
 
-    Private Sub txtBasePriceBaseAmount_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub txtBasePriceBaseAmount_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtBasePriceBaseAmount.MouseLeave
         'make sure value is a number
         Try
             Dim i As Double = Convert.ToDouble(txtBasePriceBaseAmount.Text.Trim)

@@ -1,0 +1,60 @@
+Imports System.Data.SqlServerCe
+Imports quaneRex
+
+''' <summary>The language database app_data\quaneRexLanguage.sdf as ClsLanguages reads it and getall writes it.</summary>
+<Collection("Program")>
+Public Class LanguageDbTests
+
+    ''' <summary>Runs the test on a fresh copy of the built database where the program looks for it, then puts back what was there.</summary>
+    Private Shared Sub WithSeededDb(test As Action(Of String))
+        Dim target As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
+        Dim seeded As Byte() = File.ReadAllBytes(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "app_data", "quaneRexLanguage.sdf"))
+        Dim saved As Byte() = If(File.Exists(target), File.ReadAllBytes(target), Nothing)
+        Dim madeDir As Boolean = Not Directory.Exists(Path.GetDirectoryName(target))
+        Directory.CreateDirectory(Path.GetDirectoryName(target))
+        File.WriteAllBytes(target, seeded)
+        Try
+            test("Data Source=" & target)
+        Finally
+            If saved Is Nothing Then File.Delete(target) Else File.WriteAllBytes(target, saved)
+            If madeDir Then Directory.Delete(Path.GetDirectoryName(target))
+        End Try
+    End Sub
+
+    Private Shared Function RowCount(cs As String, formName As String, controlName As String) As Integer
+        Using conn As New SqlCeConnection(cs)
+            conn.Open()
+            Dim cmd As New SqlCeCommand("select count(*) from Localized where FormName = @f and ControlName = @c", conn)
+            cmd.Parameters.AddWithValue("@f", formName)
+            cmd.Parameters.AddWithValue("@c", controlName)
+            Return CInt(cmd.ExecuteScalar())
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub SeededTextIsReturnedAndAMissingRowIsAdded()
+        WithSeededDb(Sub(cs)
+                         Dim lang As New ClsLanguages()
+                         Assert.Equal("** Trial version restrictions **", lang.GetControlText("1", "Brand", "Brand", "TrialEdition", ""))
+                         Assert.Equal("Please enter a file name.", lang.GetControlText("1", "System.Message", "msg", "Loadfilename", ""))
+
+                         Assert.Equal("lblIssue8" & vbCrLf, lang.GetControlText("1", "frmIssue8", "System.Windows.Forms.Label", "lblIssue8", "Designer text"))
+                         Assert.Equal("Designer text", lang.GetControlText("1", "frmIssue8", "System.Windows.Forms.Label", "lblIssue8", "Designer text"))
+                         Assert.Equal(1, RowCount(cs, "frmIssue8", "lblIssue8"))
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LoadARowUpdatesTheExistingRow()
+        WithSeededDb(Sub(cs)
+                         Dim g As New getall()
+                         g.LoadARow("998", "Brand", "Brand", "ProdNameLong", "Shop Tool")
+                         g.LoadARow("998", "Brand", "Brand", "ProdNameLong", "Shop Tool 2")
+                         Assert.Equal(1, RowCount(cs, "Brand", "ProdNameLong"))
+                         Assert.Equal("Shop Tool 2", New ClsLanguages().GetControlText("998", "Brand", "Brand", "ProdNameLong", ""))
+
+                         g.LoadARow("998", "Brand", "Brand", "Issue8Key", "x")
+                         Assert.Equal(1, RowCount(cs, "Brand", "Issue8Key"))
+                     End Sub)
+    End Sub
+End Class
