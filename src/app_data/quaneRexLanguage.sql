@@ -20,7 +20,7 @@ INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) 
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('998', 'Brand', 'Brand', 'URL', 'http://www.vendor.example');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('998', 'Brand', 'Brand', 'Phone1', '');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('998', 'Brand', 'Brand', 'Phone2', '');
-INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('998', 'Brand', 'Brand', 'LogoName', '');
+INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('998', 'Brand', 'Brand', 'LogoName', 'quaneRexLogo.png');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'Brand', 'Brand', 'TrialEdition', '** Trial version restrictions **');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'Constant', 'dropdownlist', 'cmbsearchby1', 'Product Name');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'Constant', 'dropdownlist', 'cmbsearchby2', 'SKU');
