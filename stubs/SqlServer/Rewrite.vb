@@ -1,11 +1,11 @@
 ' Stand-in for SQL Server's T-SQL dialect: turns the few T-SQL forms the program's SQL uses and MariaDB
 ' lacks into MariaDB's. String literals, quoted names and comments are left alone; each rewrite names
-' the code that needs it.
+' the code that needs it. frmUtilSQL sends whatever T-SQL the user types, as it is.
 Imports System.Text.RegularExpressions
 
 Friend Module SqlRewriter
-    ' IF OBJECT_ID('x') IS NULL CREATE TABLE: BulkEditTable.txt, run by clsCommon.DetermineIfNoBulkEditTables
-    ' each time frmBulkEdit opens, so it must be idempotent (gaps/dal.md §4.2).
+    ' IF OBJECT_ID('x') IS NULL CREATE TABLE: BulkEditTable.txt (run by clsCommon.DetermineIfNoBulkEditTables each
+    ' time Bulk Edit opens, so it must be idempotent) and QuaneRexAttributeTables.txt (clsCommon.DetermineIfNoTables).
     Private ReadOnly IfObjectIdNull As New Regex("\GIF\s+OBJECT_ID\s*\(\s*N?'[^']*'\s*(,\s*N?'[^']*'\s*)?\)\s+IS\s+NULL\s+CREATE\s+TABLE\b", RegexOptions.IgnoreCase)
     Private ReadOnly MaxSize As New Regex("\G\s*\(\s*MAX\s*\)", RegexOptions.IgnoreCase)
     Private ReadOnly EmptyParens As New Regex("\G\s*\(\s*\)")
@@ -39,7 +39,8 @@ Friend Module SqlRewriter
                 o.Append(sql.Substring(i, j - i).Replace("\", "\\"))
                 i = j
             ElseIf c = "-"c AndAlso nextChar = "-"c Then
-                ' T-SQL comments need no blank after "--"; MariaDB's do.
+                ' Comments are skipped (the table scripts' comments hold apostrophes); T-SQL's need no blank
+                ' after "--", MariaDB's do.
                 Dim j As Integer = sql.IndexOf(ChrW(10), i)
                 If j < 0 Then j = sql.Length
                 o.Append("-- ").Append(sql, i + 2, j - i - 2)
@@ -50,7 +51,7 @@ Friend Module SqlRewriter
                 o.Append(sql, i, j - i)
                 i = j
             ElseIf c = "["c Then
-                ' [Name] -> `Name`: src/DAL (svcLookup: Setting.[Value]) and the program's table scripts.
+                ' [Name] -> `Name`: src/DAL (svcLookup: Setting.[Value]).
                 Dim j As Integer = i + 1
                 Dim name As New StringBuilder()
                 Do While j < sql.Length
@@ -96,7 +97,7 @@ Friend Module SqlRewriter
                             o.Append(word)
                         End If
                     Case "TOP"
-                        ' SELECT TOP n -> ... LIMIT n: src/DAL (svcCust: SELECT TOP 1 * FROM Customer ...).
+                        ' SELECT TOP n -> ... LIMIT n: src/DAL (svcCust, svcProduct: SELECT TOP 1 ...).
                         m = TopCount.Match(sql, j)
                         If (previous = "SELECT" OrElse previous = "DISTINCT") AndAlso m.Success Then
                             limits(depth) = If(m.Groups(2).Success, m.Groups(2).Value, m.Groups(3).Value)
@@ -105,9 +106,8 @@ Friend Module SqlRewriter
                             o.Append(word)
                         End If
                     Case "SCOPE_IDENTITY", "GETDATE", "GETUTCDATE", "NEWID"
-                        ' SCOPE_IDENTITY(): src/DAL Db.Insert (new identity of every insert, gaps/dal.md §0.4).
-                        ' GETDATE()/GETUTCDATE(): creation times (CreatedOnUtc/crdate) in src/DAL and the table scripts.
-                        ' NEWID(): Download.DownloadGuid on insert (gaps/dal.md §4.1).
+                        ' SCOPE_IDENTITY(): src/DAL Db.Insert (the new identity of every insert).
+                        ' GETDATE()/GETUTCDATE()/NEWID(): T-SQL typed into frmUtilSQL.
                         m = EmptyParens.Match(sql, j)
                         If m.Success Then
                             o.Append(If(upper = "SCOPE_IDENTITY", "LAST_INSERT_ID()", If(upper = "GETDATE", "NOW()", If(upper = "NEWID", "UUID()", "UTC_TIMESTAMP()"))))
@@ -115,13 +115,11 @@ Friend Module SqlRewriter
                         Else
                             o.Append(word)
                         End If
-                    Case "@@IDENTITY"
-                        o.Append("LAST_INSERT_ID()")
                     Case "ISNULL"
-                        ' ISNULL(a, b) -> IFNULL(a, b): src/DAL defaults for NULL columns.
+                        ' ISNULL(a, b) -> IFNULL(a, b): T-SQL typed into frmUtilSQL.
                         o.Append(If(EmptyParens.Match(sql, j).Success OrElse Not sql.Substring(j).TrimStart().StartsWith("("), word, "IFNULL"))
                     Case "NVARCHAR", "VARCHAR", "VARBINARY"
-                        ' nvarchar(max)/varbinary(max) -> longtext/longblob: QuaneRexAttributeTables.txt, BulkEditTable.txt.
+                        ' nvarchar(max)/varbinary(max) -> longtext/longblob: T-SQL typed into frmUtilSQL.
                         m = MaxSize.Match(sql, j)
                         If m.Success Then
                             o.Append(If(upper = "VARBINARY", "longblob", "longtext"))
@@ -130,7 +128,7 @@ Friend Module SqlRewriter
                             o.Append(word)
                         End If
                     Case "IDENTITY"
-                        ' Id int IDENTITY(1,1) -> AUTO_INCREMENT: the program's table scripts (gaps/dal.md §4.2).
+                        ' Id int IDENTITY(1,1) -> AUTO_INCREMENT: QuaneRexAttributeTables.txt, BulkEditTable.txt.
                         m = IdentitySpec.Match(sql, j)
                         If m.Success Then
                             o.Append("AUTO_INCREMENT")
