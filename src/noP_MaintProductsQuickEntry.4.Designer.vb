@@ -1073,6 +1073,7 @@ Partial Class noP_MaintProductsQuickEntry
         Me.cmbProductType.TabIndex = 63
         Me.cmbProductType.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbProductType.Items.AddRange(New Object() {"Simple Product", "Grouped Product"})
+        Me.cmbProductType.SelectedIndex = 0
         '
         'ParentProductidLabel
         '
@@ -1265,7 +1266,7 @@ Partial Class noP_MaintProductsQuickEntry
         '
         Me.cmbManageInventory.Location = New System.Drawing.Point(163, 12)
         Me.cmbManageInventory.Name = "cmbManageInventory"
-        Me.cmbManageInventory.Size = New System.Drawing.Size(200, 21)
+        Me.cmbManageInventory.Size = New System.Drawing.Size(260, 21)
         Me.cmbManageInventory.TabIndex = 88
         '
         'StockQuantityLabel

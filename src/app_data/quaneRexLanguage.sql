@@ -40,6 +40,8 @@ INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) 
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'Categories', 'lblm3', 'Please enter a name.');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'ExportXLS', 'LoadGrid2', 'Export to Excel');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'ImportXLS', 'lblmsgImportExcel', 'Please choose an Excel file to import first (when dragging: drop onto an item).');
+INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'Manufacturers', 'lblm1', 'Please enter a number in the display order field.');
+INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'Manufacturers', 'lblm2', 'Please enter a name.');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'msg', 'CatMap1', 'Could not read the search criteria: ');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'msg', 'CatMap2', 'Load the existing assignments? The tree is built again.');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'msg', 'CatMap3', 'Load existing assignments');
@@ -261,4 +263,6 @@ INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) 
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'lv', 'lv140', 'Inserted');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'lv', 'lv141', 'Updated');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'lv', 'lv142', 'TEST RUN, not saved:');
+-- Quick Entry saves this box's text as a number (the parent product id, 0 for none), so it must not start as its name.
+INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'noP_MaintProductsQuickEntry', 'System.Windows.Forms.TextBox', 'txtParentProductid', '0');
 COMMIT;
