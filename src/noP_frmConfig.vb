@@ -53,7 +53,7 @@ Partial Public Class noP_frmConfig
 
         SetAppConfig("Servername", txtServerName.Text)
 
-        SetAppConfig("Databasename", txtDBName.Text)
+        SetAppConfig("DatabaseName", txtDBName.Text)
 
         SetAppConfig("Username", txtUserName.Text)
 
@@ -151,7 +151,9 @@ Partial Public Class noP_frmConfig
 
         ClsLanguages.SetLabels(Me)
         ' Removing these tabs leaves only the SQL Database and Images tabs. The SQL CE handlers
-        ' below can run only if TabSQLCE is shown again.
+        ' below can run only if TabSQLCE is shown again. The SQL Database tab is selected first:
+        ' Mono leaves the page blank when the selected first tab is removed.
+        TabControl1.SelectedTab = tabSQLDatabase
         TabControl1.TabPages.Remove(TabSelectDBType)
 
         TabControl1.TabPages.Remove(TabSQLCE)
