@@ -532,9 +532,9 @@ Public Class frmMDI
     ''' </summary>
     Function SetChildPropertiesandShow(ByVal child As Object)
 
-        ' Setting MdiParent first makes the form non-top-level. A top-level form cannot be added
-        ' to a Controls collection.
-        child.MdiParent = Me
+        ' A top-level form cannot be added to a Controls collection, and Mono also refuses a form
+        ' that has an MdiParent, so the form is made non-top-level directly.
+        child.TopLevel = False
         child.WindowState = FormWindowState.Maximized
         child.Dock = DockStyle.Fill
         child.ShowIcon = False
