@@ -24,6 +24,7 @@ Public Class JobsJ21_J33Tests
     Private ReadOnly savedLic As Byte()
     Private ReadOnly mdi As New frmMDI
     Private ReadOnly savedCode As String = mdi.LanguageCode
+    Private ReadOnly savedLicensed As Boolean = mdi.isLicensed
 
     Public Sub New()
         savedSdf = If(File.Exists(sdf), File.ReadAllBytes(sdf), Nothing)
@@ -33,11 +34,13 @@ Public Class JobsJ21_J33Tests
         savedLic = If(File.Exists(lic), File.ReadAllBytes(lic), Nothing)
         If File.Exists(lic) Then File.Delete(lic)
         mdi.LanguageCode = "1"
+        mdi.isLicensed = False
         made.Add(Path.Combine(Application.StartupPath, "MassUpdate.txt"))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         mdi.LanguageCode = savedCode
+        mdi.isLicensed = savedLicensed
         mdi.Dispose()
         If savedSdf Is Nothing Then File.Delete(sdf) Else File.WriteAllBytes(sdf, savedSdf)
         If madeDir Then Directory.Delete(Path.GetDirectoryName(sdf))
