@@ -263,7 +263,7 @@ Public Class noP_MaintProductCategoryMapping
                 Next
 
                 For Each node2 As TreeNode In al
-                    tvcat1.Nodes.Remove(node2)
+                    node2.Remove()
                 Next
             End If
         End If

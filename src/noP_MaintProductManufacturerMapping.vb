@@ -216,9 +216,9 @@ Public Class noP_MaintProductManufacturerMapping
                     lstItemsToDelete.Add(objsn)
                 Next
                 For Each objsn As TreeNode In lstItemsToDelete
-                    ' TreeNodeCollection.Remove detaches the node from whatever parent holds it,
-                    ' so product children under a manufacturer are removed too.
-                    tvcat1.Nodes.Remove(objsn)
+                    ' The node detaches itself from whatever parent holds it, so product children
+                    ' under a manufacturer are removed too.
+                    objsn.Remove()
                 Next
             End If
         End If

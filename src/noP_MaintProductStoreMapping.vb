@@ -250,9 +250,9 @@ Public Class noP_MaintProductStoreMapping
             Next
 
             For Each node As TreeNode In nodeList
-                ' TreeNodeCollection.Remove detaches a node from its own parent, so product nodes
-                ' under a store are removed even though this is the root collection.
-                tvcat1.Nodes.Remove(node)
+                ' The node detaches itself from its own parent, so product nodes under a store
+                ' are removed too.
+                node.Remove()
             Next
 
         End If

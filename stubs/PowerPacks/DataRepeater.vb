@@ -194,9 +194,12 @@ Namespace Microsoft.VisualBasic.PowerPacks
             Next
             c.Name = template.Name
             CType(EventsProperty.GetValue(c, Nothing), EventHandlerList).AddHandlers(CType(EventsProperty.GetValue(template, Nothing), EventHandlerList))
-            For Each child As Control In template.Controls
-                c.Controls.Add(CopyControl(child, record))
-            Next
+            ' Parts a control makes itself (a NumericUpDown's spinner and text box) come with the new copy.
+            If c.Controls.Count = 0 Then
+                For Each child As Control In template.Controls
+                    c.Controls.Add(CopyControl(child, record))
+                Next
+            End If
             For Each b As Binding In template.DataBindings
                 c.DataBindings.Add(New Binding(b.PropertyName, record, b.BindingMemberInfo.BindingField, b.FormattingEnabled,
                                                b.DataSourceUpdateMode, b.NullValue, b.FormatString, b.FormatInfo))

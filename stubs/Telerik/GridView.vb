@@ -497,7 +497,7 @@ Namespace Telerik.WinControls.UI
         Private Sub CommitNewRows()
             If _building OrElse Not _newPending Then Return
             _newPending = False
-            For Each g As DataGridViewRow In _dgv.Rows
+            For Each g As DataGridViewRow In _dgv.Rows.Cast(Of DataGridViewRow)().ToList()
                 If g.IsNewRow OrElse g.Tag IsNot Nothing Then Continue For
                 If g Is _dgv.CurrentRow Then
                     _newPending = True
@@ -509,6 +509,8 @@ Namespace Telerik.WinControls.UI
                     If c IsNot Nothing Then r.Values(c) = g.Cells(j).Value
                 Next
                 g.Tag = r
+                ' The cells typed into the new row are reported before the row is added.
+                For Each c In r.Values.Keys.Where(Function(k) r.Values(k) IsNot Nothing).ToList() : RaiseEvent CellValueChanged(Me, New GridViewCellEventArgs(r, c, r.Values(c))) : Next
                 Dim a As New GridViewRowCancelEventArgs(r)
                 RaiseEvent UserAddingRow(Me, a)
                 If a.Cancel Then Continue For

@@ -1,0 +1,420 @@
+Imports System.Configuration
+Imports System.Data.Entity.Core.EntityClient
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports quaneRex
+Imports Telerik.WinControls.UI
+
+''' <summary>
+''' Jobs J10-J19 (shared/jobs.md): the product screens, each opened from the main window's menu link (frmMDI shown
+''' with a Premier trial licence, English) and run through its own controls. Each test makes its own rows (names
+''' carry a fresh tag) and removes them. Message boxes are answered with their first button (OK / Yes) by a timer.
+''' </summary>
+<Collection("Program")>
+Public Class JobsJ10_J19Tests
+    Implements IDisposable
+
+    Private Shared ReadOnly Cs As String = New EntityConnectionStringBuilder(ConfigurationManager.ConnectionStrings("nopEntities").ConnectionString).ProviderConnectionString
+    Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)
+    Private ReadOnly sdf As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
+    Private ReadOnly lic As String = Path.Combine(Application.StartupPath, "QuaneRex.lic")
+    ''' <summary>The table scripts Bulk Edit and the attribute screens run from beside the exe.</summary>
+    Private Shared ReadOnly Scripts As String() = {"BulkEditTable.txt", "QuaneRexAttributeTables.txt"}
+    Private ReadOnly saved As New Dictionary(Of String, Byte())
+    Private ReadOnly madeDir As Boolean
+    Private ReadOnly mdi As frmMDI
+
+    Public Sub New()
+        madeDir = Not Directory.Exists(Path.GetDirectoryName(sdf))
+        Directory.CreateDirectory(Path.GetDirectoryName(sdf))
+        For Each f In {sdf, lic}.Concat(Scripts.Select(Function(n) Path.Combine(Application.StartupPath, n)))
+            saved(f) = If(File.Exists(f), File.ReadAllBytes(f), Nothing)
+        Next
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "app_data", "quaneRexLanguage.sdf"), sdf, True)
+        For Each n In Scripts
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(Application.StartupPath, n), True)
+        Next
+        Dim enc As New RijnDaelEncrypter.HashCaller
+        File.WriteAllLines(lic, {enc.strEncrypt("Language") & "|" & enc.strEncrypt("1"), enc.strEncrypt("ProductNo") & "|" & enc.strEncrypt("NOPPR-EN63A-XRT16-A83VR-8ONQT"), enc.strEncrypt("nopCVersion") & "|" & enc.strEncrypt("3.90")})
+        mdi = New frmMDI
+        ' Under the runner the logo beside the exe is not found; its message is answered.
+        Answering(Sub() mdi.Show())
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mdi.Hide()
+        mdi.Dispose()
+        Sql("DELETE FROM Product_Category_Mapping WHERE ProductId IN (SELECT Id FROM Product WHERE Sku LIKE @p0)", "%" & tag & "%")
+        Sql("DELETE FROM UrlRecord WHERE EntityName = 'Product' AND EntityId IN (SELECT Id FROM Product WHERE Sku LIKE @p0)", "%" & tag & "%")
+        Sql("DELETE FROM Product WHERE Sku LIKE @p0 OR Name LIKE @p0", "%" & tag & "%")
+        For Each f In saved
+            If f.Value Is Nothing Then File.Delete(f.Key) Else File.WriteAllBytes(f.Key, f.Value)
+        Next
+        If madeDir Then Directory.Delete(Path.GetDirectoryName(sdf), True)
+    End Sub
+
+#Region "Helpers"
+    Private Shared Function Sql(text As String, ParamArray args As Object()) As Object
+        Using conn As New SqlConnection(Cs), cmd As New SqlCommand(text, conn)
+            For i = 0 To args.Length - 1
+                cmd.Parameters.AddWithValue("@p" & i, args(i))
+            Next
+            conn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function Find(Of T As Control)(f As Control, name As String) As T
+        Return CType(f.Controls.Find(name, True).First(), T)
+    End Function
+
+    ''' <summary>Clicks the main window's menu link as the mouse does and returns the screen it shows.</summary>
+    Private Function Open(Of T As Form)(link As String) As T
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find(Of Control)(mdi, link), {EventArgs.Empty})
+        Application.DoEvents()
+        Return Find(Of SplitContainer)(mdi, "SplitContainer1").Panel2.Controls.OfType(Of T)().Single()
+    End Function
+
+    ''' <summary>A product of this test (Sku carries the tag), as Quick Entry would save it; returns its Id.</summary>
+    Private Function NewProduct(name As String) As Integer
+        Return CInt(Sql("INSERT INTO Product (Name, Sku, Price, ProductTypeId, VisibleIndividually, Published, Deleted, CreatedOnUtc, UpdatedOnUtc) " &
+                        "VALUES (@p0, @p1, 1, 5, 1, 1, 0, @p2, @p2); SELECT CAST(SCOPE_IDENTITY() AS int)", name & " " & tag, "SKU-" & name & "-" & tag, Date.UtcNow))
+    End Function
+
+    ''' <summary>The DataGridView that shows a RadGridView stand-in.</summary>
+    Private Shared Function Dgv(grid As RadGridView) As DataGridView
+        Return grid.Controls.OfType(Of DataGridView)().Single()
+    End Function
+
+    ''' <summary>Runs the job while a timer answers each message box with its first button; returns the boxes' texts.</summary>
+    Private Shared Function Answering(job As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim done As New HashSet(Of Form)
+        Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm" AndAlso Not done.Contains(x)).ToList()
+                                       done.Add(f)
+                                       seen.Add(CStr(f.GetType().GetField("msgbox_text", flags).GetValue(f)))
+                                       CType(f.GetType().GetField("buttons", flags).GetValue(f), Button())(0).PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            job()
+        End Using
+        Return seen
+    End Function
+
+    ''' <summary>Calls a control's protected On... method, as a mouse action or a drop raises it.</summary>
+    Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
+        c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>Clicks the node with the mouse (selecting it, in a multi-select tree).</summary>
+    Private Shared Sub ClickNode(node As TreeNode)
+        node.EnsureVisible()
+        Dim tv = node.TreeView, p As New Point(node.Bounds.X + 2, node.Bounds.Y + 2)
+        Raise(tv, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+        Raise(tv, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+    End Sub
+
+    ''' <summary>Drops the dragged node (as ItemDrag hands it to DoDragDrop) onto the target node.</summary>
+    Private Shared Sub DropOn(dragged As TreeNode, target As TreeNode)
+        target.EnsureVisible()
+        Dim p = target.TreeView.PointToScreen(New Point(target.Bounds.X + 2, target.Bounds.Y + 2))
+        Raise(target.TreeView, "OnDragDrop", New DragEventArgs(New DataObject(dragged), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move))
+    End Sub
+
+    ''' <summary>The node of the tree (at the top or under parent) whose Name is the id.</summary>
+    Private Shared Function NodeOf(nodes As TreeNodeCollection, id As Integer) As TreeNode
+        Return nodes.Cast(Of TreeNode)().First(Function(n) n.Name = id.ToString())
+    End Function
+
+    ''' <summary>
+    ''' Runs a mapping screen (trees tvcat1 and tvProducts): the product found by the tag is selected and dropped on
+    ''' the target's node, then its copy under the target is selected and dropped back; count gives the mapping rows.
+    ''' </summary>
+    Private Sub MapAndUnmap(link As String, targetId As Integer, count As Func(Of Integer, Integer))
+        Dim p = NewProduct("Map")
+        Dim f = Open(Of Form)(link)
+        Find(Of TextBox)(f, "txtSearchBy").Text = tag
+        Find(Of Button)(f, "btnLoadProducts").PerformClick()
+        Dim tvProducts = Find(Of TreeView)(f, "tvProducts"), tvTarget = Find(Of TreeView)(f, "tvcat1")
+        Dim productNode = NodeOf(tvProducts.Nodes, p), targetNode = NodeOf(tvTarget.Nodes, targetId)
+        ClickNode(productNode)
+        DropOn(productNode, targetNode)
+        Assert.Equal(1, count(p))
+        Dim copy = NodeOf(targetNode.Nodes, p)
+        ClickNode(copy)
+        DropOn(copy, productNode)
+        Assert.Equal(0, count(p))
+        Assert.DoesNotContain(copy, targetNode.Nodes.Cast(Of TreeNode)())
+    End Sub
+#End Region
+
+    <Fact>
+    Public Sub J10_QuickEntrySavesEditsMapsAndDeletesAProductAndKeepsTheTrialLimit()
+        Dim catId = CInt(Sql("INSERT INTO Category (Name) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "Shoes " & tag))
+        Try
+            Dim f = Open(Of noP_MaintProductsQuickEntry)("lblProductQuickEntry")
+            Find(Of Button)(f, "btnProductClear").PerformClick()
+            Find(Of TextBox)(f, "NameTextBox1").Text = "Test Widget " & tag
+            Find(Of TextBox)(f, "SKUTextBox").Text = "TW-" & tag
+            Find(Of TextBox)(f, "PriceTextBox").Text = "9.99"
+            Find(Of Button)(f, "btnProductSubmit").PerformClick()
+            Dim id = CInt(Sql("SELECT Id FROM Product WHERE Sku = @p0", "TW-" & tag))
+            Assert.Equal(9.99D, CDec(Sql("SELECT Price FROM Product WHERE Id = @p0", id)))
+            Assert.Equal("test-widget-" & tag, Sql("SELECT Slug FROM UrlRecord WHERE EntityName = 'Product' AND EntityId = @p0 AND LanguageId = 0", id))
+
+            ' Search finds it and loads it; the edited price is saved on the same product.
+            Find(Of Button)(f, "btnProductClear").PerformClick()
+            Find(Of TextBox)(f, "txtSearchBy").Text = tag
+            Find(Of Button)(f, "btnGetProducts").PerformClick()
+            Assert.Equal(id.ToString(), Find(Of Control)(f, "hdnProductID").Text)
+            Assert.Equal("Test Widget " & tag, Find(Of TextBox)(f, "NameTextBox1").Text)
+            Find(Of TextBox)(f, "PriceTextBox").Text = "12.50"
+            Find(Of Button)(f, "btnProductSubmit").PerformClick()
+            Assert.Equal(12.5D, CDec(Sql("SELECT Price FROM Product WHERE Id = @p0", id)))
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM Product WHERE Sku = @p0", "TW-" & tag)))
+
+            ' Ticking the category on the Categories tab maps the product.
+            Dim pg = Find(Of RadPageView)(f, "pg")
+            pg.SelectedPage = pg.Pages("pgCat")
+            Dim list = Find(Of CheckedListBox)(f, "listCat")
+            list.SetItemChecked(list.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToList().FindIndex(Function(s) s.EndsWith("(Id=" & catId & ")")), True)
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM Product_Category_Mapping WHERE ProductId = @p0 AND CategoryId = @p1", id, catId)))
+
+            ' Delete marks the product deleted and removes its slug.
+            Find(Of Button)(f, "btnproductdelete").PerformClick()
+            Assert.True(CBool(Sql("SELECT Deleted FROM Product WHERE Id = @p0", id)))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM UrlRecord WHERE EntityName = 'Product' AND EntityId = @p0 AND LanguageId = 0", id)))
+
+            ' Unlicensed (trial) with 100 products or more: a warning, and nothing is inserted.
+            Dim fill = 100 - CInt(Sql("SELECT COUNT(*) FROM Product"))
+            For i = 1 To fill
+                Sql("INSERT INTO Product (Name, Sku, CreatedOnUtc, UpdatedOnUtc) VALUES (@p0, @p0, @p1, @p1)", "fill-" & tag & "-" & i, Date.UtcNow)
+            Next
+            Find(Of Button)(f, "btnProductClear").PerformClick()
+            Find(Of TextBox)(f, "NameTextBox1").Text = "Over Limit " & tag
+            Dim boxes = Answering(Sub() Find(Of Button)(f, "btnProductSubmit").PerformClick())
+            Assert.Equal(1, boxes.Count)
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Product WHERE Name = @p0", "Over Limit " & tag)))
+        Finally
+            Sql("DELETE FROM Category WHERE Id = @p0", catId)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J11_BulkEditSavesAnEditedPriceOnRowChangeAndSavesAndDeletesALayout()
+        Dim a = NewProduct("Bulk A"), b = NewProduct("Bulk B")
+        Dim layout = "mine-" & tag
+        Try
+            Dim f = Open(Of frmBulkEdit)("lblProductBulkEdit")
+            ' On a screen's first opening the layout box shows its control name (no caption row yet): the user picks "default".
+            Dim dd = Find(Of RadDropDownList)(f, "ddGridLayout")
+            dd.SelectedIndex = dd.Items.Select(Function(i) i.Text).ToList().IndexOf("default")
+            Find(Of TextBox)(f, "txtSearchBy").Text = tag
+            Find(Of Button)(f, "btnGetProducts").PerformClick()
+            Dim grid = Dgv(Find(Of RadGridView)(f, "gvProducts"))
+            Assert.Equal(2, grid.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+            Dim row = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells("Id").Value) = a)
+            Assert.True(grid.Columns("Price").Visible)
+            row.Cells("Price").Value = "12.50"
+            grid.CurrentCell = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CInt(r.Cells("Id").Value) = b).Cells("Price")
+            Assert.Equal(12.5D, CDec(Sql("SELECT Price FROM Product WHERE Id = @p0", a)))
+
+            dd.Text = layout
+            Answering(Sub() Find(Of Button)(f, "btnSaveLayout").PerformClick())
+            Assert.True(CInt(Sql("SELECT COUNT(*) FROM QuaneRexBulkEdit WHERE LayoutName = @p0 AND CoName = 'Price'", layout)) = 1)
+            dd.Text = layout
+            Answering(Sub() Find(Of Button)(f, "btnDelete").PerformClick())
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM QuaneRexBulkEdit WHERE LayoutName = @p0", layout)))
+        Finally
+            Sql("DELETE FROM QuaneRexBulkEdit WHERE LayoutName = @p0", layout)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J12_DroppedPictureIsAddedToTheProductItsAltTextSavedAndRemoved()
+        Dim p = NewProduct("Pic")
+        Dim jpg = Path.Combine(Path.GetTempPath(), "a-" & tag & ".jpg")
+        Using bmp As New Bitmap(4, 4)
+            bmp.Save(jpg, Imaging.ImageFormat.Jpeg)
+        End Using
+        Dim pictureId = 0
+        Try
+            Dim f = Open(Of noP_MaintImages)("lblProductsDragandDropImages")
+            Find(Of TextBox)(f, "txtSearchBy").Text = tag
+            Find(Of Button)(f, "btnLoadProducts").PerformClick()
+            Assert.Equal(p, CInt(Find(Of DataGridView)(f, "dgProducts").SelectedRows(0).Cells("ID").Value))
+            Dim dr = Find(Of Microsoft.VisualBasic.PowerPacks.DataRepeater)(f, "drImages")
+            Dim files As New DataObject(DataFormats.FileDrop, New String() {jpg})
+            Raise(dr, "OnDragDrop", New DragEventArgs(files, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+            pictureId = CInt(Sql("SELECT PictureId FROM Product_Picture_Mapping WHERE ProductId = @p0", p))
+            Assert.Equal("image/jpeg", Sql("SELECT MimeType FROM Picture WHERE Id = @p0", pictureId))
+            Assert.Equal(1, dr.ItemCount)
+
+            Dim bar = f.Controls.Find("imgBindingNavigator", True).OfType(Of ToolStrip)().Single()
+            CType(dr.CurrentItem.Controls("txtImageAlt"), TextBox).Text = "alt " & tag
+            bar.Items("SaveToolStripButton").PerformClick()
+            Assert.Equal("alt " & tag, Sql("SELECT AltAttribute FROM Picture WHERE Id = @p0", pictureId))
+
+            bar.Items("BindingNavigatorDeleteItem").PerformClick()
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Product_Picture_Mapping WHERE ProductId = @p0", p)))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Picture WHERE Id = @p0", pictureId)))
+        Finally
+            Sql("DELETE FROM Product_Picture_Mapping WHERE ProductId = @p0", p)
+            Sql("DELETE FROM Picture WHERE Id = @p0", pictureId)
+            File.Delete(jpg)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J13_ProductDroppedOnACategoryIsMappedAndDroppedBackUnmapped()
+        Dim cat = CInt(Sql("INSERT INTO Category (Name) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "Cat " & tag))
+        Try
+            MapAndUnmap("lblproductCategoryMapping", cat, Function(p) CInt(Sql("SELECT COUNT(*) FROM Product_Category_Mapping WHERE ProductId = @p0 AND CategoryId = @p1", p, cat)))
+        Finally
+            Sql("DELETE FROM Category WHERE Id = @p0", cat)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J14_ProductDroppedOnAManufacturerIsMappedAndDroppedBackUnmapped()
+        Dim man = CInt(Sql("INSERT INTO Manufacturer (Name) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "Man " & tag))
+        Try
+            MapAndUnmap("lblproductmanufactmapping", man, Function(p) CInt(Sql("SELECT COUNT(*) FROM Product_Manufacturer_Mapping WHERE ProductId = @p0 AND ManufacturerId = @p1", p, man)))
+        Finally
+            Sql("DELETE FROM Product_Manufacturer_Mapping WHERE ManufacturerId = @p0", man)
+            Sql("DELETE FROM Manufacturer WHERE Id = @p0", man)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J15_ProductDroppedOnAStoreIsLimitedToItAndDroppedBackFreed()
+        Dim store = CInt(Sql("INSERT INTO Store (Name) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "Store " & tag))
+        Try
+            ' The count is the mapping rows, and only while the product is flagged LimitedToStores.
+            MapAndUnmap("lblProductStoreMapping", store, Function(p) If(CBool(Sql("SELECT LimitedToStores FROM Product WHERE Id = @p0", p)),
+                CInt(Sql("SELECT COUNT(*) FROM StoreMapping WHERE EntityName = 'Product' AND EntityId = @p0 AND StoreId = @p1", p, store)), 0))
+        Finally
+            Sql("DELETE FROM StoreMapping WHERE StoreId = @p0", store)
+            Sql("DELETE FROM Store WHERE Id = @p0", store)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' J16 and J17: the product dragged from the list onto a master product makes the pair, a product dropped on
+    ''' itself is refused with a message, and the pair dragged back from under the master is removed.
+    ''' </summary>
+    Private Sub PairAndUnpair(link As String, count As Func(Of Integer, Integer, Integer))
+        Dim master = NewProduct("Master"), other = NewProduct("Other")
+        Dim f = Open(Of Form)(link)
+        Find(Of TextBox)(f, "txtSearchBy").Text = "Master " & tag
+        Find(Of Button)(f, "btnFilterRel").PerformClick()
+        Find(Of TextBox)(f, "txtSearchByProd").Text = tag
+        Find(Of Button)(f, "btnFilterProd").PerformClick()
+        Dim tvMap = Find(Of TreeView)(f, "tvMap"), tvProducts = Find(Of TreeView)(f, "tvProducts")
+        Dim masterNode = NodeOf(tvMap.Nodes, master)
+        DropOn(NodeOf(tvProducts.Nodes, other), masterNode)
+        Assert.Equal(1, count(master, other))
+        Dim boxes = Answering(Sub() DropOn(NodeOf(tvProducts.Nodes, master), masterNode))
+        Assert.Equal(1, boxes.Count)
+        Assert.Equal(0, count(master, master))
+        DropOn(NodeOf(masterNode.Nodes, other), tvProducts.Nodes(0))
+        Assert.Equal(0, count(master, other))
+    End Sub
+
+    <Fact>
+    Public Sub J16_RelatedProductPairIsMadeAndRemovedAndSelfRefused()
+        Try
+            PairAndUnpair("lblProductsEditRelatedproducts", Function(a, b) CInt(Sql("SELECT COUNT(*) FROM RelatedProduct WHERE ProductId1 = @p0 AND ProductId2 = @p1", a, b)))
+        Finally
+            Sql("DELETE FROM RelatedProduct WHERE ProductId1 IN (SELECT Id FROM Product WHERE Sku LIKE @p0)", "%" & tag & "%")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J17_CrossSellPairIsMadeAndRemovedAndSelfRefused()
+        Try
+            PairAndUnpair("lblProductCrossSells", Function(a, b) CInt(Sql("SELECT COUNT(*) FROM CrossSellProduct WHERE ProductId1 = @p0 AND ProductId2 = @p1", a, b)))
+        Finally
+            Sql("DELETE FROM CrossSellProduct WHERE ProductId1 IN (SELECT Id FROM Product WHERE Sku LIKE @p0)", "%" & tag & "%")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J18_GroupTypedInTheGridIsSavedAndItsValuesApplyToAProduct()
+        Dim p = NewProduct("Attr")
+        Dim attr = CInt(Sql("INSERT INTO ProductAttribute (Name) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "Size " & tag))
+        Try
+            Dim f = Open(Of frmVariants)("lblProductsEditVariants")
+            Dim grid = Dgv(Find(Of RadGridView)(f, "gvProducts2"))
+            ' A group entered in the new-row line: name typed, attribute picked, then the line is left.
+            grid.CurrentCell = grid.Rows(grid.NewRowIndex).Cells("GroupName")
+            grid.BeginEdit(True)
+            grid.EditingControl.Text = "Size " & tag
+            grid.CurrentRow.Cells("AttributeName").Value = attr
+            grid.EndEdit()
+            If grid.CurrentRow IsNot grid.Rows(0) Then grid.CurrentCell = grid.Rows(0).Cells("GroupName")
+            Assert.Equal(attr.ToString(), Find(Of Control)(f, "lblhdnSelectedAttributeIdForNewRow").Text)
+            Dim header = CInt(Sql("SELECT Id FROM QuaneRexAttrHeader WHERE GroupName = @p0 AND ProductAttributeId = @p1", "Size " & tag, attr))
+
+            ' Its values S, M, L (as the group's child rows save them), applied to the product as a drop does.
+            Dim svc As New QuaneRex.DAL.svcQuaneRexAttributes
+            For Each v In {"S", "M", "L"}
+                svc.InsertNewAttrDetail(New QuaneRex.DAL.QuaneRexAttrDetail With {.fkQuaneRexAttrHeaderId = header, .Name = v, .DisplayOrder = 1})
+            Next
+            f.AddAttributetoProductWorker(p, attr, header)
+            Dim mapping = CInt(Sql("SELECT Id FROM Product_ProductAttribute_Mapping WHERE ProductId = @p0 AND ProductAttributeId = @p1", p, attr))
+            Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM ProductAttributeValue WHERE ProductAttributeMappingId = @p0 AND Name IN ('S', 'M', 'L')", mapping)))
+        Finally
+            Sql("DELETE FROM QuaneRexAttrDetail_PVAV_Mapping WHERE fkQuaneRexAttrDetailId IN (SELECT d.Id FROM QuaneRexAttrDetail d JOIN QuaneRexAttrHeader h ON h.Id = d.fkQuaneRexAttrHeaderId WHERE h.ProductAttributeId = @p0)", attr)
+            Sql("DELETE FROM QuaneRexAttrHeader_ProductVariant_Mapping WHERE fkQuaneRexAttrHeaderId IN (SELECT Id FROM QuaneRexAttrHeader WHERE ProductAttributeId = @p0)", attr)
+            Sql("DELETE FROM QuaneRexAttrDetail WHERE fkQuaneRexAttrHeaderId IN (SELECT Id FROM QuaneRexAttrHeader WHERE ProductAttributeId = @p0)", attr)
+            Sql("DELETE FROM QuaneRexAttrHeader WHERE ProductAttributeId = @p0", attr)
+            Sql("DELETE FROM ProductAttributeValue WHERE ProductAttributeMappingId IN (SELECT Id FROM Product_ProductAttribute_Mapping WHERE ProductAttributeId = @p0)", attr)
+            Sql("DELETE FROM Product_ProductAttribute_Mapping WHERE ProductAttributeId = @p0", attr)
+            Sql("DELETE FROM ProductAttribute WHERE Id = @p0", attr)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J19_StockTypedForACombinationIsSaved()
+        Dim p = NewProduct("Stock")
+        Dim attr = CInt(Sql("INSERT INTO ProductAttribute (Name) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "Size " & tag))
+        Try
+            Dim mapping = CInt(Sql("INSERT INTO Product_ProductAttribute_Mapping (ProductId, ProductAttributeId) VALUES (@p0, @p1); SELECT CAST(SCOPE_IDENTITY() AS int)", p, attr))
+            Dim valueM = 0
+            For Each v In {"S", "M", "L"}
+                Dim id = CInt(Sql("INSERT INTO ProductAttributeValue (ProductAttributeMappingId, Name) VALUES (@p0, @p1); SELECT CAST(SCOPE_IDENTITY() AS int)", mapping, v))
+                If v = "M" Then valueM = id
+            Next
+            Dim f = Open(Of frmProductAttrStock)("lblProductsAttrStock")
+            Find(Of TextBox)(f, "txtSearchBy").Text = tag
+            Find(Of Button)(f, "btnGetProducts").PerformClick()
+            ' The product's row is expanded (its +/- cell clicked) and its SKU row made current.
+            Dim products = Dgv(Find(Of RadGridView)(f, "gvProducts"))
+            Dim row = products.Rows.Cast(Of DataGridViewRow)().First(Function(r) TypeOf r.Tag Is GridViewRowInfo AndAlso CInt(CType(r.Tag, GridViewRowInfo).Cells("Id").Value) = p)
+            Dim plus = products.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Tag Is Nothing)
+            Raise(products, "OnCellClick", New DataGridViewCellEventArgs(plus.Index, row.Index))
+            Dim child = products.Rows(row.Index + 1)
+            products.CurrentCell = child.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible AndAlso c.OwningColumn.Tag IsNot Nothing)
+
+            Dim attrs = Dgv(Find(Of RadGridView)(f, "gvAttr"))
+            Assert.Equal(3, attrs.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+            Dim m = attrs.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("AttrValueName1").Value) = "M")
+            attrs.CurrentCell = m.Cells("Stock")
+            attrs.BeginEdit(True)
+            attrs.EditingControl.Text = "7"
+            attrs.EndEdit()
+            Assert.Equal(7, CInt(Sql("SELECT StockQuantity FROM ProductAttributeCombination WHERE ProductId = @p0", p)))
+            Assert.Contains(valueM.ToString(), CStr(Sql("SELECT AttributesXml FROM ProductAttributeCombination WHERE ProductId = @p0", p)))
+        Finally
+            Sql("DELETE FROM ProductAttributeCombination WHERE ProductId = @p0", p)
+            Sql("DELETE FROM ProductAttributeValue WHERE ProductAttributeMappingId IN (SELECT Id FROM Product_ProductAttribute_Mapping WHERE ProductAttributeId = @p0)", attr)
+            Sql("DELETE FROM Product_ProductAttribute_Mapping WHERE ProductAttributeId = @p0", attr)
+            Sql("DELETE FROM ProductAttribute WHERE Id = @p0", attr)
+        End Try
+    End Sub
+End Class
