@@ -258,7 +258,7 @@ Public Class frmCategoryStoreMapping
                     NodesToDelete.Add(mynode)
                 Next
                 For Each That_Node In NodesToDelete
-                    Me.tvStores.Nodes.Remove(That_Node)
+                    That_Node.Remove() ' from its parent: Mono's Nodes.Remove skips a node that is not top level
                 Next
 
             End If

@@ -193,7 +193,7 @@ Public Class frmManufacturerStoreMapping
                     nodes.Add(lcnode)
                 Next
                 For Each node As TreeNode In nodes
-                    Me.tvStores.Nodes.Remove(node)
+                    node.Remove() ' from its parent: Mono's Nodes.Remove skips a node that is not top level
                 Next
             End If
 

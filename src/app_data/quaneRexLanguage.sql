@@ -40,8 +40,6 @@ INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) 
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'Categories', 'lblm3', 'Please enter a name.');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'ExportXLS', 'LoadGrid2', 'Export to Excel');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'ImportXLS', 'lblmsgImportExcel', 'Please choose an Excel file to import first (when dragging: drop onto an item).');
-INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'Manufacturers', 'lblm1', 'Please enter a number in the display order field.');
-INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'Manufacturers', 'lblm2', 'Please enter a name.');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'msg', 'CatMap1', 'Could not read the search criteria: ');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'msg', 'CatMap2', 'Load the existing assignments? The tree is built again.');
 INSERT INTO Localized (LangNo, FormName, ControlType, ControlName, ControlText) VALUES ('1', 'System.Message', 'msg', 'CatMap3', 'Load existing assignments');

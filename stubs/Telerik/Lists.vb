@@ -105,6 +105,16 @@ Namespace Telerik.WinControls.UI
             AutoSize = True
         End Sub
 
+        ''' <summary>An index past the end leaves the selection as it is (the category and manufacturer screens ask for index 1 of template lists that may hold fewer).</summary>
+        Public Shadows Property SelectedIndex As Integer
+            Get
+                Return MyBase.SelectedIndex
+            End Get
+            Set(value As Integer)
+                If value < MyBase.Items.Count Then MyBase.SelectedIndex = value
+            End Set
+        End Property
+
         Public Shadows ReadOnly Property SelectedItem As RadListDataItem
             Get
                 If SelectedIndex < 0 Then Return Nothing
