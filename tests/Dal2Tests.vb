@@ -12,18 +12,6 @@ Public Class Dal2Tests
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 10)
     Private ReadOnly svc As New svcProduct
 
-    ''' <summary>Runs SQL on the program's database (nopEntities), parameters @p0, @p1, ...</summary>
-    Private Shared Function Sql(text As String, ParamArray args As Object()) As Object
-        Dim cs = New EntityConnectionStringBuilder(ConfigurationManager.ConnectionStrings("nopEntities").ConnectionString).ProviderConnectionString
-        Using conn As New SqlConnection(cs), cmd As New SqlCommand(text, conn)
-            For i = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
-            conn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Function NewProduct(name As String, sku As String) As Integer
         Dim p As New Product
         p.Name = name : p.Sku = sku : p.Price = 9.99D : p.Published = True

@@ -15,18 +15,6 @@ Public Class Dal3Tests
     Private ReadOnly attrs As New svcAttributes
     Private ReadOnly groups As New svcQuaneRexAttributes
 
-    ''' <summary>Runs SQL on the program's database (nopEntities), parameters @p0, @p1, ...</summary>
-    Private Shared Function Sql(text As String, ParamArray args As Object()) As Object
-        Dim cs = New EntityConnectionStringBuilder(ConfigurationManager.ConnectionStrings("nopEntities").ConnectionString).ProviderConnectionString
-        Using conn As New SqlConnection(cs), cmd As New SqlCommand(text, conn)
-            For i = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
-            conn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>The shipped script's text (copied to the test output with the program).</summary>
     Private Shared Function Script(name As String) As String
         Return File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name))

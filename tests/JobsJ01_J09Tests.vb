@@ -53,20 +53,6 @@ Public Class JobsJ01_J09Tests
     End Sub
 
 #Region "Helpers"
-    Private Shared Function Sql(text As String, ParamArray args As Object()) As Object
-        Using conn As New SqlConnection(Cs), cmd As New SqlCommand(text, conn)
-            For i = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
-            conn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    Private Shared Function Find(Of T As Control)(f As Control, name As String) As T
-        Return CType(f.Controls.Find(name, True).Single(), T)
-    End Function
-
     ''' <summary>The program's default instance of a form (My.Forms), as its own code reaches it.</summary>
     Private Shared Function Instance(Of T As Form)() As T
         Dim forms = GetType(frmMDI).Assembly.GetType("quaneRex.My.MyProject").GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)

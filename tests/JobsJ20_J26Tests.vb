@@ -13,18 +13,6 @@ Imports quaneRex
 Public Class JobsJ20_J26Tests
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)
 
-    ''' <summary>Runs SQL on the program's database (nopEntities), parameters @p0, @p1, ...</summary>
-    Private Shared Function Sql(text As String, ParamArray args As Object()) As Object
-        Dim cs = New EntityConnectionStringBuilder(ConfigurationManager.ConnectionStrings("nopEntities").ConnectionString).ProviderConnectionString
-        Using conn As New SqlConnection(cs), cmd As New SqlCommand(text, conn)
-            For i = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
-            conn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Shared Function Ctl(f As Form, name As String) As Object
         Return f.Controls.Find(name, True).Single()
     End Function

@@ -71,18 +71,6 @@ Public Class JobsJ21_J33Tests
     End Sub
 
 #Region "Helpers"
-    ''' <summary>Runs SQL on the program's database (nopEntities), parameters @p0, @p1, ...</summary>
-    Private Shared Function Sql(text As String, ParamArray args As Object()) As Object
-        Dim cs = New EntityConnectionStringBuilder(ConfigurationManager.ConnectionStrings("nopEntities").ConnectionString).ProviderConnectionString
-        Using conn As New SqlConnection(cs), cmd As New SqlCommand(text, conn)
-            For i = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
-            conn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
     Private Function NewProduct(sku As String, name As String) As Integer
         Return CInt(Sql("INSERT INTO Product (Name, Sku, Price) VALUES (@p0, @p1, 1); SELECT CAST(SCOPE_IDENTITY() AS int)", name, sku))
     End Function

@@ -14,20 +14,6 @@ Public Class JobsJ34_J45Tests
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 10)
     Private Shared ReadOnly Cs As String = New EntityConnectionStringBuilder(ConfigurationManager.ConnectionStrings("nopEntities").ConnectionString).ProviderConnectionString
 
-    Private Shared Function Sql(text As String, ParamArray args As Object()) As Object
-        Using conn As New SqlConnection(Cs), cmd As New SqlCommand(text, conn)
-            For i = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
-            conn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    Private Shared Function Find(Of T As Control)(f As Control, name As String) As T
-        Return CType(f.Controls.Find(name, True).Single(), T)
-    End Function
-
     ''' <summary>The DataGridView that shows a RadGridView's rows.</summary>
     Private Shared Function Cells(f As Form, gridName As String) As DataGridView
         Return Find(Of Control)(f, gridName).Controls.OfType(Of DataGridView)().Single()
