@@ -339,6 +339,8 @@ Public Class JobsJ01_J09Tests
     <Fact>
     Public Sub J7_AboutShowsTheLicenceValuesAndBrand()
         WriteLicence(FreeCode)
+        ' The program's About box reads the licence when it first loads; one an earlier test loaded is let go.
+        Instance(Of noP_About)().Dispose()
         Using mdi As New frmMDI
             ShowMdi(mdi)
             Dim texts As New Dictionary(Of String, String)
