@@ -360,12 +360,42 @@ Public Class JobsJ10_J19Tests
             Assert.Equal(attr.ToString(), Find(Of Control)(f, "lblhdnSelectedAttributeIdForNewRow").Text)
             Dim header = CInt(Sql("SELECT Id FROM QuaneRexAttrHeader WHERE GroupName = @p0 AND ProductAttributeId = @p1", "Size " & tag, attr))
 
-            ' Its values S, M, L (as the group's child rows save them), applied to the product as a drop does.
-            Dim svc As New QuaneRex.DAL.svcQuaneRexAttributes
+            ' The group is expanded (its +/- cell clicked) and S, M, L typed into its new-value line (marked *), each left.
+            Dim plus = grid.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Tag Is Nothing)
+            Dim groupRow = Function() grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) TypeOf r.Tag Is GridViewRowInfo AndAlso CStr(CType(r.Tag, GridViewRowInfo).Cells("GroupName").Value) = "Size " & tag)
+            Raise(grid, "OnCellClick", New DataGridViewCellEventArgs(plus.Index, groupRow().Index))
             For Each v In {"S", "M", "L"}
-                svc.InsertNewAttrDetail(New QuaneRex.DAL.QuaneRexAttrDetail With {.fkQuaneRexAttrHeaderId = header, .Name = v, .DisplayOrder = 1})
+                Dim line = grid.Rows(groupRow().Index + 1 + Array.IndexOf({"S", "M", "L"}, v))
+                Assert.EndsWith("*", CStr(line.Cells(plus.Index).Value))
+                grid.CurrentCell = line.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible AndAlso c.OwningColumn.Tag IsNot Nothing)
+                grid.BeginEdit(True)
+                grid.EditingControl.Text = v
+                grid.EndEdit()
+                grid.CurrentCell = groupRow().Cells("GroupName")
             Next
-            f.AddAttributetoProductWorker(p, attr, header)
+            Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM QuaneRexAttrDetail WHERE fkQuaneRexAttrHeaderId = @p0 AND Name IN ('S', 'M', 'L')", header)))
+
+            ' The group is clicked with the mouse (xdotool): the press starts a drag that the release ends, and the group's
+            ' attribute is kept for a drop. Then the group is dragged with the mouse onto the product found by its SKU.
+            Dim at = grid.GetCellDisplayRectangle(grid.Columns("GroupName").Index, groupRow().Index, False)
+            Dim pt = grid.PointToScreen(New Point(at.X + 5, at.Y + 5))
+            Process.Start("xdotool", $"mousemove {pt.X} {pt.Y} click 1").WaitForExit()
+            Dim until = Now.AddSeconds(5)
+            While Find(Of Control)(f, "lblProductAttributeId").Text <> attr.ToString() AndAlso Now < until
+                Application.DoEvents()
+            End While
+            Assert.Equal(attr.ToString(), Find(Of Control)(f, "lblProductAttributeId").Text)
+            Find(Of TextBox)(f, "txtSearchBy").Text = tag
+            Find(Of Button)(f, "btnGetProducts").PerformClick()
+            Dim products = Dgv(Find(Of RadGridView)(f, "gvProducts"))
+            Dim row = products.Rows.Cast(Of DataGridViewRow)().First(Function(r) TypeOf r.Tag Is GridViewRowInfo AndAlso CInt(CType(r.Tag, GridViewRowInfo).Cells("Id").Value) = p)
+            products.CurrentCell = row.Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible AndAlso c.OwningColumn.Tag IsNot Nothing)
+            Dim drop = products.PointToScreen(products.GetCellDisplayRectangle(products.CurrentCell.ColumnIndex, row.Index, False).Location + New Size(5, 5))
+            Process.Start("xdotool", $"mousemove {pt.X} {pt.Y} mousedown 1 sleep 0.3 mousemove {pt.X} {pt.Y + 20} sleep 0.3 mousemove {drop.X} {drop.Y} sleep 0.3 mousemove {drop.X + 2} {drop.Y} sleep 0.3 mouseup 1")
+            until = Now.AddSeconds(10)
+            While CInt(Sql("SELECT COUNT(*) FROM Product_ProductAttribute_Mapping WHERE ProductId = @p0 AND ProductAttributeId = @p1", p, attr)) = 0 AndAlso Now < until
+                Application.DoEvents()
+            End While
             Dim mapping = CInt(Sql("SELECT Id FROM Product_ProductAttribute_Mapping WHERE ProductId = @p0 AND ProductAttributeId = @p1", p, attr))
             Assert.Equal(3, CInt(Sql("SELECT COUNT(*) FROM ProductAttributeValue WHERE ProductAttributeMappingId = @p0 AND Name IN ('S', 'M', 'L')", mapping)))
         Finally

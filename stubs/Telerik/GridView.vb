@@ -1,6 +1,7 @@
 ' Stands in for Telerik UI for WinForms (Telerik.WinControls.UI): RadGridView, a UserControl that shows its own
 ' model (GridModel.vb) in a docked DataGridView. Child rows appear inline under an expanded row (+/- column),
-' their cells placed by position under the master's visible columns.
+' their cells placed by position under the master's visible columns, followed by a new-row line (*) where the child
+' template takes new rows.
 Imports System.ComponentModel
 
 Namespace Telerik.WinControls.UI
@@ -183,8 +184,12 @@ Namespace Telerik.WinControls.UI
             Finally
                 _building = False
             End Try
+            ' A child row gone with a reload (one just added): its parent's new-row line becomes current, ready for the next.
+            Dim line = If(_current?.ParentRow Is Nothing, Nothing, _dgv.Rows.Cast(Of DataGridViewRow)().Select(Function(x) TryCast(x.Tag, GridViewRowInfo)).FirstOrDefault(Function(x) IsNewChild(x) AndAlso x.ParentRow Is _current.ParentRow))
             If _current IsNot Nothing AndAlso _current.DisplayRow IsNot Nothing AndAlso _current.DisplayRow.DataGridView Is _dgv Then
                 ShowCurrent(_current)
+            ElseIf line IsNot Nothing Then
+                SetCurrent(line)
             Else
                 SetCurrent(If(MasterTemplate.Rows.Count > 0, MasterTemplate.Rows(0), Nothing))
             End If
@@ -240,27 +245,42 @@ Namespace Telerik.WinControls.UI
 
         Private Sub AddShown(r As GridViewRowInfo, list As List(Of DataGridViewRow))
             list.Add(MakeRow(r))
-            If r.Expanded Then
-                For Each c In r.ChildRows
-                    AddShown(c, list)
-                Next
-            End If
+            If r.Expanded Then AddChildrenShown(r, list)
         End Sub
+
+        ''' <summary>An expanded row's children, then a new-row line (marked *) for each child template that takes new rows.</summary>
+        Private Sub AddChildrenShown(r As GridViewRowInfo, list As List(Of DataGridViewRow))
+            For Each c In r.ChildRows
+                AddShown(c, list)
+            Next
+            For Each t In r.Template.Templates.Where(Function(x) x.AllowAddNewRow AndAlso x.AllowEditRow AndAlso Not _dgv.ReadOnly)
+                list.Add(MakeRow(New GridViewHierarchyRowInfo(t) With {.ParentRow = r}))
+            Next
+        End Sub
+
+        ''' <summary>A child template's new-row line: a row under a parent that is not (yet) among its children.</summary>
+        Private Shared Function IsNewChild(r As GridViewRowInfo) As Boolean
+            Return r IsNot Nothing AndAlso r.ParentRow IsNot Nothing AndAlso Not r.ParentRow.ChildRows.Contains(r)
+        End Function
 
         Private Function MakeRow(r As GridViewRowInfo) As DataGridViewRow
             Dim g As New DataGridViewRow
-            g.CreateCells(_dgv)
             g.Tag = r
             r.DisplayRow = g
             Dim child = r.Template IsNot MasterTemplate
+            ' A child row has text cells throughout (Mono's cell indexer adds a cell rather than replacing one).
+            If child Then
+                For Each d As DataGridViewColumn In _dgv.Columns : g.Cells.Add(New DataGridViewTextBoxCell) : Next
+            Else
+                g.CreateCells(_dgv)
+            End If
             For j = 0 To _dgv.Columns.Count - 1
                 If _dgv.Columns(j).Tag Is Nothing Then
-                    g.Cells(j).Value = ExpanderText(r)
+                    g.Cells(j).Value = If(IsNewChild(r), ExpanderText(r) & "  *", ExpanderText(r))
                     Continue For
                 End If
                 Dim col = ColumnAt(r, j)
                 If child Then
-                    g.Cells(j) = New DataGridViewTextBoxCell
                     g.Cells(j).ReadOnly = col Is Nothing OrElse col.ReadOnly OrElse Not r.Template.AllowEditRow
                 End If
                 g.Cells(j).Value = If(col Is Nothing, Nothing, r.GetValue(col))
@@ -353,9 +373,7 @@ Namespace Telerik.WinControls.UI
                 r.Expanded = Not r.Expanded
                 If r.Expanded Then
                     Dim list As New List(Of DataGridViewRow)
-                    For Each c In kids
-                        AddShown(c, list)
-                    Next
+                    AddChildrenShown(r, list)
                     For i = 0 To list.Count - 1
                         _dgv.Rows.Insert(at + 1 + i, list(i))
                     Next
@@ -390,10 +408,11 @@ Namespace Telerik.WinControls.UI
         Private Sub ShowCurrent(r As GridViewRowInfo)
             Dim g = r.DisplayRow
             If g Is Nothing OrElse g.DataGridView IsNot _dgv OrElse (_dgv.CurrentRow IsNot Nothing AndAlso _dgv.CurrentRow Is g) Then Return
+            If _dgv.IsCurrentCellInEditMode Then _dgv.EndEdit() ' the edited value is taken before the move
             _building = True
             Try
                 For Each cell As DataGridViewCell In g.Cells
-                    If cell.Visible Then
+                    If cell.Visible AndAlso Not (cell.ReadOnly AndAlso IsNewChild(r)) Then ' a new-row line: its first cell to type in
                         _dgv.CurrentCell = cell
                         Exit For
                     End If
@@ -437,8 +456,28 @@ Namespace Telerik.WinControls.UI
             If _building Then Return
             Dim r = RowAt(e.RowIndex), c = ColumnAt(r, e.ColumnIndex)
             If r Is Nothing OrElse c Is Nothing Then Return
-            r.SetValue(c, _dgv.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+            r.SetValue(c, ComboMap(_dgv.Columns(e.ColumnIndex), _dgv.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, True))
+            If IsNewChild(r) Then _newPending = True
             RaiseEvent CellValueChanged(Me, New GridViewCellEventArgs(r, c, r.GetValue(c)))
+        End Sub
+
+        ''' <summary>Mono's combo cells neither show the item's text for a value nor give back the value for a chosen text:
+        ''' the item of the column's list whose value (fromText False) or shown text (fromText True) is v gives the other.</summary>
+        Private Shared Function ComboMap(col As DataGridViewColumn, v As Object, fromText As Boolean) As Object
+            Dim dc = TryCast(col, DataGridViewComboBoxColumn)
+            If dc Is Nothing OrElse v Is Nothing OrElse dc.DataSource Is Nothing OrElse dc.ValueMember = "" OrElse dc.DisplayMember = "" OrElse (fromText AndAlso Not TypeOf v Is String) Then Return v
+            For Each item In ListBindingHelper.GetList(dc.DataSource)
+                Dim props = TypeDescriptor.GetProperties(item)
+                Dim shown = props.Find(dc.DisplayMember, True)?.GetValue(item), value = props.Find(dc.ValueMember, True)?.GetValue(item)
+                If CStr(If(fromText, shown, value)) = CStr(v) Then Return If(fromText, value, shown)
+            Next
+            Return v
+        End Function
+
+        Private Sub _dgv_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles _dgv.CellFormatting
+            If e.ColumnIndex < 0 OrElse e.RowIndex < 0 OrElse Not TypeOf _dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn OrElse Not TypeOf _dgv.Rows(e.RowIndex).Cells(e.ColumnIndex) Is DataGridViewComboBoxCell Then Return
+            e.Value = ComboMap(_dgv.Columns(e.ColumnIndex), e.Value, False)
+            e.FormattingApplied = True
         End Sub
 
         Private Sub _dgv_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles _dgv.CurrentCellDirtyStateChanged
@@ -495,18 +534,30 @@ Namespace Telerik.WinControls.UI
         End Sub
 
         Private Sub CommitNewRows()
-            If _building OrElse Not _newPending Then Return
+            ' While a mouse button is down the current cell may pass through other rows (Mono ends an edit by moving on
+            ' before it goes to the clicked cell); the row is committed when the button is let go, if it was left.
+            If _building OrElse Not _newPending OrElse MouseButtons <> MouseButtons.None Then Return
             _newPending = False
             For Each g As DataGridViewRow In _dgv.Rows.Cast(Of DataGridViewRow)().ToList()
-                If g.IsNewRow OrElse g.Tag IsNot Nothing Then Continue For
+                Dim child = TryCast(g.Tag, GridViewRowInfo)
+                If g.IsNewRow OrElse g.DataGridView IsNot _dgv OrElse (g.Tag IsNot Nothing AndAlso Not (IsNewChild(child) AndAlso child.Values.Values.Any(Function(v) v IsNot Nothing))) Then Continue For
                 If g Is _dgv.CurrentRow Then
                     _newPending = True
+                    Continue For
+                End If
+                If child IsNot Nothing Then
+                    ' A row typed under a group: UserAddingRow (Parent is the group row), into the parent's children, UserAddedRow.
+                    Dim ca As New GridViewRowCancelEventArgs(child)
+                    RaiseEvent UserAddingRow(Me, ca)
+                    If ca.Cancel Then Continue For
+                    child.ParentRow.ChildRows.Add(child)
+                    RaiseEvent UserAddedRow(Me, New GridViewRowEventArgs(child))
                     Continue For
                 End If
                 Dim r = MasterTemplate.Rows.NewRow()
                 For j = 0 To _dgv.Columns.Count - 1
                     Dim c = ColumnAt(r, j)
-                    If c IsNot Nothing Then r.Values(c) = g.Cells(j).Value
+                    If c IsNot Nothing Then r.Values(c) = ComboMap(_dgv.Columns(j), g.Cells(j).Value, True)
                 Next
                 g.Tag = r
                 ' The cells typed into the new row are reported before the row is added.
@@ -562,6 +613,10 @@ Namespace Telerik.WinControls.UI
                 SetCurrent(r)
             End If
             OnMouseDown(New MouseEventArgs(e.Button, e.Clicks, e.X + _dgv.Left, e.Y + _dgv.Top, e.Delta))
+        End Sub
+
+        Private Sub _dgv_MouseUp(sender As Object, e As MouseEventArgs) Handles _dgv.MouseUp
+            CommitNewRows()
         End Sub
 
         Private Sub _dgv_DragEnter(sender As Object, e As DragEventArgs) Handles _dgv.DragEnter
