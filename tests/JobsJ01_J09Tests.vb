@@ -362,8 +362,9 @@ Public Class JobsJ01_J09Tests
 
     <Fact>
     Public Sub J8_VendorLinksHandTheirAddressToTheShell()
-        ' Mono 6.8 cannot open an address through the shell (Process.Start of a URL throws "Cannot find the specified
-        ' file" even with xdg-open on the PATH), so no browser opens; each link gets as far as that call.
+        ' Mono 6.8 cannot open an address through the shell: it finds xdg-open after failing to find the address as a
+        ' file, then returns the first failure without running it (w32process-unix.c), so no browser opens; each link
+        ' gets as far as that call.
         WriteLicence(FreeCode)
         Using mdi As New frmMDI
             ShowMdi(mdi)
