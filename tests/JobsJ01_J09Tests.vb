@@ -143,6 +143,7 @@ Public Class JobsJ01_J09Tests
             Dim sel = Instance(Of FrmProductSelector_vb)()
             sel.Show()
             Dim dd = Find(Of Telerik.WinControls.UI.RadDropDownList)(sel, "ddSelectLanguage")
+            dd.Focus()
             dd.SelectedIndex = dd.Items.Select(Function(i) i.Text).ToList().IndexOf("English")
             Find(Of RadioButton)(sel, "btnFree").PerformClick()
             Return
@@ -156,6 +157,7 @@ Public Class JobsJ01_J09Tests
             Assert.Equal(6, names.Count)
             Assert.Contains("English", names)
             Assert.False(Find(Of Panel)(sel, "Panel1").Visible)
+            dd.Focus()
             dd.SelectedIndex = names.IndexOf("French")
             Assert.True(Find(Of Panel)(sel, "Panel1").Visible)
             Assert.Equal({"Language=2"}, LicenceLines())
@@ -323,6 +325,7 @@ Public Class JobsJ01_J09Tests
         Using mdi As New frmMDI
             ShowMdi(mdi)
             Dim dd = Find(Of Telerik.WinControls.UI.RadDropDownList)(mdi, "ddTheme")
+            dd.Focus()
             dd.SelectedIndex = dd.Items.Select(Function(i) i.Text).ToList().IndexOf("Office2010Black")
             Assert.Equal("Office2010Black", Telerik.WinControls.ThemeResolutionService.ApplicationThemeName)
             mdi.Hide()

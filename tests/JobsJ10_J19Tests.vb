@@ -172,10 +172,12 @@ Public Class JobsJ10_J19Tests
             Find(Of Button)(f, "btnGetProducts").PerformClick()
             Assert.Equal(id.ToString(), Find(Of Control)(f, "hdnProductID").Text)
             Assert.Equal("Test Widget " & tag, Find(Of TextBox)(f, "NameTextBox1").Text)
+            Assert.Equal("test-widget-" & tag, Find(Of TextBox)(f, "txtSEOName").Text)
             Find(Of TextBox)(f, "PriceTextBox").Text = "12.50"
             Find(Of Button)(f, "btnProductSubmit").PerformClick()
             Assert.Equal(12.5D, CDec(Sql("SELECT Price FROM Product WHERE Id = @p0", id)))
             Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM Product WHERE Sku = @p0", "TW-" & tag)))
+            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM UrlRecord WHERE EntityName = 'Product' AND EntityId = @p0 AND LanguageId <> 0", id)))
 
             ' Ticking the category on the Categories tab maps the product.
             Dim pg = Find(Of RadPageView)(f, "pg")

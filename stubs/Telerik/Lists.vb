@@ -147,13 +147,15 @@ Namespace Telerik.WinControls.UI
             End Set
         End Property
 
+        ''' <summary>The highlighted text of the editable part: an item chosen while the list has the focus is highlighted whole; one set from code while another control has the focus leaves nothing highlighted. Setting it replaces the highlighted text.</summary>
         Public Shadows Property SelectedText As String
             Get
+                If Not ContainsFocus Then Return ""
                 Dim it = SelectedItem
                 Return If(it Is Nothing, Text, it.Text)
             End Get
             Set(value As String)
-                Text = value
+                MyBase.SelectedText = value
             End Set
         End Property
 
