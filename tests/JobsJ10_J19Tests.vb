@@ -14,7 +14,6 @@ Imports Telerik.WinControls.UI
 Public Class JobsJ10_J19Tests
     Implements IDisposable
 
-    Private Shared ReadOnly Cs As String = New EntityConnectionStringBuilder(ConfigurationManager.ConnectionStrings("nopEntities").ConnectionString).ProviderConnectionString
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)
     Private ReadOnly sdf As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
     Private ReadOnly lic As String = Path.Combine(Application.StartupPath, "QuaneRex.lic")
@@ -54,16 +53,7 @@ Public Class JobsJ10_J19Tests
     End Sub
 
 #Region "Helpers"
-    Private Shared Function Sql(text As String, ParamArray args As Object()) As Object
-        Using conn As New SqlConnection(Cs), cmd As New SqlCommand(text, conn)
-            For i = 0 To args.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, args(i))
-            Next
-            conn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
+    ''' <summary>The first control of that name (a menu link may stand on two pages of the main window).</summary>
     Private Shared Function Find(Of T As Control)(f As Control, name As String) As T
         Return CType(f.Controls.Find(name, True).First(), T)
     End Function
@@ -85,30 +75,6 @@ Public Class JobsJ10_J19Tests
     Private Shared Function Dgv(grid As RadGridView) As DataGridView
         Return grid.Controls.OfType(Of DataGridView)().Single()
     End Function
-
-    ''' <summary>Runs the job while a timer answers each message box with its first button; returns the boxes' texts.</summary>
-    Private Shared Function Answering(job As Action) As List(Of String)
-        Dim seen As New List(Of String)
-        Dim done As New HashSet(Of Form)
-        Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Using t As New Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm" AndAlso Not done.Contains(x)).ToList()
-                                       done.Add(f)
-                                       seen.Add(CStr(f.GetType().GetField("msgbox_text", flags).GetValue(f)))
-                                       CType(f.GetType().GetField("buttons", flags).GetValue(f), Button())(0).PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            job()
-        End Using
-        Return seen
-    End Function
-
-    ''' <summary>Calls a control's protected On... method, as a mouse action or a drop raises it.</summary>
-    Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
-        c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
-    End Sub
 
     ''' <summary>Clicks the node with the mouse (selecting it, in a multi-select tree).</summary>
     Private Shared Sub ClickNode(node As TreeNode)

@@ -17,11 +17,6 @@ Public Class JobsJ20_J26Tests
         Return f.Controls.Find(name, True).Single()
     End Function
 
-    ''' <summary>Calls a control's protected On... method, as a mouse action or a drop raises it.</summary>
-    Private Shared Sub Raise(c As Control, method As String, e As EventArgs)
-        c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
-    End Sub
-
     Private Shared Function NodeByName(tv As TreeView, name As String) As TreeNode
         Return tv.Nodes.Find(name, True).First()
     End Function
@@ -38,25 +33,6 @@ Public Class JobsJ20_J26Tests
         Dim p = target.TreeView.PointToScreen(New Point(target.Bounds.X + 2, target.Bounds.Y + 2))
         Raise(target.TreeView, "OnDragDrop", New DragEventArgs(New DataObject(dragged), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move))
     End Sub
-
-    ''' <summary>Runs the action, answering each message box it shows with its first button; returns the boxes' texts (Mono's message box form, read by reflection).</summary>
-    Private Shared Function Answering(action As Action) As List(Of String)
-        Dim texts As New List(Of String)
-        Dim done As New HashSet(Of Form)
-        Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Using t As New Timer With {.Interval = 200}
-            AddHandler t.Tick, Sub()
-                                   For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm" AndAlso x.Visible AndAlso Not done.Contains(x)).ToList()
-                                       done.Add(box)
-                                       texts.Add(CStr(box.GetType().GetField("msgbox_text", flags).GetValue(box)))
-                                       CType(box.GetType().GetField("buttons", flags).GetValue(box), Button())(0).PerformClick()
-                                   Next
-                               End Sub
-            t.Start()
-            action()
-        End Using
-        Return texts
-    End Function
 
     ''' <summary>Clicks the button; a message box it shows is answered and fails the test.</summary>
     Private Shared Sub Click(f As Form, name As String)

@@ -6,10 +6,6 @@ Imports Telerik.WinControls.UI
 <Collection("Program")>
 Public Class LayoutTests
 
-    Private Shared Function Find(Of T As Control)(f As Form, name As String) As T
-        Return CType(f.Controls.Find(name, True).Single(), T)
-    End Function
-
     <Fact>
     Public Sub QuickEntryClearEmptiesTheProductFields()
         Using f As New noP_MaintProductsQuickEntry

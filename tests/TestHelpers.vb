@@ -1,6 +1,7 @@
 Imports System.Configuration
 Imports System.Data.Entity.Core.EntityClient
 Imports System.Data.SqlClient
+Imports System.Reflection
 
 ''' <summary>Helpers the test classes share.</summary>
 Friend Module TestHelpers
@@ -19,5 +20,29 @@ Friend Module TestHelpers
     ''' <summary>The control of that name anywhere on the form.</summary>
     Function Find(Of T As Control)(f As Control, name As String) As T
         Return CType(f.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>Calls a control's protected On... method, as a mouse action or a drop raises it.</summary>
+    Sub Raise(c As Control, method As String, e As EventArgs)
+        c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
+    End Sub
+
+    ''' <summary>Runs the job while a timer answers each message box it shows with its first button; returns the boxes' texts (Mono's message box form, read by reflection).</summary>
+    Function Answering(job As Action) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim done As New HashSet(Of Form)
+        Dim flags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Using t As New Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "MessageBoxForm" AndAlso Not done.Contains(x)).ToList()
+                                       done.Add(f)
+                                       seen.Add(CStr(f.GetType().GetField("msgbox_text", flags).GetValue(f)))
+                                       CType(f.GetType().GetField("buttons", flags).GetValue(f), Button())(0).PerformClick()
+                                   Next
+                               End Sub
+            t.Start()
+            job()
+        End Using
+        Return seen
     End Function
 End Module

@@ -189,14 +189,7 @@ Namespace Telerik.WinControls.UI
     End Class
 
     Public Class RadTextBoxControl
-        Inherits TextBox
-        Implements ISupportInitialize
-        Public ReadOnly Property RootElement As New RootRadElement
-        Public Property ThemeName As String
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
+        Inherits RadTextBox
     End Class
 
     Public Class StateChangedEventArgs
