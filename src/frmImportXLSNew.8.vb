@@ -542,13 +542,9 @@ Partial Public Class frmImportXLSNew
     End Sub
 
     Private Sub btnProductViewResults_Click(sender As System.Object, e As System.EventArgs) Handles btnProductViewResults.Click
-        ' This opens the log with the program associated with its extension. Where none can open it
-        ' (no file opener, missing log) the reason is shown instead of ending the program.
-        Try
-            System.Diagnostics.Process.Start(tmpResultsFile)
-        Catch ex As Exception
-            MessageBox.Show(ex.Message)
-        End Try
+        ' This opens the log with the program associated with its extension. Nothing here catches
+        ' a missing or empty path.
+        System.Diagnostics.Process.Start(tmpResultsFile)
 
     End Sub
 

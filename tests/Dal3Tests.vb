@@ -20,18 +20,6 @@ Public Class Dal3Tests
         Return File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name))
     End Function
 
-    ''' <summary>Runs clsCommon.DetermineIfNoTables with the shipped script beside the running exe, as in the program's folder.</summary>
-    Private Shared Sub DetermineIfNoTables()
-        Dim target = Path.Combine(Application.StartupPath, "QuaneRexAttributeTables.txt")
-        Dim saved = If(File.Exists(target), File.ReadAllBytes(target), Nothing)
-        File.WriteAllText(target, Script("QuaneRexAttributeTables.txt"))
-        Try
-            Call New clsCommon().DetermineIfNoTables()
-        Finally
-            If saved Is Nothing Then File.Delete(target) Else File.WriteAllBytes(target, saved)
-        End Try
-    End Sub
-
     Private Function NewMapping(productId As Integer, attributeName As String, ParamArray values As String()) As Product_ProductAttribute_Mapping
         Dim map As New Product_ProductAttribute_Mapping
         map.ProductId = productId : map.ProductAttributeId = attrs.LoadAttributes(attributeName, "") : map.AttributeControlTypeId = 1
@@ -56,13 +44,13 @@ Public Class Dal3Tests
             Sql("DROP TABLE IF EXISTS " & t)
         Next
         Assert.Equal(0, groups.TestIfNoTables())
-        DetermineIfNoTables()
+        Call New clsCommon().DetermineIfNoTables()
         Assert.Equal(4, groups.TestIfNoTables())
         Dim header As New QuaneRexAttrHeader
         header.GroupName = "Dal3 " & tag : header.crdate = Now
         groups.InsertNewAttrHeader(header)
         ' Neither a second call nor the script itself remakes tables that exist.
-        DetermineIfNoTables()
+        Call New clsCommon().DetermineIfNoTables()
         Sql(Script("QuaneRexAttributeTables.txt"))
         Assert.Equal(1, groups.GetAllAttrHeaderById(header.Id).Count)
         groups.DeleteAttrHeader(header.Id)
@@ -70,7 +58,7 @@ Public Class Dal3Tests
 
     <Fact>
     Public Sub GroupWithTwoDetailsMappedToProductValuesIsReadBackByHeaderId()
-        DetermineIfNoTables()
+        Call New clsCommon().DetermineIfNoTables()
         Dim productId = 970000 + New Random().Next(9999)
         Dim map = NewMapping(productId, "Dal3 Size " & tag)
         Dim header As New QuaneRexAttrHeader

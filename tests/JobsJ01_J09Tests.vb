@@ -7,8 +7,8 @@ Imports quaneRex
 
 ''' <summary>
 ''' Jobs J1-J9 (shared/jobs.md) through the program's own forms as it joins them: edition selector, database settings,
-''' login, licence screen, main window, theme, About, vendor links, close. A fresh copy of the built language database
-''' and the licence file lie where the program looks for them (Application.StartupPath). Steps that restart or end the
+''' login, licence screen, main window, theme, About, vendor links, close. The runner runs beside the built program, so
+''' its language database and licence file lie where it looks for them (Application.StartupPath). Steps that restart or end the
 ''' program (J1's edition, J2's Save, J9's Close) run in a runner process of their own (RunChild).
 ''' </summary>
 <Collection("Program")>
@@ -24,17 +24,13 @@ Public Class JobsJ01_J09Tests
     Private ReadOnly sdf As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
     Private ReadOnly lic As String = Path.Combine(Application.StartupPath, "QuaneRex.lic")
     Private ReadOnly saved As New Dictionary(Of String, Byte())
-    Private ReadOnly madeDir As Boolean
     Private ReadOnly savedCode As String
 
     Public Sub New()
         If Child IsNot Nothing Then Return
-        madeDir = Not Directory.Exists(Path.GetDirectoryName(sdf))
-        Directory.CreateDirectory(Path.GetDirectoryName(sdf))
         For Each f In {sdf, lic}
-            saved(f) = If(File.Exists(f), File.ReadAllBytes(f), Nothing)
+            saved(f) = File.ReadAllBytes(f)
         Next
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "app_data", "quaneRexLanguage.sdf"), sdf, True)
         File.WriteAllText(lic, "")
         Dim mdi As New frmMDI
         savedCode = mdi.LanguageCode
@@ -47,9 +43,8 @@ Public Class JobsJ01_J09Tests
         mdi.LanguageCode = savedCode
         mdi.Dispose()
         For Each f In saved
-            If f.Value Is Nothing Then File.Delete(f.Key) Else File.WriteAllBytes(f.Key, f.Value)
+            File.WriteAllBytes(f.Key, f.Value)
         Next
-        If madeDir Then Directory.Delete(Path.GetDirectoryName(sdf))
     End Sub
 
 #Region "Helpers"
@@ -177,7 +172,7 @@ Public Class JobsJ01_J09Tests
     Public Sub J2_DatabaseSettingsTestRefusesBadVersionAndPasswordAndSaveLeadsToTheLogin()
         If Child = "done" Then Return
         Dim b As New SqlConnectionStringBuilder(Cs)
-        ' The exe config as shipped (placeholder connection), where the program opens it: beside the entry executable.
+        ' Where the program opens its exe config: the entry executable's (the runner's) config; the shipped one is put there for the Save.
         Dim exeConfig = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Path.GetFileName(Application.ExecutablePath) & ".config")
         ' The settings list where the program looks for it (BaseDirectory joined to the name), as shipped.
         Dim xml = AppDomain.CurrentDomain.BaseDirectory & "quanerexSettings.xml"
@@ -206,6 +201,7 @@ Public Class JobsJ01_J09Tests
         Dim before = keys.Select(Function(k) CStr(settings(k))).ToArray()
         Dim savedXml = If(File.Exists(xml), File.ReadAllBytes(xml), Nothing)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "quanerexSettings.xml"), xml, True)
+        Dim savedExeConfig = File.ReadAllBytes(exeConfig)
         Try
             Using conf As New noP_frmConfig
                 conf.Show()
@@ -244,7 +240,7 @@ Public Class JobsJ01_J09Tests
             start.Dispose()
         Finally
             Environment.SetEnvironmentVariable("QX_J2_NAME", Nothing)
-            If File.Exists(exeConfig) Then File.Delete(exeConfig)
+            File.WriteAllBytes(exeConfig, savedExeConfig)
             If savedXml Is Nothing Then File.Delete(xml) Else File.WriteAllBytes(xml, savedXml)
             For i = 0 To keys.Length - 1
                 settings(keys(i)) = before(i)

@@ -17,21 +17,12 @@ Public Class JobsJ10_J19Tests
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)
     Private ReadOnly sdf As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
     Private ReadOnly lic As String = Path.Combine(Application.StartupPath, "QuaneRex.lic")
-    ''' <summary>The table scripts Bulk Edit and the attribute screens run from beside the exe.</summary>
-    Private Shared ReadOnly Scripts As String() = {"BulkEditTable.txt", "QuaneRexAttributeTables.txt"}
     Private ReadOnly saved As New Dictionary(Of String, Byte())
-    Private ReadOnly madeDir As Boolean
     Private ReadOnly mdi As frmMDI
 
     Public Sub New()
-        madeDir = Not Directory.Exists(Path.GetDirectoryName(sdf))
-        Directory.CreateDirectory(Path.GetDirectoryName(sdf))
-        For Each f In {sdf, lic}.Concat(Scripts.Select(Function(n) Path.Combine(Application.StartupPath, n)))
-            saved(f) = If(File.Exists(f), File.ReadAllBytes(f), Nothing)
-        Next
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "app_data", "quaneRexLanguage.sdf"), sdf, True)
-        For Each n In Scripts
-            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n), Path.Combine(Application.StartupPath, n), True)
+        For Each f In {sdf, lic}
+            saved(f) = File.ReadAllBytes(f)
         Next
         Dim enc As New RijnDaelEncrypter.HashCaller
         File.WriteAllLines(lic, {enc.strEncrypt("Language") & "|" & enc.strEncrypt("1"), enc.strEncrypt("ProductNo") & "|" & enc.strEncrypt("NOPPR-EN63A-XRT16-A83VR-8ONQT"), enc.strEncrypt("nopCVersion") & "|" & enc.strEncrypt("3.90")})
@@ -47,9 +38,8 @@ Public Class JobsJ10_J19Tests
         Sql("DELETE FROM UrlRecord WHERE EntityName = 'Product' AND EntityId IN (SELECT Id FROM Product WHERE Sku LIKE @p0)", "%" & tag & "%")
         Sql("DELETE FROM Product WHERE Sku LIKE @p0 OR Name LIKE @p0", "%" & tag & "%")
         For Each f In saved
-            If f.Value Is Nothing Then File.Delete(f.Key) Else File.WriteAllBytes(f.Key, f.Value)
+            File.WriteAllBytes(f.Key, f.Value)
         Next
-        If madeDir Then Directory.Delete(Path.GetDirectoryName(sdf), True)
     End Sub
 
 #Region "Helpers"

@@ -154,10 +154,6 @@ Public Class JobsJ20_J26Tests
     Public Sub J23_ManufacturerIsAddedWithItsSlugEditedAndANonNumericOrderGetsTheMessage()
         Dim mdi As New frmMDI
         Dim savedCode = mdi.LanguageCode
-        Dim sdf = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
-        Dim savedSdf = If(File.Exists(sdf), File.ReadAllBytes(sdf), Nothing)
-        Directory.CreateDirectory(Path.GetDirectoryName(sdf))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "app_data", "quaneRexLanguage.sdf"), sdf, True)
         mdi.LanguageCode = "1"
         Dim f As New frmMaintManufacturers
         Dim id As Integer = 0
@@ -188,7 +184,6 @@ Public Class JobsJ20_J26Tests
             f.Close()
             mdi.LanguageCode = savedCode
             mdi.Dispose()
-            If savedSdf Is Nothing Then File.Delete(sdf) Else File.WriteAllBytes(sdf, savedSdf)
             Sql("DELETE FROM UrlRecord WHERE EntityName = 'Manufacturer' AND EntityId = @p0", id)
             Sql("DELETE FROM Manufacturer WHERE Id = @p0", id)
         End Try

@@ -8,7 +8,7 @@ Imports VM.xPort
 ''' <summary>
 ''' Issue 13: the Excel jobs J21, J24, J27-J33 through the program's own import and export screens, on
 ''' workbooks the test makes (sheets and columns as the screens read them; written by DS2XL, the program's
-''' own export). Language 1 on a fresh copy of the built language database; no licence file (trial).
+''' own export). Language 1 on the built language database; no licence file (trial).
 ''' Each test makes its own rows (names carry a fresh tag) and removes them.
 ''' </summary>
 <Collection("Program")>
@@ -17,9 +17,10 @@ Public Class JobsJ21_J33Tests
 
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)
     Private ReadOnly made As New List(Of String)
+    ''' <summary>An empty folder of the test's own, where its save dialogs open and save (see Boxes.SaveIn).</summary>
+    Private ReadOnly saveDir As String = Path.Combine(Path.GetTempPath(), "jobs13-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly sdf As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
     Private ReadOnly savedSdf As Byte()
-    Private ReadOnly madeDir As Boolean
     Private ReadOnly lic As String = Path.Combine(Application.StartupPath, "QuaneRex.lic")
     Private ReadOnly savedLic As Byte()
     Private ReadOnly mdi As New frmMDI
@@ -27,12 +28,9 @@ Public Class JobsJ21_J33Tests
     Private ReadOnly savedLicensed As Boolean = mdi.isLicensed
 
     Public Sub New()
-        savedSdf = If(File.Exists(sdf), File.ReadAllBytes(sdf), Nothing)
-        madeDir = Not Directory.Exists(Path.GetDirectoryName(sdf))
-        Directory.CreateDirectory(Path.GetDirectoryName(sdf))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "app_data", "quaneRexLanguage.sdf"), sdf, True)
-        savedLic = If(File.Exists(lic), File.ReadAllBytes(lic), Nothing)
-        If File.Exists(lic) Then File.Delete(lic)
+        savedSdf = File.ReadAllBytes(sdf)
+        savedLic = File.ReadAllBytes(lic)
+        File.Delete(lic)
         mdi.LanguageCode = "1"
         mdi.isLicensed = False
         made.Add(Path.Combine(Application.StartupPath, "MassUpdate.txt"))
@@ -42,12 +40,12 @@ Public Class JobsJ21_J33Tests
         mdi.LanguageCode = savedCode
         mdi.isLicensed = savedLicensed
         mdi.Dispose()
-        If savedSdf Is Nothing Then File.Delete(sdf) Else File.WriteAllBytes(sdf, savedSdf)
-        If madeDir Then Directory.Delete(Path.GetDirectoryName(sdf))
-        If savedLic Is Nothing Then File.Delete(lic) Else File.WriteAllBytes(lic, savedLic)
+        File.WriteAllBytes(sdf, savedSdf)
+        File.WriteAllBytes(lic, savedLic)
         For Each f In made
             If File.Exists(f) Then File.Delete(f)
         Next
+        If Directory.Exists(saveDir) Then Directory.Delete(saveDir, True)
         Dim pattern = "%" & tag & "%"
         Dim ids = "(SELECT Id FROM (SELECT Id FROM Product WHERE Sku LIKE @p0) x)"
         For Each s In {"DELETE FROM TierPrice WHERE ProductId IN " & ids,
@@ -143,12 +141,22 @@ Public Class JobsJ21_J33Tests
     Private Class Boxes
         Implements IDisposable
         Public ReadOnly Texts As New List(Of String)
-        Public SaveAs As String
-        Public Dialog As FileDialog
+        Private SaveAs As String
+        Private Dialog As FileDialog
         Private WithEvents Timer As New Timer With {.Interval = 150}
 
         Public Sub New()
             Timer.Start()
+        End Sub
+
+        ''' <summary>
+        ''' The dialog will save as file, opening in its folder: Mono's file dialog deadlocks when it is closed while it
+        ''' makes thumbnails of the pictures in the folder it shows (the runner's folder holds the program's logo).
+        ''' </summary>
+        Public Sub SaveIn(d As FileDialog, file As String)
+            Dialog = d
+            SaveAs = file
+            d.InitialDirectory = Directory.CreateDirectory(Path.GetDirectoryName(file)).FullName
         End Sub
 
         Private Sub Answer(sender As Object, e As EventArgs) Handles Timer.Tick
@@ -327,12 +335,10 @@ Public Class JobsJ21_J33Tests
         Dim acme = "Acme " & tag, newco = "Newco " & tag
         Sql("INSERT INTO Manufacturer (Name, Description, ManufacturerTemplateId, PageSize, AllowCustomersToSelectPageSize, Published, Deleted, DisplayOrder, CreatedOnUtc, UpdatedOnUtc) " &
             "VALUES (@p0, 'old', 1, 4, 1, 1, 0, 1, GETUTCDATE(), GETUTCDATE())", acme)
-        Dim file = Path.Combine(Path.GetTempPath(), "jobs13-man-" & tag & ".xlsx")
-        made.Add(file)
+        Dim file = Path.Combine(saveDir, "man.xlsx")
         Using f As New noP_frmImportManufacturers, boxes As New Boxes
             f.Show()
-            boxes.Dialog = SaveDialog(f)
-            boxes.SaveAs = file
+            boxes.SaveIn(SaveDialog(f), file)
             Find(Of Button)(f, "btnGenerate").PerformClick()
             Assert.Contains("Export completed.", boxes.Texts)
 
@@ -424,8 +430,7 @@ Public Class JobsJ21_J33Tests
         For i = 1 To 3
             NewProduct("J13E" & i & "-" & tag, "Export " & i & " " & tag)
         Next
-        Dim file = Path.Combine(Path.GetTempPath(), "jobs13-export-" & tag & ".xlsx")
-        made.Add(file)
+        Dim file = Path.Combine(saveDir, "export.xlsx")
         Using f As New frmExportToExcel, boxes As New Boxes
             f.Show()
             Dim upTo = Find(Of Telerik.WinControls.UI.RadSpinEditor)(f, "txtTo")
@@ -433,8 +438,7 @@ Public Class JobsJ21_J33Tests
             Find(Of Telerik.WinControls.UI.RadSpinEditor)(f, "txtFrom").Value = 1
             upTo.Value = 3
             Find(Of Button)(f, "btnLoad").PerformClick()
-            boxes.Dialog = SaveDialog(f)
-            boxes.SaveAs = file
+            boxes.SaveIn(SaveDialog(f), file)
             Find(Of Button)(f, "RadButton1").PerformClick()
             Assert.Contains("Export completed.", boxes.Texts)
         End Using

@@ -43,15 +43,12 @@ Public Class JobsJ34_J45Tests
     End Function
 
     ''' <summary>
-    ''' Runs the test with the built language database where the program looks for it and the program's language set to
+    ''' Runs the test on the built language database where the program looks for it, with the program's language set to
     ''' English (as the selector leaves it), then puts back both.
     ''' </summary>
     Private Shared Sub WithLanguageDb(test As Action(Of String))
         Dim target As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
-        Dim saved As Byte() = If(File.Exists(target), File.ReadAllBytes(target), Nothing)
-        Dim madeDir As Boolean = Not Directory.Exists(Path.GetDirectoryName(target))
-        Directory.CreateDirectory(Path.GetDirectoryName(target))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "app_data", "quaneRexLanguage.sdf"), target, True)
+        Dim saved As Byte() = File.ReadAllBytes(target)
         Dim mdi As New frmMDI
         Dim code = mdi.LanguageCode
         mdi.LanguageCode = "1"
@@ -60,8 +57,7 @@ Public Class JobsJ34_J45Tests
         Finally
             mdi.LanguageCode = code
             mdi.Dispose()
-            If saved Is Nothing Then File.Delete(target) Else File.WriteAllBytes(target, saved)
-            If madeDir Then Directory.Delete(Path.GetDirectoryName(target))
+            File.WriteAllBytes(target, saved)
         End Try
     End Sub
 

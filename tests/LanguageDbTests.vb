@@ -5,19 +5,14 @@ Imports quaneRex
 <Collection("Program")>
 Public Class LanguageDbTests
 
-    ''' <summary>Runs the test on a fresh copy of the built database where the program looks for it, then puts back what was there.</summary>
+    ''' <summary>Runs the test on the built database where the program looks for it, then puts back what was there.</summary>
     Private Shared Sub WithSeededDb(test As Action(Of String))
         Dim target As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
-        Dim seeded As Byte() = File.ReadAllBytes(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "app_data", "quaneRexLanguage.sdf"))
-        Dim saved As Byte() = If(File.Exists(target), File.ReadAllBytes(target), Nothing)
-        Dim madeDir As Boolean = Not Directory.Exists(Path.GetDirectoryName(target))
-        Directory.CreateDirectory(Path.GetDirectoryName(target))
-        File.WriteAllBytes(target, seeded)
+        Dim saved As Byte() = File.ReadAllBytes(target)
         Try
             test("Data Source=" & target)
         Finally
-            If saved Is Nothing Then File.Delete(target) Else File.WriteAllBytes(target, saved)
-            If madeDir Then Directory.Delete(Path.GetDirectoryName(target))
+            File.WriteAllBytes(target, saved)
         End Try
     End Sub
 

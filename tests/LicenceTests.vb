@@ -7,10 +7,10 @@ Public Class LicenceTests
 
     <Fact>
     Public Sub LicenceKeyIsFoundOrReportedMissing()
-        Dim saved = If(File.Exists(licPath), File.ReadAllBytes(licPath), Nothing)
+        Dim saved = File.ReadAllBytes(licPath)
         Try
             Dim lm As New clsLicMgr
-            If File.Exists(licPath) Then File.Delete(licPath)
+            File.Delete(licPath)
             Assert.Equal("Empty", lm.ReadLicenseForKey("ProductNo"))
 
             Dim enc As New RijnDaelEncrypter.HashCaller
@@ -18,7 +18,7 @@ Public Class LicenceTests
             Assert.Equal("NOPFR-EN34B-NNS78-M23IU-9IDD1", lm.ReadLicenseForKey("productno"))
             Assert.Equal("NF", lm.ReadLicenseForKey("OrderNo"))
         Finally
-            If saved Is Nothing Then File.Delete(licPath) Else File.WriteAllBytes(licPath, saved)
+            File.WriteAllBytes(licPath, saved)
         End Try
     End Sub
 
