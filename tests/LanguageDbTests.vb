@@ -16,10 +16,11 @@ Public Class LanguageDbTests
         End Try
     End Sub
 
+    ''' <summary>The rows of the form whose control name is like controlName (a LIKE pattern).</summary>
     Private Shared Function RowCount(cs As String, formName As String, controlName As String) As Integer
         Using conn As New SqlCeConnection(cs)
             conn.Open()
-            Dim cmd As New SqlCeCommand("select count(*) from Localized where FormName = @f and ControlName = @c", conn)
+            Dim cmd As New SqlCeCommand("select count(*) from Localized where FormName = @f and ControlName like @c", conn)
             cmd.Parameters.AddWithValue("@f", formName)
             cmd.Parameters.AddWithValue("@c", controlName)
             Return CInt(cmd.ExecuteScalar())
@@ -36,6 +37,27 @@ Public Class LanguageDbTests
                          Assert.Equal("lblIssue8" & vbCrLf, lang.GetControlText("1", "frmIssue8", "System.Windows.Forms.Label", "lblIssue8", "Designer text"))
                          Assert.Equal("Designer text", lang.GetControlText("1", "frmIssue8", "System.Windows.Forms.Label", "lblIssue8", "Designer text"))
                          Assert.Equal(1, RowCount(cs, "frmIssue8", "lblIssue8"))
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseSettingsOpensWithTheShippedCaptionsAndStoresNoRow()
+        WithSeededDb(Sub(cs)
+                         Dim mdi As New frmMDI
+                         Dim code = mdi.LanguageCode
+                         mdi.LanguageCode = "1"
+                         Try
+                             Dim before = RowCount(cs, "noP_frmConfig", "%")
+                             Using conf As New noP_frmConfig
+                                 conf.Show()
+                                 Assert.Equal("3.90", conf.Controls.Find("txtnopCVersion", True).Single().Text)
+                                 Assert.Equal("Test Connection", conf.Controls.Find("btnTest", True).Single().Text)
+                             End Using
+                             Assert.Equal(before, RowCount(cs, "noP_frmConfig", "%"))
+                         Finally
+                             mdi.LanguageCode = code
+                             mdi.Dispose()
+                         End Try
                      End Sub)
     End Sub
 
