@@ -170,11 +170,9 @@ Partial Public Class frmImportXLSNew
                                     ' it opens and reads, and the bytes are then discarded. Read
                                     ' errors are logged but do not add to intTotExcept.
                                     fs = New FileStream(fullimagepath, FileMode.Open)
-                                    ' VB array bounds give the last index, so a 100-byte file gets
-                                    ' a 101-byte buffer while only 100 bytes are read. A file
-                                    ' larger than Integer.MaxValue makes CInt throw, and the Catch
-                                    ' below logs it.
-                                    fileDataByte = New [Byte](CInt(fs.Length)) {}
+                                    ' VB array bounds give the last index. A file larger than
+                                    ' Integer.MaxValue makes CInt throw, and the Catch below logs it.
+                                    fileDataByte = New [Byte](CInt(fs.Length) - 1) {}
                                     fs.Read(fileDataByte, 0, CInt(fs.Length))
                                     fs.Close()
                                 Catch ex As Exception
@@ -301,7 +299,7 @@ Partial Public Class frmImportXLSNew
 
                                 Try
                                     fs = New FileStream(fullimagepath, FileMode.Open)
-                                    fileDataByte = New [Byte](CInt(fs.Length)) {}
+                                    fileDataByte = New [Byte](CInt(fs.Length) - 1) {}
                                     fs.Read(fileDataByte, 0, CInt(fs.Length))
                                     fs.Close()
                                 Catch ex As Exception

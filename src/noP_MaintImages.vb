@@ -253,7 +253,7 @@ Public Class noP_MaintImages
             ' The loop runs from 1, so each file is at index x - 1.
             For x As Integer = 1 To MyFiles.Length
                 Dim fs As New FileStream(MyFiles(x - 1), FileMode.Open)
-                Dim img_bytes(fs.Length) As Byte
+                Dim img_bytes(fs.Length - 1) As Byte
                 fs.Read(img_bytes, 0, fs.Length)
                 fs.Close()
 
@@ -502,7 +502,7 @@ Public Class noP_MaintImages
 
             For x As Integer = 1 To MyFiles.Length
                 Dim fs As New FileStream(MyFiles(x - 1), FileMode.Open)
-                Dim img_bytes(fs.Length) As Byte
+                Dim img_bytes(fs.Length - 1) As Byte
                 fs.Read(img_bytes, 0, fs.Length)
                 fs.Close()
 
@@ -573,7 +573,7 @@ Public Class noP_MaintImages
                 ' A file that cannot be opened throws outside the Try and stops the remaining
                 ' files.
                 Dim fs As New FileStream(filename, FileMode.Open)
-                Dim img_bytes(fs.Length) As Byte
+                Dim img_bytes(fs.Length - 1) As Byte
                 fs.Read(img_bytes, 0, fs.Length)
                 fs.Close()
 

@@ -210,6 +210,7 @@ Public Class JobsJ10_J19Tests
             Raise(dr, "OnDragDrop", New DragEventArgs(files, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
             pictureId = CInt(Sql("SELECT PictureId FROM Product_Picture_Mapping WHERE ProductId = @p0", p))
             Assert.Equal("image/jpeg", Sql("SELECT MimeType FROM Picture WHERE Id = @p0", pictureId))
+            Assert.Equal(File.ReadAllBytes(jpg), CType(Sql("SELECT PictureBinary FROM Picture WHERE Id = @p0", pictureId), Byte()))
             Assert.Equal(1, dr.ItemCount)
 
             Dim bar = f.Controls.Find("imgBindingNavigator", True).OfType(Of ToolStrip)().Single()
