@@ -42,25 +42,6 @@ Public Class JobsJ34_J45Tests
         Return seen
     End Function
 
-    ''' <summary>
-    ''' Runs the test on the built language database where the program looks for it, with the program's language set to
-    ''' English (as the selector leaves it), then puts back both.
-    ''' </summary>
-    Private Shared Sub WithLanguageDb(test As Action(Of String))
-        Dim target As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
-        Dim saved As Byte() = File.ReadAllBytes(target)
-        Dim mdi As New frmMDI
-        Dim code = mdi.LanguageCode
-        mdi.LanguageCode = "1"
-        Try
-            test("Data Source=" & target)
-        Finally
-            mdi.LanguageCode = code
-            mdi.Dispose()
-            File.WriteAllBytes(target, saved)
-        End Try
-    End Sub
-
     <Fact>
     Public Sub J34RunSqlFillsTheGridReportsAnUpdateAndShowsTheServersError()
         ' The connection comes from My.Settings as the database settings screen's Test leaves them.

@@ -5,17 +5,6 @@ Imports quaneRex
 <Collection("Program")>
 Public Class LanguageDbTests
 
-    ''' <summary>Runs the test on the built database where the program looks for it, then puts back what was there.</summary>
-    Private Shared Sub WithSeededDb(test As Action(Of String))
-        Dim target As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
-        Dim saved As Byte() = File.ReadAllBytes(target)
-        Try
-            test("Data Source=" & target)
-        Finally
-            File.WriteAllBytes(target, saved)
-        End Try
-    End Sub
-
     ''' <summary>The rows of the form whose control name is like controlName (a LIKE pattern).</summary>
     Private Shared Function RowCount(cs As String, formName As String, controlName As String) As Integer
         Using conn As New SqlCeConnection(cs)
@@ -29,49 +18,41 @@ Public Class LanguageDbTests
 
     <Fact>
     Public Sub SeededTextIsReturnedAndAMissingRowIsAdded()
-        WithSeededDb(Sub(cs)
-                         Dim lang As New ClsLanguages()
-                         Assert.Equal("** Trial version restrictions **", lang.GetControlText("1", "Brand", "Brand", "TrialEdition", ""))
-                         Assert.Equal("Please enter a file name.", lang.GetControlText("1", "System.Message", "msg", "Loadfilename", ""))
+        WithLanguageDb(Sub(cs)
+                           Dim lang As New ClsLanguages()
+                           Assert.Equal("** Trial version restrictions **", lang.GetControlText("1", "Brand", "Brand", "TrialEdition", ""))
+                           Assert.Equal("Please enter a file name.", lang.GetControlText("1", "System.Message", "msg", "Loadfilename", ""))
 
-                         Assert.Equal("lblIssue8" & vbCrLf, lang.GetControlText("1", "frmIssue8", "System.Windows.Forms.Label", "lblIssue8", "Designer text"))
-                         Assert.Equal("Designer text", lang.GetControlText("1", "frmIssue8", "System.Windows.Forms.Label", "lblIssue8", "Designer text"))
-                         Assert.Equal(1, RowCount(cs, "frmIssue8", "lblIssue8"))
-                     End Sub)
+                           Assert.Equal("lblIssue8" & vbCrLf, lang.GetControlText("1", "frmIssue8", "System.Windows.Forms.Label", "lblIssue8", "Designer text"))
+                           Assert.Equal("Designer text", lang.GetControlText("1", "frmIssue8", "System.Windows.Forms.Label", "lblIssue8", "Designer text"))
+                           Assert.Equal(1, RowCount(cs, "frmIssue8", "lblIssue8"))
+                       End Sub)
     End Sub
 
     <Fact>
     Public Sub DatabaseSettingsOpensWithTheShippedCaptionsAndStoresNoRow()
-        WithSeededDb(Sub(cs)
-                         Dim mdi As New frmMDI
-                         Dim code = mdi.LanguageCode
-                         mdi.LanguageCode = "1"
-                         Try
-                             Dim before = RowCount(cs, "noP_frmConfig", "%")
-                             Using conf As New noP_frmConfig
-                                 conf.Show()
-                                 Assert.Equal("3.90", conf.Controls.Find("txtnopCVersion", True).Single().Text)
-                                 Assert.Equal("Test Connection", conf.Controls.Find("btnTest", True).Single().Text)
-                             End Using
-                             Assert.Equal(before, RowCount(cs, "noP_frmConfig", "%"))
-                         Finally
-                             mdi.LanguageCode = code
-                             mdi.Dispose()
-                         End Try
-                     End Sub)
+        WithLanguageDb(Sub(cs)
+                           Dim before = RowCount(cs, "noP_frmConfig", "%")
+                           Using conf As New noP_frmConfig
+                               conf.Show()
+                               Assert.Equal("3.90", conf.Controls.Find("txtnopCVersion", True).Single().Text)
+                               Assert.Equal("Test Connection", conf.Controls.Find("btnTest", True).Single().Text)
+                           End Using
+                           Assert.Equal(before, RowCount(cs, "noP_frmConfig", "%"))
+                       End Sub)
     End Sub
 
     <Fact>
     Public Sub LoadARowUpdatesTheExistingRow()
-        WithSeededDb(Sub(cs)
-                         Dim g As New getall()
-                         g.LoadARow("998", "Brand", "Brand", "ProdNameLong", "Shop Tool")
-                         g.LoadARow("998", "Brand", "Brand", "ProdNameLong", "Shop Tool 2")
-                         Assert.Equal(1, RowCount(cs, "Brand", "ProdNameLong"))
-                         Assert.Equal("Shop Tool 2", New ClsLanguages().GetControlText("998", "Brand", "Brand", "ProdNameLong", ""))
+        WithLanguageDb(Sub(cs)
+                           Dim g As New getall()
+                           g.LoadARow("998", "Brand", "Brand", "ProdNameLong", "Shop Tool")
+                           g.LoadARow("998", "Brand", "Brand", "ProdNameLong", "Shop Tool 2")
+                           Assert.Equal(1, RowCount(cs, "Brand", "ProdNameLong"))
+                           Assert.Equal("Shop Tool 2", New ClsLanguages().GetControlText("998", "Brand", "Brand", "ProdNameLong", ""))
 
-                         g.LoadARow("998", "Brand", "Brand", "Issue8Key", "x")
-                         Assert.Equal(1, RowCount(cs, "Brand", "Issue8Key"))
-                     End Sub)
+                           g.LoadARow("998", "Brand", "Brand", "Issue8Key", "x")
+                           Assert.Equal(1, RowCount(cs, "Brand", "Issue8Key"))
+                       End Sub)
     End Sub
 End Class

@@ -17,6 +17,25 @@ Friend Module TestHelpers
         End Using
     End Function
 
+    ''' <summary>
+    ''' Runs the test on the built language database where the program looks for it, with the program's language set to
+    ''' English (as the selector leaves it), then puts back both.
+    ''' </summary>
+    Sub WithLanguageDb(test As Action(Of String))
+        Dim target As String = Path.Combine(Application.StartupPath, "app_data", "quaneRexLanguage.sdf")
+        Dim saved As Byte() = File.ReadAllBytes(target)
+        Dim mdi As New quaneRex.frmMDI
+        Dim code = mdi.LanguageCode
+        mdi.LanguageCode = "1"
+        Try
+            test("Data Source=" & target)
+        Finally
+            mdi.LanguageCode = code
+            mdi.Dispose()
+            File.WriteAllBytes(target, saved)
+        End Try
+    End Sub
+
     ''' <summary>The control of that name anywhere on the form.</summary>
     Function Find(Of T As Control)(f As Control, name As String) As T
         Return CType(f.Controls.Find(name, True).Single(), T)
