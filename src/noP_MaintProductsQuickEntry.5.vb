@@ -380,7 +380,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             Dim ProductId As String = hdnProductID.Text
             For Each fName As String In dialog2.FileNames
                 Dim photoStream As New FileStream(fName, FileMode.Open)
-                Dim byteArray(photoStream.Length) As Byte
+                Dim byteArray(photoStream.Length - 1) As Byte
                 photoStream.Read(byteArray, 0, photoStream.Length)
                 photoStream.Close()
                 Dim NewPictureId As Integer = 0
@@ -442,7 +442,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             ' Runs from 1 to Length, so index - 1 addresses the array.
             For index = 1 To fName.Length
                 Dim photoStream As New FileStream(fName(index - 1), FileMode.Open)
-                Dim byteArray(photoStream.Length) As Byte
+                Dim byteArray(photoStream.Length - 1) As Byte
                 photoStream.Read(byteArray, 0, photoStream.Length)
                 photoStream.Close()
                 Dim NewPictureId As Integer = 0

@@ -364,7 +364,7 @@ Public Class noP_frmImportCategories
 
         Try
             fs = New FileStream(myImage, FileMode.Open)
-            ReDim bindata(fs.Length)
+            ReDim bindata(fs.Length - 1)
             fs.Read(bindata, 0, fs.Length)
             fs.Close()
         Catch ex As Exception

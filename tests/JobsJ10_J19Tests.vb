@@ -19,6 +19,8 @@ Public Class JobsJ10_J19Tests
     Private ReadOnly lic As String = Path.Combine(Application.StartupPath, "QuaneRex.lic")
     Private ReadOnly saved As New Dictionary(Of String, Byte())
     Private ReadOnly mdi As frmMDI
+    ''' <summary>The picture file this test drops (see DropPicture).</summary>
+    Private ReadOnly picture As String = Path.Combine(Path.GetTempPath(), "pic-" & tag & ".jpg")
 
     Public Sub New()
         For Each f In {sdf, lic}
@@ -34,12 +36,15 @@ Public Class JobsJ10_J19Tests
     Public Sub Dispose() Implements IDisposable.Dispose
         mdi.Hide()
         mdi.Dispose()
+        Sql("DELETE FROM Picture WHERE Id IN (SELECT PictureId FROM Product_Picture_Mapping WHERE ProductId IN (SELECT Id FROM Product WHERE Sku LIKE @p0))", "%" & tag & "%")
+        Sql("DELETE FROM Product_Picture_Mapping WHERE ProductId IN (SELECT Id FROM Product WHERE Sku LIKE @p0)", "%" & tag & "%")
         Sql("DELETE FROM Product_Category_Mapping WHERE ProductId IN (SELECT Id FROM Product WHERE Sku LIKE @p0)", "%" & tag & "%")
         Sql("DELETE FROM UrlRecord WHERE EntityName = 'Product' AND EntityId IN (SELECT Id FROM Product WHERE Sku LIKE @p0)", "%" & tag & "%")
         Sql("DELETE FROM Product WHERE Sku LIKE @p0 OR Name LIKE @p0", "%" & tag & "%")
         For Each f In saved
             File.WriteAllBytes(f.Key, f.Value)
         Next
+        File.Delete(picture)
     End Sub
 
 #Region "Helpers"
@@ -59,6 +64,13 @@ Public Class JobsJ10_J19Tests
     Private Function NewProduct(name As String) As Integer
         Return CInt(Sql("INSERT INTO Product (Name, Sku, Price, ProductTypeId, VisibleIndividually, Published, Deleted, CreatedOnUtc, UpdatedOnUtc) " &
                         "VALUES (@p0, @p1, 1, 5, 1, 1, 0, @p2, @p2); SELECT CAST(SCOPE_IDENTITY() AS int)", name & " " & tag, "SKU-" & name & "-" & tag, Date.UtcNow))
+    End Function
+
+    ''' <summary>Drops this test's picture file (a new small JPEG) on the control, as a file dragged from the desktop; returns the file.</summary>
+    Private Function DropPicture(target As Control) As String
+        Dim files As New DataObject(DataFormats.FileDrop, New String() {Jpeg(picture)})
+        Raise(target, "OnDragDrop", New DragEventArgs(files, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+        Return picture
     End Function
 
     ''' <summary>The DataGridView that shows a RadGridView stand-in.</summary>
@@ -162,6 +174,18 @@ Public Class JobsJ10_J19Tests
         End Try
     End Sub
 
+    ''' <summary>J10: a picture file dropped on Quick Entry's Pictures tab is stored as the file's bytes and mapped to the loaded product.</summary>
+    <Fact>
+    Public Sub J10_QuickEntryDroppedPictureIsStoredAsTheFile()
+        Dim p = NewProduct("QPic")
+        Dim f = Open(Of noP_MaintProductsQuickEntry)("lblProductQuickEntry")
+        Find(Of TextBox)(f, "txtSearchBy").Text = tag
+        Find(Of Button)(f, "btnGetProducts").PerformClick()
+        Assert.Equal(p.ToString(), Find(Of Control)(f, "hdnProductID").Text)
+        Dim jpg = DropPicture(Find(Of TextBox)(f, "txtAddproductImage"))
+        Assert.Equal(File.ReadAllBytes(jpg), CType(Sql("SELECT p.PictureBinary FROM Picture p JOIN Product_Picture_Mapping m ON m.PictureId = p.Id WHERE m.ProductId = @p0", p), Byte()))
+    End Sub
+
     <Fact>
     Public Sub J11_BulkEditSavesAnEditedPriceOnRowChangeAndSavesAndDeletesALayout()
         Dim a = NewProduct("Bulk A"), b = NewProduct("Bulk B")
@@ -195,37 +219,25 @@ Public Class JobsJ10_J19Tests
     <Fact>
     Public Sub J12_DroppedPictureIsAddedToTheProductItsAltTextSavedAndRemoved()
         Dim p = NewProduct("Pic")
-        Dim jpg = Path.Combine(Path.GetTempPath(), "a-" & tag & ".jpg")
-        Using bmp As New Bitmap(4, 4)
-            bmp.Save(jpg, Imaging.ImageFormat.Jpeg)
-        End Using
-        Dim pictureId = 0
-        Try
-            Dim f = Open(Of noP_MaintImages)("lblProductsDragandDropImages")
-            Find(Of TextBox)(f, "txtSearchBy").Text = tag
-            Find(Of Button)(f, "btnLoadProducts").PerformClick()
-            Assert.Equal(p, CInt(Find(Of DataGridView)(f, "dgProducts").SelectedRows(0).Cells("ID").Value))
-            Dim dr = Find(Of Microsoft.VisualBasic.PowerPacks.DataRepeater)(f, "drImages")
-            Dim files As New DataObject(DataFormats.FileDrop, New String() {jpg})
-            Raise(dr, "OnDragDrop", New DragEventArgs(files, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
-            pictureId = CInt(Sql("SELECT PictureId FROM Product_Picture_Mapping WHERE ProductId = @p0", p))
-            Assert.Equal("image/jpeg", Sql("SELECT MimeType FROM Picture WHERE Id = @p0", pictureId))
-            Assert.Equal(File.ReadAllBytes(jpg), CType(Sql("SELECT PictureBinary FROM Picture WHERE Id = @p0", pictureId), Byte()))
-            Assert.Equal(1, dr.ItemCount)
+        Dim f = Open(Of noP_MaintImages)("lblProductsDragandDropImages")
+        Find(Of TextBox)(f, "txtSearchBy").Text = tag
+        Find(Of Button)(f, "btnLoadProducts").PerformClick()
+        Assert.Equal(p, CInt(Find(Of DataGridView)(f, "dgProducts").SelectedRows(0).Cells("ID").Value))
+        Dim dr = Find(Of Microsoft.VisualBasic.PowerPacks.DataRepeater)(f, "drImages")
+        Dim jpg = DropPicture(dr)
+        Dim pictureId = CInt(Sql("SELECT PictureId FROM Product_Picture_Mapping WHERE ProductId = @p0", p))
+        Assert.Equal("image/jpeg", Sql("SELECT MimeType FROM Picture WHERE Id = @p0", pictureId))
+        Assert.Equal(File.ReadAllBytes(jpg), CType(Sql("SELECT PictureBinary FROM Picture WHERE Id = @p0", pictureId), Byte()))
+        Assert.Equal(1, dr.ItemCount)
 
-            Dim bar = f.Controls.Find("imgBindingNavigator", True).OfType(Of ToolStrip)().Single()
-            CType(dr.CurrentItem.Controls("txtImageAlt"), TextBox).Text = "alt " & tag
-            bar.Items("SaveToolStripButton").PerformClick()
-            Assert.Equal("alt " & tag, Sql("SELECT AltAttribute FROM Picture WHERE Id = @p0", pictureId))
+        Dim bar = f.Controls.Find("imgBindingNavigator", True).OfType(Of ToolStrip)().Single()
+        CType(dr.CurrentItem.Controls("txtImageAlt"), TextBox).Text = "alt " & tag
+        bar.Items("SaveToolStripButton").PerformClick()
+        Assert.Equal("alt " & tag, Sql("SELECT AltAttribute FROM Picture WHERE Id = @p0", pictureId))
 
-            bar.Items("BindingNavigatorDeleteItem").PerformClick()
-            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Product_Picture_Mapping WHERE ProductId = @p0", p)))
-            Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Picture WHERE Id = @p0", pictureId)))
-        Finally
-            Sql("DELETE FROM Product_Picture_Mapping WHERE ProductId = @p0", p)
-            Sql("DELETE FROM Picture WHERE Id = @p0", pictureId)
-            File.Delete(jpg)
-        End Try
+        bar.Items("BindingNavigatorDeleteItem").PerformClick()
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Product_Picture_Mapping WHERE ProductId = @p0", p)))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Picture WHERE Id = @p0", pictureId)))
     End Sub
 
     <Fact>

@@ -61,6 +61,7 @@ Public Class JobsJ21_J33Tests
                        "DELETE FROM SpecificationAttributeOption WHERE Name LIKE @p0",
                        "DELETE FROM SpecificationAttribute WHERE Name LIKE @p0",
                        "DELETE FROM UrlRecord WHERE EntityName IN ('Category', 'Manufacturer') AND Slug LIKE @p0",
+                       "DELETE FROM Picture WHERE SeoFilename LIKE @p0",
                        "DELETE FROM Category WHERE Name LIKE @p0",
                        "DELETE FROM Manufacturer WHERE Name LIKE @p0",
                        "DELETE FROM Language WHERE Name LIKE @p0"}
@@ -305,13 +306,15 @@ Public Class JobsJ21_J33Tests
         End Using
     End Sub
 
-    ''' <summary>J21: a category row Apparel | Shirts;;2 (in an .xls) makes Apparel and its child Shirts (order 2); a rerun adds none.</summary>
+    ''' <summary>J21: a category row Apparel | Shirts;picture;2 (in an .xls) makes Apparel and its child Shirts (order 2, the picture file's bytes stored); a rerun adds none.</summary>
     <Fact>
     Public Sub J21_CategorySheetMakesParentAndChildOnce()
         Dim apparel = "Apparel " & tag, shirts = "Shirts " & tag
         Dim cols = {"ProcessThis"}.Concat(Enumerable.Range(1, 15).Select(Function(i) "Level" & i)).ToArray()
         Dim row(15) As Object
-        row(0) = "True" : row(1) = apparel : row(2) = shirts & ";;2"
+        Dim jpg = Jpeg(Path.Combine(Path.GetTempPath(), "cat-" & tag & ".jpg"))
+        made.Add(jpg)
+        row(0) = "True" : row(1) = apparel : row(2) = shirts & ";" & jpg & ";2"
         Dim file = XlsWorkbook("Categories", cols, row)
         Using f As New noP_frmImportCategories, boxes As New Boxes
             f.Show()
@@ -327,6 +330,7 @@ Public Class JobsJ21_J33Tests
         Dim parentId = CInt(Sql("SELECT Id FROM Category WHERE Name = @p0 AND ParentCategoryId = 0", apparel))
         Assert.Equal(2, CInt(Sql("SELECT DisplayOrder FROM Category WHERE Name = @p0 AND ParentCategoryId = @p1", shirts, parentId)))
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM Category WHERE Name IN (@p0, @p1)", apparel, shirts)))
+        Assert.Equal(IO.File.ReadAllBytes(jpg), CType(Sql("SELECT p.PictureBinary FROM Picture p JOIN Category c ON c.PictureId = p.Id WHERE c.Name = @p0", shirts), Byte()))
     End Sub
 
     ''' <summary>J24: "Generate Template Using My Data" exports the manufacturers; the edited sheet re-imports: Acme updated, Newco added.</summary>

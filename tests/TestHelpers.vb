@@ -36,6 +36,14 @@ Friend Module TestHelpers
         End Try
     End Sub
 
+    ''' <summary>A small JPEG written at that path, a picture file as the user picks or drops it; returns the path.</summary>
+    Function Jpeg(file As String) As String
+        Using bmp As New Bitmap(4, 4)
+            bmp.Save(file, Imaging.ImageFormat.Jpeg)
+        End Using
+        Return file
+    End Function
+
     ''' <summary>The control of that name anywhere on the form.</summary>
     Function Find(Of T As Control)(f As Control, name As String) As T
         Return CType(f.Controls.Find(name, True).Single(), T)
