@@ -196,9 +196,7 @@ Public Class JobsJ01_J09Tests
             Return
         End If
 
-        Dim settings = CType(GetType(frmMDI).Assembly.GetType("quaneRex.My.MySettings").GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
-        Dim keys = {"Servername", "DatabaseName", "Username", "Password", "AuthType", "WinAuth"}
-        Dim before = keys.Select(Function(k) CStr(settings(k))).ToArray()
+        Dim putBack = KeepConnectionSettings()
         Dim savedXml = If(File.Exists(xml), File.ReadAllBytes(xml), Nothing)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "quanerexSettings.xml"), xml, True)
         Dim savedExeConfig = File.ReadAllBytes(exeConfig)
@@ -216,7 +214,7 @@ Public Class JobsJ01_J09Tests
                 fill(conf, "3.90", b.Password)
                 Assert.Equal("TEST COMPLETE!  You are able to open this database", lblerr.Text)
                 Assert.True(Find(Of Button)(conf, "btnSet").Enabled)
-                Assert.Equal(b.InitialCatalog, settings("DatabaseName"))
+                Assert.Equal(b.InitialCatalog, ProgramSettings()("DatabaseName"))
             End Using
 
             ' Save in a runner of its own, on the shipped exe config.
@@ -242,10 +240,7 @@ Public Class JobsJ01_J09Tests
             Environment.SetEnvironmentVariable("QX_J2_NAME", Nothing)
             File.WriteAllBytes(exeConfig, savedExeConfig)
             If savedXml Is Nothing Then File.Delete(xml) Else File.WriteAllBytes(xml, savedXml)
-            For i = 0 To keys.Length - 1
-                settings(keys(i)) = before(i)
-            Next
-            settings.Save()
+            putBack()
         End Try
     End Sub
 

@@ -45,9 +45,7 @@ Public Class JobsJ34_J45Tests
     <Fact>
     Public Sub J34RunSqlFillsTheGridReportsAnUpdateAndShowsTheServersError()
         ' The connection comes from My.Settings as the database settings screen's Test leaves them.
-        Dim settings = CType(GetType(frmMDI).Assembly.GetType("quaneRex.My.MySettings").GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
-        Dim keys = {"Servername", "DatabaseName", "Username", "Password", "AuthType", "WinAuth"}
-        Dim before = keys.Select(Function(k) CStr(settings(k))).ToArray()
+        Dim putBack = KeepConnectionSettings()
         Dim name = "j34.setting." & tag
         Sql("INSERT INTO Setting (Name, Value, StoreId) VALUES (@p0, 'old', 0)", name)
         Try
@@ -90,10 +88,7 @@ Public Class JobsJ34_J45Tests
                            End Sub)
         Finally
             Sql("DELETE FROM Setting WHERE Name = @p0", name)
-            For i = 0 To keys.Length - 1
-                settings(keys(i)) = before(i)
-            Next
-            settings.Save()
+            putBack()
         End Try
     End Sub
 

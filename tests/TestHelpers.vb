@@ -36,6 +36,24 @@ Friend Module TestHelpers
         End Try
     End Sub
 
+    ''' <summary>The program's My.Settings (its class is Friend to the program).</summary>
+    Function ProgramSettings() As ApplicationSettingsBase
+        Return CType(GetType(quaneRex.frmMDI).Assembly.GetType("quaneRex.My.MySettings").GetProperty("Default").GetValue(Nothing), ApplicationSettingsBase)
+    End Function
+
+    ''' <summary>Reads the connection settings that the database settings screen's Test changes; the action returned puts them back and saves.</summary>
+    Function KeepConnectionSettings() As Action
+        Dim settings = ProgramSettings()
+        Dim keys = {"Servername", "DatabaseName", "Username", "Password", "AuthType", "WinAuth"}
+        Dim before = keys.Select(Function(k) CStr(settings(k))).ToArray()
+        Return Sub()
+                   For i = 0 To keys.Length - 1
+                       settings(keys(i)) = before(i)
+                   Next
+                   settings.Save()
+               End Sub
+    End Function
+
     ''' <summary>A small JPEG written at that path, a picture file as the user picks or drops it; returns the path.</summary>
     Function Jpeg(file As String) As String
         Using bmp As New Bitmap(4, 4)
