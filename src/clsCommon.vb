@@ -110,13 +110,15 @@ Public Class clsCommon
                     ConnStr = "Data Source=" & server & ";Initial Catalog=" & dbase & ";User Id=" & username & ";Password=" & pword & ";"
                 End If
 
-                Dim conn1 As SqlClient.SqlConnection = New SqlConnection
-                Dim cmd As SqlClient.SqlCommand = New SqlCommand
-                conn1.ConnectionString = ConnStr
-                conn1.Open()
-                cmd.Connection = conn1
-                cmd.CommandText = lines
-                cmd.ExecuteNonQuery()
+                Using conn1 As SqlClient.SqlConnection = New SqlConnection
+                    Using cmd As SqlClient.SqlCommand = New SqlCommand
+                        conn1.ConnectionString = ConnStr
+                        conn1.Open()
+                        cmd.Connection = conn1
+                        cmd.CommandText = lines
+                        cmd.ExecuteNonQuery()
+                    End Using
+                End Using
 
             Catch ex As Exception
 
@@ -184,13 +186,15 @@ Public Class clsCommon
                 ConnStr = "Data Source=" & server & ";Initial Catalog=" & dbase & ";User Id=" & username & ";Password=" & pword & ";"
             End If
 
-            Dim conn1 As SqlClient.SqlConnection = New SqlConnection
-            Dim cmd As SqlClient.SqlCommand = New SqlCommand
-            conn1.ConnectionString = ConnStr
-            conn1.Open()
-            cmd.Connection = conn1
-            cmd.CommandText = lines
-            cmd.ExecuteNonQuery()
+            Using conn1 As SqlClient.SqlConnection = New SqlConnection
+                Using cmd As SqlClient.SqlCommand = New SqlCommand
+                    conn1.ConnectionString = ConnStr
+                    conn1.Open()
+                    cmd.Connection = conn1
+                    cmd.CommandText = lines
+                    cmd.ExecuteNonQuery()
+                End Using
+            End Using
 
         Catch ex As Exception
             ' The inner exception's message is shown when there is one, otherwise the outer one.
