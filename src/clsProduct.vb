@@ -92,18 +92,21 @@ Public Class clsProduct
         ' A decode or resize failure clears Picture1 for that product only, and the loop moves on.
         ' Bounds are 53 wide and 300 tall. For example, an 800x600 image has ratio 1.333, above
         ' 53/300 = 0.177, so it becomes 53x40.
-        If LoadPicture1 = True Then
+        If LoadPicture1 = True AndAlso itemList IsNot Nothing Then
             For Each prod As Product In itemList
                 Try
                     itemCol = DBProd.GetAllProductPictureDataByProductIDFirstOne(prod.Id)
                     For Each pic As Picture In itemCol
                         If pic.PictureBinary IsNot Nothing Then
                             If pic.PictureBinary.Length > 0 Then
-                                Dim mstream As New IO.MemoryStream(pic.PictureBinary)
-                                Dim bm As New Bitmap(mstream)
-                                Dim nbm As Bitmap
-                                nbm = GetResizedImage(bm, 53, 300)
-                                prod.Picture1 = ConvertToByteArray(nbm)
+                                Using mstream As New IO.MemoryStream(pic.PictureBinary)
+                                    Dim bm As New Bitmap(mstream)
+                                    Dim nbm As Bitmap
+                                    nbm = GetResizedImage(bm, 53, 300)
+                                    prod.Picture1 = ConvertToByteArray(nbm)
+                                    nbm.Dispose()
+                                    bm.Dispose()
+                                End Using
                             End If
                         End If
                     Next
