@@ -57,7 +57,7 @@ Public Class frmBrand
       getall.LoadARow("998", "Brand", "Brand", "LogoName", Me.txtLogo.Text)
       getall.LoadARow("998", "Brand", "Brand", "ThemeName", ddTheme.Text)
     Catch ex As Exception
-      Me.lblConfirmation.Text = ex.InnerException.ToString()
+      Me.lblConfirmation.Text = If(ex.InnerException, ex).ToString()
     End Try
   End Sub
 
