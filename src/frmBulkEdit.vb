@@ -343,12 +343,12 @@ Public Class frmBulkEdit
                     Next
                 Next
 
-                ' Save errors are swallowed, and the queue is cleared below either way, so a
+                ' Save errors are reported, and the queue is cleared below either way, so a
                 ' failed update is not retried.
                 Try
                     svcProduct.UpdateProductQueryByID(tblp, id)
                 Catch ex As Exception
-
+                    MessageBox.Show("The changes could not be saved: " & ex.Message)
                 End Try
 
             End If
@@ -389,10 +389,9 @@ Public Class frmBulkEdit
 
     End Function
     ''' <summary>
-    ''' The result is returned as Int32, so input outside Int32 range, for example "3000000000",
-    ''' also ends in the 99999 fallback.
+    ''' Text that isn't a whole number in Int64 range is saved as 99999.
     ''' </summary>
-    Public Function changeint64(ByVal t As String) As Int32
+    Public Function changeint64(ByVal t As String) As Int64
         Try
             Return Convert.ToInt64(t)
         Catch ex As Exception
@@ -451,6 +450,10 @@ Public Class frmBulkEdit
                     propertyInfo.SetValue(tblp, changeint32(newVal), Nothing)
                 ElseIf propertyInfo.PropertyType.Name = "Int64" Then
                     propertyInfo.SetValue(tblp, changeint64(newVal), Nothing)
+                ElseIf propertyInfo.PropertyType.FullName.Contains("Decimal") Then
+                    propertyInfo.SetValue(tblp, changedec(newVal), Nothing)
+                ElseIf propertyInfo.PropertyType.FullName.Contains("DateTime") Then
+                    propertyInfo.SetValue(tblp, changedatetime(newVal), Nothing)
                 Else
                     propertyInfo.SetValue(tblp, newVal, Nothing)
                 End If
@@ -460,7 +463,7 @@ Public Class frmBulkEdit
             Try
                 svcProduct.UpdateProductQueryByID(tblp, id)
             Catch ex As Exception
-
+                MessageBox.Show("The change could not be saved: " & ex.Message)
             End Try
             lblEditing.Text = ""
         End If
