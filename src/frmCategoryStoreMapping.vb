@@ -190,6 +190,12 @@ Public Class frmCategoryStoreMapping
                     Catch ex As Exception
                         ParentID = CType(destinationNode.Name, Integer)
                     End Try
+                    ' Only the level 0 node's Name holds the store Id.
+                    Dim storeNode As TreeNode = destinationNode
+                    Do While storeNode.Level > 0
+                        storeNode = storeNode.Parent
+                    Loop
+                    ParentID = CType(storeNode.Name, Integer)
                     ' A subcategory may only be dropped onto a node under a store, never onto the
                     ' store itself. Exit Sub stops the remaining selected nodes, while the ones
                     ' already processed keep their mappings.
@@ -212,7 +218,7 @@ Public Class frmCategoryStoreMapping
                     Try
                         ' This maps the whole subtree. The tree is only updated when this call
                         ' succeeds, because any exception skips the node add below and is
-                        ' swallowed.
+                        ' reported.
                         SetLimtedToStoresAndMapOnSubcategories(tmpCategoryId, True, ParentID)
 
                         Try
@@ -220,21 +226,16 @@ Public Class frmCategoryStoreMapping
                             mynode.BackColor = Color.White
                         Catch ex As Exception
                         End Try
-                        ' When the target has a parent, the clone is added beside the target. When
-                        ' the target is a top-level store, it throws, and the clone goes under the
-                        ' store.
-                        Try
-                            destinationNode.Parent.Nodes.Add(mynode.Clone)
-                        Catch ex As Exception
-                            destinationNode.Nodes.Add(mynode.Clone)
-
-                        End Try
+                        ' The clone is added beneath the target, whether it is a store or a
+                        ' category.
+                        destinationNode.Nodes.Add(mynode.Clone)
                         destinationNode.Expand()
                     Catch ex As Exception
-
+                        MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
                     End Try
                 Next
             ElseIf LCase(destinationNode.TreeView.Name) = "tvcat1" Then
+                Dim FailedNodes As New List(Of TreeNode)
                 For Each mynode As TreeNode In Me.tvStores.SelectedNodes
                     Dim tmpCategoryId As Integer = CType(mynode.Name, Integer)
 
@@ -249,13 +250,18 @@ Public Class frmCategoryStoreMapping
                     Try
                         SetLimtedToStoresAndMapOnSubcategories(tmpCategoryId, False, ParentID)
                     Catch ex As Exception
+                        FailedNodes.Add(mynode)
+                        MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
                     End Try
                 Next
 
-                ' The selected nodes are copied to a list before any of them is removed.
+                ' The selected nodes whose unmapping succeeded are copied to a list before any of
+                ' them is removed.
                 Dim NodesToDelete As New List(Of TreeNode)
                 For Each mynode As TreeNode In Me.tvStores.SelectedNodes
-                    NodesToDelete.Add(mynode)
+                    If Not FailedNodes.Contains(mynode) Then
+                        NodesToDelete.Add(mynode)
+                    End If
                 Next
                 For Each That_Node In NodesToDelete
                     That_Node.Remove() ' from its parent: Mono's Nodes.Remove skips a node that is not top level
