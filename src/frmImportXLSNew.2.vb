@@ -128,6 +128,7 @@ Partial Public Class frmImportXLSNew
         ' above must be closed before this.
         readerData = cmd.ExecuteReader
 
+        Try
         Do While readerData.Read
 
             ' The total is bumped before the blank-row check, so it includes the blank row that
@@ -182,7 +183,7 @@ Partial Public Class frmImportXLSNew
                 ' several products come back, the Id of the last one is kept.
                 If tmpParentGroupedProductId = 0 And Not Trim(tmpParentGroupedSku) = "" Then
 
-                    Dim avail As List(Of DAL.Product) = svcProduct.GetProductDataBySku(tmpSKU)
+                    Dim avail As List(Of DAL.Product) = svcProduct.GetProductDataBySku(tmpParentGroupedSku)
 
                     If avail.Count > 0 Then
                         For Each p As DAL.Product In avail
@@ -341,7 +342,7 @@ Partial Public Class frmImportXLSNew
 
                 End If
                 ' Unlike the dates above, these two fields are not wrapped in a Try. A value that
-                ' cannot be turned into a date is not caught in this method.
+                ' cannot be turned into a date ends the import with an exception.
                 If IsDBNull(readerData("AvailableStartDateTimeUtc")) Then
                     tmpAvailableStartDateTimeUtc = Today
                 ElseIf readerData("AvailableStartDateTimeUtc").ToString = "" Or readerData("AvailableStartDateTimeUtc").ToString = "{}" Then
@@ -452,6 +453,11 @@ Partial Public Class frmImportXLSNew
             End If
 
         Loop
+        Catch ex As Exception
+            objStreamWriter.Close()
+            conn.Close()
+            Throw
+        End Try
 
         ' The connection is closed however the loop ends: at the last row, at a blank row, or on
         ' an error or product limit.
