@@ -25,7 +25,7 @@ Partial Public Class frmImportXLSNew
         Dim intPictureID As Integer
 
         Try
-            fs = New FileStream(myImage, FileMode.Open)
+            fs = New FileStream(myImage, FileMode.Open, FileAccess.Read)
             ' The upper bound is Length - 1, so the array holds exactly Length bytes; an empty
             ' file gives a zero-length array.
             ReDim imgByte(fs.Length - 1)
@@ -67,15 +67,17 @@ Partial Public Class frmImportXLSNew
 
                     ' The picture folder is joined to the file name with no separator, so
                     ' myImageDir must already end with one.
-                    Dim objImageWriter As New FileStream(Me.myImageDir & SetImageName(intPictureID), FileMode.Create, FileAccess.Write)
-                    objImageWriter.Write(imgByte, 0, imgByte.Length)
-                    objImageWriter.Flush()
-                    objImageWriter.Close()
+                    Using objImageWriter As New FileStream(Me.myImageDir & SetImageName(intPictureID), FileMode.Create, FileAccess.Write)
+                        objImageWriter.Write(imgByte, 0, imgByte.Length)
+                        objImageWriter.Flush()
+                        objImageWriter.Close()
+                    End Using
                     m = My.Forms.ClsLanguages.GetControlText(My.Forms.frmMDI.LanguageCode, "System.Message", "lv", "lv122", "") + myImageDir + "\" & SetImageName(intPictureID) & My.Forms.ClsLanguages.GetControlText(My.Forms.frmMDI.LanguageCode, "System.Message", "lv", "lv81", "") & tmpSKU
                     objStreamWriter.WriteLine(m)
 
                     AddToListview(m)
                 Catch ex As Exception
+                    Throw
                 End Try
             Else
                 Dim tmp As String
@@ -192,18 +194,21 @@ Partial Public Class frmImportXLSNew
                         ' The save format follows the Content-type header, not the file extension;
                         ' any other type, or no header, returns the string "False" and writes
                         ' nothing.
-                        If mimeType = "image/jpeg" OrElse mimeType = "image/jpg" Then
-                            tmpImg.Save(filename, System.Drawing.Imaging.ImageFormat.Jpeg)
-                        ElseIf mimeType = "image/png" Then
-                            tmpImg.Save(filename, System.Drawing.Imaging.ImageFormat.Png)
-                        ElseIf mimeType = "image/gif" Then
-                            tmpImg.Save(filename, System.Drawing.Imaging.ImageFormat.Gif)
-                        Else
-                            getImageByUrl = False
-                            Exit Function
-                        End If
+                        Try
+                            If mimeType = "image/jpeg" OrElse mimeType = "image/jpg" Then
+                                tmpImg.Save(filename, System.Drawing.Imaging.ImageFormat.Jpeg)
+                            ElseIf mimeType = "image/png" Then
+                                tmpImg.Save(filename, System.Drawing.Imaging.ImageFormat.Png)
+                            ElseIf mimeType = "image/gif" Then
+                                tmpImg.Save(filename, System.Drawing.Imaging.ImageFormat.Gif)
+                            Else
+                                getImageByUrl = False
+                                Exit Function
+                            End If
+                        Finally
+                            tmpImg.Dispose()
+                        End Try
                         getImageByUrl = filename
-                        tmpImg.Dispose()
 
                     Catch ex As Exception
                         objStreamWriter.WriteLine("Possible Image Not Found - " + url + " - error is " + ex.Message)
@@ -271,6 +276,7 @@ Partial Public Class frmImportXLSNew
         Dim exceptionText As String = ""
         tmpManufacturerID = ""
         Dim arr As Integer
+        Dim blnMapsDeleted As Boolean = False
         ' Test mode only checks ids against the cached manufacturer list and counts errors; no
         ' mapping is deleted or inserted and successes are not logged.
         If Me.chkRunTest.Checked Then
@@ -313,10 +319,13 @@ Partial Public Class frmImportXLSNew
                     If manufacturerRecord.Count > 0 Then
                         'delete any mappings and insert
                         Try
-                            ' Each valid id first deletes every manufacturer mapping of the
-                            ' product, so after the loop only the last valid id in the array stays
+                            ' The first valid id deletes every manufacturer mapping of the
+                            ' product, so after the loop every valid id in the array stays
                             ' mapped.
-                            Me.svcProduct.DeleteAllProductManufacturerByProductID(ProductID)
+                            If Not blnMapsDeleted Then
+                                Me.svcProduct.DeleteAllProductManufacturerByProductID(ProductID)
+                                blnMapsDeleted = True
+                            End If
                             Try
                                 Dim newProdManufacturerMap As New Product_Manufacturer_Mapping
 
