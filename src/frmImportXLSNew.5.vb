@@ -89,7 +89,7 @@ Partial Public Class frmImportXLSNew
         ' image to report whether it exists and can be read, and it ignores http names.
         If chkRunTest.Checked Then
             If imagename <> "" Then 'is not http  
-                If InStr(tmpImageNameArray(intX).ToString, "http:") <= 0 Then
+                If InStr(imagename, "http:") <= 0 Then
                     myImageFilename = tmpImagePath & "\" & imagename
                 End If
 
@@ -163,9 +163,8 @@ Partial Public Class frmImportXLSNew
                             cPicture.IsNew = False
                             kk = svcProduct.InsertPicture(cPicture)
 
-                            ' The id is kept before the file is written, so it stays set even if
-                            ' the write fails. Errors in this inner Try are caught without any log
-                            ' line or list entry.
+                            ' The id is kept before the file is written and is cleared again if
+                            ' the write fails; the error goes on to the outer Try, which logs it.
                             gblVariantImageID = kk
                             Dim strStatusMessage As String = ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv125", "") & myImageDir & "\" & SetImageName(kk) & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv81", "") & tmpSKU
                             ' This may run off the UI thread, so the label is updated through
@@ -188,6 +187,8 @@ Partial Public Class frmImportXLSNew
                             'variant image will be added when the variant is inserted
 
                         Catch ex As Exception
+                            gblVariantImageID = 0
+                            Throw
                         End Try
                     Else
                         Dim strStatusMessage As String
@@ -385,7 +386,6 @@ Partial Public Class frmImportXLSNew
                     Else
                         Label1.Text = strStatusMessage
                     End If
-                    Label1.Text = strStatusMessage
                 Catch ex As Exception
                     objStreamWriter.WriteLine(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv29", "") & tmpSKU & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv35", "") & tmpName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv21", "") & ex.Message)
                     AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv29", "") & tmpSKU & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv35", "") & tmpName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv21", "") & ex.Message)
