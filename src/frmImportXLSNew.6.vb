@@ -22,11 +22,10 @@ Partial Public Class frmImportXLSNew
         ' this method never touches.
         Dim svcProduct As New QuaneRex.DAL.svcProduct
 
-        ' This runs before the chkRunTest check, so the URL record for the product is inserted or
-        ' updated even on a test run, where the product itself is not saved.
-        svcUrlRec.InsertOrUpdateUrlRecord(retProductID, 0, "Product", tmpName, tmpSename, False)
-
         If chkRunTest.Checked = False Then
+            ' The URL record for the product is inserted or updated only when this is not a test
+            ' run, the same as the product itself.
+            svcUrlRec.InsertOrUpdateUrlRecord(retProductID, 0, "Product", tmpName, tmpSename, False)
 
             ' A new, detached Product is filled with every field and passed with the id to the
             ' update query. Fields not set here keep the Product defaults.
@@ -370,6 +369,7 @@ Partial Public Class frmImportXLSNew
         objStreamWriter.WriteLine(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv6", "") & Now())
 
 
+        Try
         While excelReader.Read()
             ' intTotTotals is not reset in this method, so it keeps growing across repeated runs
             ' of the form.
@@ -408,19 +408,22 @@ Partial Public Class frmImportXLSNew
                         End If
 
                     Catch ex As Exception
+                        AddToListviewAttr1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv38", "") & AttributeName & " - " & ex.Message)
                     End Try
                 End If
 
 
             End If
         End While
-        excelReader.Close()
 
         AddToListviewAttr1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv39", ""))
-        ' The writer is closed and cleared here. Anything that writes to objStreamWriter
-        ' afterwards must open a new one first.
-        objStreamWriter.Close()
-        objStreamWriter = Nothing
+        Finally
+            excelReader.Close()
+            ' The writer is closed and cleared here. Anything that writes to objStreamWriter
+            ' afterwards must open a new one first.
+            objStreamWriter.Close()
+            objStreamWriter = Nothing
+        End Try
 
     End Sub
 
