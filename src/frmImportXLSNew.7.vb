@@ -135,8 +135,9 @@ Partial Public Class frmImportXLSNew
                             AddToListviewAttr2(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv87", "") & AttributeName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & ProductSku)
                         End If
                     Catch ex As Exception
-                        ' A failing row is dropped with no list entry, and the loop carries on
-                        ' with the next row.
+                        ' A failing row is listed with the not-loaded message and the error text,
+                        ' and the loop carries on with the next row.
+                        AddToListviewAttr2(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv87", "") & AttributeName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & ProductSku & " " & ex.Message)
                         Exit Try
                     End Try
 
