@@ -79,6 +79,7 @@ Partial Public Class frmImportXLSNew
         End Try
         ' Only Loadspec1 opens a writer. Loadspec2 and Loadspec3 report to their list views only.
         objStreamWriter = File.AppendText(tmpResultsFile)
+        Try
 
         If chkspec1load.Checked = True Then
             AddToListviewspec1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv5", ""))
@@ -121,7 +122,7 @@ Partial Public Class frmImportXLSNew
 
                     Try
                         ' A result above zero counts as loaded. Zero or less gets the lv41
-                        ' message. An exception is swallowed, so that row gets no list entry and
+                        ' message. An exception is listed with the lv41 message and its text, and
                         ' the loop goes on.
                         If _BALSpecifications.LoadSpecifications(tmpName, tmpOrder) > 0 Then
                             AddToListviewspec1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv40", "") & tmpName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv37", ""))
@@ -129,7 +130,7 @@ Partial Public Class frmImportXLSNew
                             AddToListviewspec1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & tmpName)
                         End If
                     Catch ex As Exception
-
+                        AddToListviewspec1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & tmpName & " " & ex.Message)
                     End Try
 
 
@@ -144,10 +145,11 @@ Partial Public Class frmImportXLSNew
 
 
         AddToListviewspec1(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv39", ""))
-        ' The writer is closed only when the loop ends normally. An exception thrown by Read or
-        ' LoadTmpFields leaves it open.
-        objStreamWriter.Close()
-        objStreamWriter = Nothing
+        Finally
+            ' The writer is closed whether the loop ends normally or an exception leaves it.
+            objStreamWriter.Close()
+            objStreamWriter = Nothing
+        End Try
 
     End Sub
 
@@ -285,7 +287,7 @@ Partial Public Class frmImportXLSNew
                             AddToListviewspec2(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & tmpSpecDetailName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & tmpSpecName)
                         End If
                     Catch ex As Exception
-
+                        AddToListviewspec2(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & tmpSpecDetailName & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & tmpSpecName & " " & ex.Message)
                     End Try
 
 
@@ -432,7 +434,7 @@ Partial Public Class frmImportXLSNew
                             AddToListviewspec3(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & tmpSpec & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & tmpProductName)
                         End If
                     Catch ex As Exception
-
+                        AddToListviewspec3(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv41", "") & tmpSpec & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv86", "") & tmpProductName & " " & ex.Message)
                     End Try
 
 
