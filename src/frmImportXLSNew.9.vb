@@ -377,6 +377,9 @@ Partial Public Class frmImportXLSNew
 
             End If
         End While
+        objReader2.Close()
+        myExcelConnection.Close()
+        objStreamWriter.Close()
 
     End Sub
     ''' <summary>
@@ -402,6 +405,7 @@ Partial Public Class frmImportXLSNew
 
                 Catch ex As Exception
                     AddToListview("error loading spec " & spec & " " & ex.Message)
+                    Return
                 End Try
             Else
                 ' If several attributes share the name, the last one returned is used.
@@ -426,6 +430,7 @@ Partial Public Class frmImportXLSNew
 
                 Catch ex As Exception
                     AddToListview("error loading specval " & specval & " " & ex.Message)
+                    Return
                 End Try
             Else
                 ' As with attributes, the last matching option is used when there are duplicates.
