@@ -56,13 +56,19 @@ Partial Public Class frmImportXLSNew
     Private Function GetDataPicker(ByVal fileName As String, ByVal format As String, ByVal hasHeader As Boolean, ByVal behavior As CommandBehavior, ByVal sheetName As String) As ExcelDataPicker
         Dim conn As New ExcelConnection("Data Source=" & fileName & ";HDR=" & hasHeader.ToString() & ";Format=" & format & ";")
         conn.Open()
-        Return New ExcelCommand(sheetName, conn).ExecutePicker(behavior)
+        Try
+            Return New ExcelCommand(sheetName, conn).ExecutePicker(behavior)
+        Catch
+            conn.Close()
+            conn.Dispose()
+            Throw
+        End Try
     End Function
 
     Private Sub getsheet()
         Dim conn As ExcelConnection
-        Dim excelReader As ExcelDataReader
-        Dim cmd As ExcelCommand
+        Dim excelReader As ExcelDataReader = Nothing
+        Dim cmd As ExcelCommand = Nothing
         Dim fname As String = txtImport.Text
         Dim oExt As String = ""
         Try
@@ -81,9 +87,6 @@ Partial Public Class frmImportXLSNew
             cmd = New ExcelCommand("Products", conn)
             excelReader = cmd.ExecuteReader()
             While excelReader.Read()
-                Dim s As String = "skdjk"
-                If excelReader(s).ToString() = "true" Then
-                End If
                 If excelReader("ProcessThis").ToString() = "True" Then
                 End If
             End While
@@ -95,7 +98,17 @@ Partial Public Class frmImportXLSNew
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
-            ' Runs whether or not reading failed, so the workbook connection is always released.
+            ' Runs whether or not reading failed, so the reader, command and workbook connection
+            ' are always released.
+            If excelReader IsNot Nothing Then
+                excelReader.Close()
+                excelReader.Dispose()
+                excelReader = Nothing
+            End If
+            If cmd IsNot Nothing Then
+                cmd.Dispose()
+                cmd = Nothing
+            End If
             conn.Close()
             conn.Dispose()
             conn = Nothing
