@@ -214,12 +214,12 @@ Partial Public Class frmImportXLSNew
                             ' With overwrite off, an image already linked to the product is left
                             ' alone and its file or URL is never touched.
                             If tmpOverWriteImages = True Then    ' Don't do anything with the file if we are not re-importing the file
-                                ' The existing product picture is removed before the file or URL
-                                ' check below runs.
-                                svcProduct.DeleteAllProductPicturesByProductIDandPictureID(ProductID, intPictureID)
+                                ' The existing product picture is removed only when a local file
+                                ' or URL is there to replace it.
                                 ' Don't replace the image if it doesn't exist on hard drive.
                                 If InStr(fullimagepath, "http://") = 0 Then
                                     If System.IO.File.Exists(fullimagepath.Trim) = True Then
+                                        svcProduct.DeleteAllProductPicturesByProductIDandPictureID(ProductID, intPictureID)
                                         CreateImageandMap(fullimagepath.Trim, ProductID, filenameNoExt, True)
                                     Else
                                         objStreamWriter.WriteLine(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv23", "") & fullimagepath.Trim & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv81", "") & tmpSKU & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv22", ""))
@@ -228,6 +228,7 @@ Partial Public Class frmImportXLSNew
                                     End If
 
                                 Else
+                                    svcProduct.DeleteAllProductPicturesByProductIDandPictureID(ProductID, intPictureID)
                                     Dim strImageUrl As String = fullimagepath.Trim
                                     ' The file name is the text after the last "/", so
                                     ' ".../img/c.jpg" gives "c.jpg".
