@@ -20,8 +20,8 @@ Public Class frmLanguage
         End If
         Dim selectString = "select Id, LangNo, FormName, ControlName,ControlType, ControlText from Localized "
         selectString += "where LangNo = @LangNo "
-        Dim rs As SqlCeResultSet
-        Dim cmd As SqlCeCommand
+        Dim rs As SqlCeResultSet = Nothing
+        Dim cmd As SqlCeCommand = Nothing
         Dim sdr As SqlCeDataReader
         Try
             cmd = New SqlCeCommand(selectString, cn)
@@ -49,6 +49,10 @@ Public Class frmLanguage
                 Loop
             End If
         Catch
+        Finally
+            If rs IsNot Nothing Then rs.Dispose()
+            If cmd IsNot Nothing Then cmd.Dispose()
+            cn.Dispose()
         End Try
         ' Only the text column stays editable, so every value change reaching CellValueChanged is
         ' a new ControlText.
@@ -70,15 +74,17 @@ Public Class frmLanguage
         Dim newControlText As String = CStr(e.Value)
         ' The hidden Id column holds the key that ties the grid row to its database row.
         Dim id As String = CStr(RadGridView1.Rows(idx).Cells("Id").Value)
-        Dim cn As New SqlCeConnection(connectString)
-        Dim updateString As String = "update Localized set ControlText = @ControlText where Id= @id "
+        Using cn As New SqlCeConnection(connectString)
+            Dim updateString As String = "update Localized set ControlText = @ControlText where Id= @id "
 
-        If cn.State = ConnectionState.Closed Then
-            cn.Open()
-        End If
-        Dim cmd As New SqlCeCommand(updateString, cn)
-        cmd.Parameters.AddWithValue("@Id", id)
-        cmd.Parameters.AddWithValue("@ControlText", newControlText)
-        cmd.ExecuteNonQuery()
+            If cn.State = ConnectionState.Closed Then
+                cn.Open()
+            End If
+            Using cmd As New SqlCeCommand(updateString, cn)
+                cmd.Parameters.AddWithValue("@Id", id)
+                cmd.Parameters.AddWithValue("@ControlText", newControlText)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
     End Sub
 End Class
