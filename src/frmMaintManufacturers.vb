@@ -186,22 +186,28 @@ Public Class frmMaintManufacturers
                         Dim myImage As Bitmap = Nothing
                         ' If the file is missing or unreadable, myImage stays Nothing.
                         Try
-                            myImage = New Bitmap(myImageDir & fname)
+                            Using fileImage As New Bitmap(myImageDir & fname)
+                                myImage = New Bitmap(fileImage)
+                            End Using
                         Catch ex As Exception
 
                         End Try
 
 
                         Try
+                            If myImage Is Nothing Then Throw New System.IO.FileNotFoundException(fname)
+                            If .Image IsNot Nothing Then .Image.Dispose()
                             .Image = myImage
                             myImage = Nothing
                             .Visible = True
                         Catch ex As Exception
-                            Dim ms As New System.IO.MemoryStream(r.PictureBinary)
-                            Dim bm As New System.Drawing.Bitmap(ms)
-                            .Image = bm
+                            If r.PictureBinary IsNot Nothing AndAlso r.PictureBinary.Length > 0 Then
+                                Dim ms As New System.IO.MemoryStream(r.PictureBinary)
+                                Dim bm As New System.Drawing.Bitmap(ms)
+                                .Image = bm
 
-                            .Visible = True
+                                .Visible = True
+                            End If
                         End Try
 
 
@@ -246,7 +252,7 @@ Public Class frmMaintManufacturers
             For i = 1 To MyFiles.Length
                 ' The whole file is read into memory. The array size is Length - 1 because VB
                 ' array bounds are inclusive.
-                Dim fs As New System.IO.FileStream(MyFiles(i - 1), System.IO.FileMode.Open)
+                Dim fs As New System.IO.FileStream(MyFiles(i - 1), System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 Dim bytes(fs.Length - 1) As Byte
                 fs.Read(bytes, 0, fs.Length)
                 fs.Close()
@@ -274,7 +280,8 @@ Public Class frmMaintManufacturers
                             tfs.Flush()
                             tfs.Close()
                         Catch ex As Exception
-
+                            lblConfirm.Text = "Error - Message is " & ex.Message
+                            Throw
                         End Try
 
                     Else
@@ -367,7 +374,7 @@ Public Class frmMaintManufacturers
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim blnErrors As Boolean = False
-        ' Both checks always run, so both messages can appear before the save is refused.
+        ' All checks always run, so every message can appear before the save is refused.
         If Not IsNumeric(DisplayOrderTextBox.Text) Then
             MsgBox(My.Forms.ClsLanguages.GetControlText(My.Forms.frmMDI.LanguageCode, "System.Message", "Manufacturers", "lblm1", ""), MsgBoxStyle.OkOnly)
             blnErrors = True
@@ -375,6 +382,11 @@ Public Class frmMaintManufacturers
 
         If Len(NameTextBox.Text) = 0 Then
             MsgBox(My.Forms.ClsLanguages.GetControlText(My.Forms.frmMDI.LanguageCode, "System.Message", "Manufacturers", "lblm2", ""), MsgBoxStyle.OkOnly)
+            blnErrors = True
+        End If
+
+        If Not IsNumeric(PageSizeTextBox.Text) Then
+            MsgBox("Page size must be a number.", MsgBoxStyle.OkOnly)
             blnErrors = True
         End If
 
@@ -472,7 +484,7 @@ Public Class frmMaintManufacturers
             Try
                 svcMan.DeleteByManufacturerID(lblPID.Text)
                 ' The node is removed directly instead of reloading the tree.
-                tvMan.SelectedNode.Remove()
+                tvMan.Nodes.RemoveByKey(lblPID.Text)
                 ClearFields()
 
 
@@ -500,8 +512,8 @@ Public Class frmMaintManufacturers
         MetaKeywordsTextBox.Text = ""
         MetaTitleTextBox.Text = ""
         chkAcl.Checked = False
-        ' Index 1 selects the second template in the list, not the first.
-        manTemplateList.SelectedIndex = 1
+        ' Index 0 selects the first template in the list.
+        manTemplateList.SelectedIndex = 0
         AllowCustomersToSelectPageSizeCheckBox.Checked = False
         ' New manufacturers default to display order 1, page size 10, and published.
         DisplayOrderTextBox.Text = 1
@@ -541,7 +553,7 @@ Public Class frmMaintManufacturers
 
             ' Multiselect is off, so this loop handles a single file.
             For Each strFile As String In oFile.FileNames
-                Dim fs As New System.IO.FileStream(strFile, System.IO.FileMode.Open)
+                Dim fs As New System.IO.FileStream(strFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                 Dim bytes(fs.Length - 1) As Byte
                 fs.Read(bytes, 0, fs.Length)
                 fs.Close()
@@ -564,7 +576,8 @@ Public Class frmMaintManufacturers
                             tfs.Flush()
                             tfs.Close()
                         Catch ex As Exception
-
+                            lblConfirm.Text = "Error - Message is " & ex.Message
+                            Throw
                         End Try
 
                     Else
