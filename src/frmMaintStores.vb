@@ -176,8 +176,8 @@ Public Class frmMaintStores
 
 
                 ' IsNumeric accepts decimals; CInt rounds half to even, so "2.5" is saved as 2.
-                t.DisplayOrder = CInt(DisplayOrderTextBox.Text)
                 Try
+                    t.DisplayOrder = CInt(DisplayOrderTextBox.Text)
                     svcStore.UpdateStore(t)
                     lblConfirm.Text = "Changes Were Saved Sucessfully"
                     SetTreeview()
@@ -198,8 +198,8 @@ Public Class frmMaintStores
                 t.CompanyVat = txtCompanyVAT.Text
 
 
-                t.DisplayOrder = CInt(DisplayOrderTextBox.Text)
                 Try
+                    t.DisplayOrder = CInt(DisplayOrderTextBox.Text)
                     ' Keeping the new id here makes a second Save update this store instead of
                     ' adding a duplicate.
                     lblPID.Text = svcStore.InsertStore(t)
