@@ -510,7 +510,7 @@ Public Class frmProductAttrStock
         For Each i As Telerik.WinControls.UI.GridViewDataRowInfo In gvAttr.Rows
             Dim mySort As SortedList = CreateSortedAttributeList(i)
             Dim x As New Telerik.WinControls.UI.GridViewDataRowInfo(gvAttr.MasterView)
-            x = GetStockQty(mySort, x)
+            x = GetStockQty(mySort, i)
             i = x
         Next
     End Sub
@@ -557,8 +557,10 @@ Public Class frmProductAttrStock
         Return result
     End Function
     Sub HideGridColumnsNotShown()
+        For Each c As Telerik.WinControls.UI.GridViewDataColumn In gvAttr.Columns
+            c.IsVisible = True
+        Next
         If blnAttr1Shown = False Then
-            gvAttr.Columns(0).IsVisible = False
             gvAttr.Columns(1).IsVisible = False
             gvAttr.Columns(2).IsVisible = False
             gvAttr.Columns(3).IsVisible = False
