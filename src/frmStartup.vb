@@ -93,7 +93,7 @@ Public Class frmStartup
                     DataCon = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=System.Data.SqlClient;provider connection string='data source=" & ServerName & ";initial catalog=" & DbaseName & ";user id=" & UserName & ";password=" & Password & ";multipleactiveresultsets=True'"
                 Else
 
-                    DataCon = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=System.Data.SqlClient;provider connection string=&quot;Data Source=" & ServerName & ";Initial Catalog=" & DbaseName & ";Integrated Security=True;MultipleActiveResultSets=True&quot;"
+                    DataCon = "metadata=res://*/nopModel.csdl|res://*/nopModel.ssdl|res://*/nopModel.msl;provider=System.Data.SqlClient;provider connection string='Data Source=" & ServerName & ";Initial Catalog=" & DbaseName & ";Integrated Security=True;MultipleActiveResultSets=True'"
                 End If
 
             End If
