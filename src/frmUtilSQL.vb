@@ -56,7 +56,7 @@ Public Class frmUtilSQL
             mysqlAdapter.Fill(ds1, "myds1")
             ' The grid is bound only when "select" appears anywhere in the text, in any case, and
             ' it shows just the first result set.
-            If InStr(txtsql.Text, "select", CompareMethod.Text) > 0 Then
+            If InStr(txtsql.Text, "select", CompareMethod.Text) > 0 AndAlso ds1.Tables.Count > 0 Then
                 RadGridView1.AutoGenerateColumns = True
                 RadGridView1.DataSource = ds1.Tables(0)
             End If
