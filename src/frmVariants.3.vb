@@ -112,10 +112,12 @@ Partial Public Class frmVariants
 
         Dim newQuaneRexHeaderId As Integer = 0
 
-        ' Cells(1) must hold the header id both on a detail row and on the row read directly. A
-        ' header row with children uses its first detail row.
+        ' Cells(1) holds the header id on a detail row. A header row with children uses its first
+        ' detail row, and a header row without children uses its own Id in Cells(0).
         If gvProducts2.CurrentRow.ChildRows.Count > 0 Then
             newQuaneRexHeaderId = gvProducts2.CurrentRow.ChildRows(0).Cells(1).Value
+        ElseIf gvProducts2.CurrentRow.HierarchyLevel = 1 Then
+            newQuaneRexHeaderId = gvProducts2.CurrentRow.Cells(0).Value
         Else
             newQuaneRexHeaderId = gvProducts2.CurrentRow.Cells(1).Value
         End If
@@ -257,9 +259,9 @@ Partial Public Class frmVariants
             Dim headerCurrentRow As GridViewDataRowInfo = gvProducts2.CurrentRow ''always return a header
             Dim masterHeaderId As Integer = 0
 
-            ' Only a row with children takes its own first cell as the header id. Any other row is
-            ' treated as a detail row, and the header id is read from its parent.
-            If headerCurrentRow.HasChildRows() Then
+            ' A row with children, or a top-level row, takes its own first cell as the header id.
+            ' Any other row is treated as a detail row, and the header id is read from its parent.
+            If headerCurrentRow.HasChildRows() OrElse Not TypeOf headerCurrentRow.Parent Is GridViewDataRowInfo Then
                 masterHeaderId = headerCurrentRow.Cells(0).Value
 
             Else
@@ -267,11 +269,6 @@ Partial Public Class frmVariants
             End If
 
             Dim productAttributeId As Integer = 0
-
-            ' DoDragDrop does not return until the drag ends, so gvproducts_DragDrop runs inside
-            ' this call and reads lblQuaneRexHeaderId and lblProductAttributeId before the lines
-            ' below set them. Anything the drop handler needs must be set before this call.
-            Me.gvProducts2.DoDragDrop(masterHeaderId, DragDropEffects.Copy)
 
             Me.lblQuaneRexHeaderId.Text = masterHeaderId
 
@@ -287,6 +284,11 @@ Partial Public Class frmVariants
                     productAttributeId = CType(CType(row, GridViewHierarchyRowInfo).Parent, GridViewHierarchyRowInfo).Cells(1).Value
                 End If
             Next
+
+            ' DoDragDrop does not return until the drag ends, so gvproducts_DragDrop runs inside
+            ' this call and reads lblQuaneRexHeaderId and lblProductAttributeId, which are set
+            ' above. Anything the drop handler needs must be set before this call.
+            Me.gvProducts2.DoDragDrop(masterHeaderId, DragDropEffects.Copy)
             ' The Manage button is enabled only when exactly one row is selected. If the lookup
             ' returns several attributes, the last name shown wins.
             If Me.gvProducts2.SelectedRows.Count = 1 Then
@@ -406,6 +408,7 @@ Partial Public Class frmVariants
 
             ' The detail is saved first because its id is needed by every mapping written below.
             Dim QuaneRexAttrDetailId As Integer = svcQuaneRexAttr.InsertNewAttrDetail(AttrDet)
+            e.Rows(0).Cells("Id").Value = QuaneRexAttrDetailId
             ' The mapping is written only when a product was picked in gvProducts. "0" means none
             ' was picked, and "lblpvid" is the label's unchanged designer text (a line break follows it on the form's first open).
             If lblPVID.Text <> "0" And Not lblPVID.Text.Trim.ToLower = "lblpvid" Then
@@ -472,7 +475,7 @@ Partial Public Class frmVariants
                         Product_ProductAttribute_MappingId = svcAttributes.InsertProduct_ProductAttribute_Mapping(productPA_Mapping)
                     End If
 
-                    e.Rows(0).Cells("fkQuaneRexAttrHeaderId").Value = Product_ProductAttribute_MappingId
+                    e.Rows(0).Cells("fkQuaneRexAttrHeaderId").Value = AttrDet.fkQuaneRexAttrHeaderId
                     Dim p_attrVal As New ProductAttributeValue
                     p_attrVal.ProductAttributeMappingId = Product_ProductAttribute_MappingId
                     p_attrVal.DisplayOrder = DisplayOrder
@@ -482,9 +485,6 @@ Partial Public Class frmVariants
                     p_attrVal.ColorSquaresRgb = ColorSquaresRgb
                     p_attrVal.WeightAdjustment = weightAdjustment
                     newAttrValueId = svcAttributes.InsertProductAttributeValue(p_attrVal)
-                    ' With several products the row's Id ends up as the id of the value inserted
-                    ' for the last product.
-                    e.Rows(0).Cells("Id").Value = newAttrValueId
 
 
                     Dim QuaneRexAttrDetail_PVAV_Mapping As New QuaneRexAttrDetail_PVAV_Mapping
