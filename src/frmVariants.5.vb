@@ -16,12 +16,15 @@ Partial Public Class frmVariants
             If rw.HierarchyLevel = 1 Then 'delete all variants
 
                 ' The confirmation appears once per click and covers every product row selected.
-                ' Cancel leaves at once, so the grid is not rebound even if earlier rows in this
-                ' loop were already removed.
+                ' Cancel leaves at once, rebinding the grid first if earlier rows in this loop
+                ' were already removed.
                 If bolDelAllVars = False Then
                     If MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "attrm7", ""), ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "attrm92", ""), MessageBoxButtons.OKCancel) = Windows.Forms.DialogResult.OK Then
                         bolDelAllVars = True
                     Else
+                        If delYes Then
+                            Call BindGVProduct("Normal")
+                        End If
                         Exit Sub
                     End If
                 End If
@@ -54,6 +57,7 @@ Partial Public Class frmVariants
                 intMPAVId = CType(DirectCast(DirectCast(rw, GridViewHierarchyRowInfo).Parent, GridViewHierarchyRowInfo).Cells("Id").Value, Integer)
                 lblProductGridSelectedAttributeId.Text = CStr(rw.Cells("attrId").Value)
                 DeleteMappingForProductandAttributeWorker(intMPAVId, CInt(lblProductGridSelectedAttributeId.Text))
+                delYes = True
 
                 delYes = True
 
@@ -145,9 +149,11 @@ Partial Public Class frmVariants
         Dim minlength As Integer
         Dim FileAllowExtn As String
         Dim DefaultValue As String = ""
+        Dim saveFailed As Boolean = False
 
         ' Item 0 is the placeholder, and saving is refused while it is selected.
         If Me.ddControlType.SelectedIndex <> 0 Then
+            lblSelectCT.Visible = False
             Dim lpa = svcAttributes.Get_PVAVMapByProductAttributeId(CInt(lblProductAttributeId.Text))
             If lpa.Count > 0 Then
                 ' Every product linked to this attribute gets the same settings.
@@ -173,7 +179,7 @@ Partial Public Class frmVariants
                         lblSelectCT.Visible = True
                     End If
 
-                    clscommon.DefaultTo1(Me.txtDisplayOrder.Text)
+                    Me.txtDisplayOrder.Text = clscommon.DefaultTo1(Me.txtDisplayOrder.Text)
                     FileAllowExtn = CType(clscommon.replNulls(Me.txtValidationAllowedFileExtensions.Text), String)
                     ' The default value can't be edited here. It carries back what the panel
                     ' loaded, so saving does not overwrite it.
@@ -185,14 +191,16 @@ Partial Public Class frmVariants
                     ' Saving runs only while the select-type warning is hidden.
                     If lblSelectCT.Visible = False Then
                         Try
-                            ' Display order is parsed straight from the text box. Empty or
-                            ' non-numeric text throws here, and the message shows in the
-                            ' confirmation label.
+                            ' Display order is parsed from the text box, which DefaultTo1 above
+                            ' set to 1 when it was empty or not a number.
                             svcAttributes.UpdateProduct_ProductAttribute_Mapping(pa.ProductId, pa.ProductAttributeId, CStr(Me.txtTextPrompt.Text), Me.chkIsRequired.Checked, controlTypeId, CInt(Me.txtDisplayOrder.Text), minlength, maxlength, FileAllowExtn, maxfilesize, DefaultValue)
-                            lblConfirmManageElements.Text = "Your Settings Were Saved Successfully"
+                            If Not saveFailed Then
+                                lblConfirmManageElements.Text = "Your Settings Were Saved Successfully"
+                            End If
                             lblConfirmManageElements.Visible = True
                             lblSelectCT.Visible = False
                         Catch ex As Exception
+                            saveFailed = True
                             lblConfirmManageElements.Visible = True
                             lblConfirmManageElements.Text = ex.Message
                         End Try
