@@ -4,6 +4,7 @@
 Public NotInheritable Class noP_About
 
     Dim lm As clsLicMgr = New clsLicMgr()
+    Private mLogo As System.Drawing.Bitmap
 
 
     Private Sub noP_About_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -45,17 +46,26 @@ Public NotInheritable Class noP_About
             Dim img1 As System.Drawing.Bitmap
 
             ' BaseDirectory normally ends with a path separator, so FileName is read as a file
-            ' inside the program folder. The Bitmap keeps the file open while it is shown.
-            img1 = New Bitmap(AppPath & FileName)
+            ' inside the program folder. The file is copied into memory and closed at once.
+            Using src As New Bitmap(AppPath & FileName)
+                img1 = New Bitmap(src)
+            End Using
 
 
             PictureBox1.Image = img1
+            If mLogo IsNot Nothing Then mLogo.Dispose()
+            mLogo = img1
 
         Catch ex As Exception
             ' Any load failure only shows a message, and the designer logo stays in place.
             MsgBox(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "NoImage", ""))
         End Try
 
+    End Sub
+
+    Private Sub noP_About_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        If mLogo IsNot Nothing Then mLogo.Dispose()
+        mLogo = Nothing
     End Sub
 
     Private Sub RadButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadButton1.Click
