@@ -150,6 +150,7 @@ Public Class noP_Categories
         Dim mytmpId As Int32 = CInt(e.Node.Name)
         Dim tmpId As Int32 = CInt(e.Node.Name)
         lblPID.Text = mytmpId
+        tvCat.SelectedNode = e.Node
         Dim mye As New QuaneRex.DAL.svcCategory.Nop_Category
         Dim mylist As List(Of QuaneRex.DAL.Category) = mye.GetDataByCatID(mytmpId)
         Dim eachcat As New QuaneRex.DAL.Category
@@ -302,6 +303,7 @@ Public Class noP_Categories
 
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "Categories2", "") & ex.Message)
+                Exit Sub
             End Try
             Try
                 Dim mytmpnode As New TreeNode
@@ -338,7 +340,8 @@ Public Class noP_Categories
                 Try
                     BAL_Categories.DeleteByCategoryID(CInt(lblPID.Text))
                 Catch ex As Exception
-
+                    MessageBox.Show("Could not delete the category.  Error is " & ex.Message)
+                    Exit Sub
                 End Try
                 tvCat.SelectedNode.Remove()
                 ClearFields()
@@ -402,9 +405,9 @@ Public Class noP_Categories
             For i = 1 To myFiles.Length
                 Dim objFileStream As System.IO.FileStream
                 objFileStream = New System.IO.FileStream((myFiles(i - 1)), _
-                    IO.FileMode.Open)
+                    IO.FileMode.Open, IO.FileAccess.Read)
                 ' Now read data in from the file now that you have the file size
-                Dim arrImage(CInt(objFileStream.Length)) As Byte
+                Dim arrImage(CInt(objFileStream.Length) - 1) As Byte
                 objFileStream.Read(arrImage, 0, CInt(objFileStream.Length))
                 objFileStream.Close()
                 Dim myint As Int32 = 0
@@ -430,7 +433,8 @@ Public Class noP_Categories
                             objFStream.Flush()
                             objFStream.Close()
                         Catch ex As Exception
-
+                            MessageBox.Show("Could not save the image file.  Error is " & ex.Message)
+                            Continue For
                         End Try
 
 
@@ -538,6 +542,10 @@ Public Class noP_Categories
         End If
         If IsNumeric(DisplayOrderTextBox.Text) = False Then
             MsgBox(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "Categories", "lblm2", ""))
+            myexit = True
+        End If
+        If IsNumeric(PageSizeTextBox.Text) = False Then
+            MsgBox("Page size must be a number.")
             myexit = True
         End If
         If Len(NameTextBox.Text) = 0 Then
@@ -704,9 +712,9 @@ Public Class noP_Categories
 
             For Each filename As String In objDialog.FileNames
                 Dim objFileStream As System.IO.FileStream
-                objFileStream = New System.IO.FileStream(filename, IO.FileMode.Open)
+                objFileStream = New System.IO.FileStream(filename, IO.FileMode.Open, IO.FileAccess.Read)
                 ' Now read data in from the file now that you have the file size
-                Dim arrImage(CInt(objFileStream.Length)) As Byte
+                Dim arrImage(CInt(objFileStream.Length) - 1) As Byte
                 objFileStream.Read(arrImage, 0, CInt(objFileStream.Length))
                 objFileStream.Close()
                 Dim myint As Int32 = 0
@@ -730,7 +738,8 @@ Public Class noP_Categories
                             objFStream.Flush()
                             objFStream.Close()
                         Catch ex As Exception
-
+                            MessageBox.Show("Could not save the image file.  Error is " & ex.Message)
+                            Continue For
                         End Try
 
 
