@@ -210,25 +210,33 @@ Public Class noP_MaintManufacturerStoreMapping
                 Next
 
             ElseIf dropNode.TreeView.Name = "tvProducts" Then
+                Dim oKeptNodes As New List(Of TreeNode)
                 For Each oNode As TreeNode In tvcat1.SelectedNodes
                     Dim StoreID As Integer
                     ProductID = oNode.Name
                     ' Nodes dragged out of tvcat1 are expected to be product children of a store,
                     ' whose Parent.Name holds the store Id.
+                    If oNode.Parent Is Nothing Then
+                        oKeptNodes.Add(oNode)
+                        Continue For
+                    End If
                     StoreID = oNode.Parent.Name
                     Try
                         svcStore.DeleteStoreMapByStoreIdEntityId(StoreID, ProductID, "Product")
-                        svcStore.UpdateLimitedToStoresFlagByEntityName("Product", ProductID, False)
+                        If Not svcStore.HasStoreMapping(ProductID, "Product") Then
+                            svcStore.UpdateLimitedToStoresFlagByEntityName("Product", ProductID, False)
+                        End If
 
                     Catch ex As Exception
-
+                        oKeptNodes.Add(oNode)
+                        MsgBox(ex.Message)
                     End Try
                 Next
                 ' The selection is copied to a separate list, so nodes are removed from that list
                 ' rather than while enumerating SelectedNodes.
                 Dim oTreeNodeList As New List(Of TreeNode)
                 For Each node As TreeNode In tvcat1.SelectedNodes
-                    oTreeNodeList.Add(node)
+                    If Not oKeptNodes.Contains(node) Then oTreeNodeList.Add(node)
                 Next
 
                 For Each oNode As TreeNode In oTreeNodeList

@@ -46,6 +46,11 @@ Namespace DAL.svcStores
             Db.Execute("DELETE FROM StoreMapping WHERE EntityId = @p0 AND EntityName = @p1", Db.ToInt(entityId), Coerce.Text(entityName))
         End Sub
 
+        ''' <summary>Whether the Category, Manufacturer or Product with that id is still mapped to any store.</summary>
+        Public Function HasStoreMapping(entityId As Object, entityName As Object) As Boolean
+            Return Db.ToInt(Db.Scalar("SELECT COUNT(*) FROM StoreMapping WHERE EntityId = @p0 AND EntityName = @p1", Db.ToInt(entityId), Coerce.Text(entityName))) > 0
+        End Function
+
         ''' <summary>Sets LimitedToStores of the Category, Manufacturer or Product with that id.</summary>
         Public Sub UpdateLimitedToStoresFlagByEntityName(entityName As Object, entityId As Object, limitedToStores As Boolean)
             Dim table As String
