@@ -52,10 +52,11 @@ Public Class noP_MaintProductCategoryMapping
             ' The Id is stored as text in Name and converted back to Integer by the drag and click
             ' handlers.
             newNode.Name = c.Id
+            newNode.Tag = c
             tvcat1.Nodes.Add(newNode)
             Dim curnode As TreeNode = tvcat1.Nodes(tvcat1.Nodes.Count - 1)
             ' When checked, product nodes are added under a category before its child categories.
-            ' Both kinds of node keep their Id in Name, so only position tells them apart.
+            ' Both kinds of node keep their Id in Name; category nodes also hold their Category in Tag.
             If chkLoadExistingAssignments.Checked Then
                 GetProductsForEachNode(curnode, c.Id)
             End If
@@ -75,6 +76,7 @@ Public Class noP_MaintProductCategoryMapping
             newNode.Text = String.Empty
             newNode.Text = k.Name
             newNode.Name = k.Id
+            newNode.Tag = k
             curnode.Nodes.Add(newNode)
             Dim NewLevelNode As TreeNode = curnode.Nodes(curnode.Nodes.Count - 1)
             If chkLoadExistingAssignments.Checked Then
@@ -222,7 +224,7 @@ Public Class noP_MaintProductCategoryMapping
                     DestinationNode.Expand()
                     CType(tvProducts.SelectedNodes(idx), TreeNode).ForeColor = node.ForeColor
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message)
                 End Try
             Next
 
@@ -230,36 +232,38 @@ Public Class noP_MaintProductCategoryMapping
         ElseIf DestinationNode.TreeView.Name = "tvProducts" Then 'this is removing products only for categories deeper than 1 level
 
             ' This branch treats selected category-tree nodes as product nodes. The node's Name is
-            ' the product id and its parent's Name is the category id, so top-level categories are
+            ' the product id and its parent's Name is the category id, so category nodes are
             ' skipped.
             Dim CurrentSelectedProductID As Integer
             Dim category_childcount As Integer = 0 'this will tell us if you are deleting a child category mapping
+            Dim unmapped As New List(Of TreeNode)
 
             For Each node As TreeNode In tvcat1.SelectedNodes
 
                 CurrentSelectedProductID = node.Name
 
-                If node.Parent Is Nothing Then 'if the node doesn't have a Parent
+                If node.Parent Is Nothing OrElse TypeOf node.Tag Is QuaneRex.DAL.Category Then 'if the node doesn't have a Parent or is a category
                 Else
                     category_childcount = node.Parent.Name
                     Try
                         BAL_Category_Mappings.DeleteByProductIDCategoryID(CurrentSelectedProductID, category_childcount)
+                        unmapped.Add(node)
                     Catch ex As Exception
-
+                        MessageBox.Show(ex.Message)
                     End Try
                 End If
 
             Next
 
-            ' This holds the parent id of the last selected node that had one. If it is still 0,
-            ' no selected node had a parent and nothing is removed from tvcat1.
+            ' This holds the parent id of the last selected product node. If it is still 0,
+            ' no selected product node had a parent and nothing is removed from tvcat1.
             If category_childcount = 0 Then 'Don't move the nodes down to the produts treeview
             Else
-                ' The selected nodes are copied to a fixed list first so the tree is changed only
-                ' after enumeration of SelectedNodes ends.
+                ' The selected nodes that were unmapped are copied to a fixed list first so the tree
+                ' is changed only after enumeration of SelectedNodes ends.
                 Dim al As New List(Of TreeNode)
                 For Each node As TreeNode In tvcat1.SelectedNodes
-                    al.Add(node)
+                    If unmapped.Contains(node) Then al.Add(node)
                 Next
 
                 For Each node2 As TreeNode In al
