@@ -150,7 +150,7 @@ Public Class noP_MaintProductManufacturerMapping
                 MsgBox(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "ImportXLS", "lblmsgImportExcel", ""))
                 Exit Sub
             End If
-            If treeNodeDroppedOn.TreeView.Name = "tvcat1" Then
+            If treeNodeDroppedOn.TreeView.Name = "tvcat1" AndAlso draggedNode.TreeView Is tvProducts Then
                 'Selecting multiple products
                 For Each objsn As TreeNode In tvProducts.SelectedNodes
                     Dim newProductID As Integer
@@ -193,27 +193,32 @@ Public Class noP_MaintProductManufacturerMapping
                         Debug.Print(ex.ToString)
                     End Try
                 Next
-            ElseIf treeNodeDroppedOn.TreeView.Name = "tvProducts" Then
+            ElseIf treeNodeDroppedOn.TreeView.Name = "tvProducts" AndAlso draggedNode.TreeView Is tvcat1 Then
                 'Remove assignments
+                Dim lstNotDeleted As New List(Of TreeNode)
 
                 For Each objsn As TreeNode In tvcat1.SelectedNodes
                     Dim oldproductID As Integer
                     Dim oldcatID As Integer
                     oldproductID = CInt(objsn.Name)
-                    oldcatID = CInt(objsn.Parent.Name)
                     Try
-                        ' A failed delete is ignored, and the node is still taken out of the tree
+                        oldcatID = CInt(objsn.Parent.Name)
+                        ' A failed delete goes to debug output, and the node stays in the tree
                         ' below.
                         Me.svcProduct.DeleteAllProductManufacturerByProductIDandManufacturerID(oldproductID, oldcatID)
                     Catch ex As Exception
+                        Debug.Print(ex.ToString)
+                        lstNotDeleted.Add(objsn)
                     End Try
                 Next
                 'manages item deletion
                 Dim lstItemsToDelete As New List(Of TreeNode)
-                ' The selection is copied first, so the removal loop does not enumerate the
-                ' selection while nodes leave the tree.
+                ' The deleted part of the selection is copied first, so the removal loop does not
+                ' enumerate the selection while nodes leave the tree.
                 For Each objsn As TreeNode In tvcat1.SelectedNodes
-                    lstItemsToDelete.Add(objsn)
+                    If Not lstNotDeleted.Contains(objsn) Then
+                        lstItemsToDelete.Add(objsn)
+                    End If
                 Next
                 For Each objsn As TreeNode In lstItemsToDelete
                     ' The node detaches itself from whatever parent holds it, so product children
