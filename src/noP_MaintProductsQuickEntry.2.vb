@@ -369,7 +369,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             End If
 
             ' A search with no matches hides the grid rather than showing an empty one.
-            If tbl.Count = 0 Then
+            If tbl Is Nothing OrElse tbl.Count = 0 Then
                 ClearDatagrid()
             Else
 
