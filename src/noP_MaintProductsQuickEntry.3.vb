@@ -92,6 +92,7 @@ Partial Class noP_MaintProductsQuickEntry
         tmpBasepriceBaseAmount = 0
         tmpBasepriceEnabled = False
 
+        chkIsDownload.Checked = False
         If chkIsDownload.Checked = True Then
             toggleDownloadTab("show")
         Else
@@ -123,6 +124,14 @@ Partial Class noP_MaintProductsQuickEntry
         tmpMetaTitleTextBox = ""
         tmpMetaDescriptionTextBox = ""
         tmpMetaKeywordsTextBox = ""
+        MetaTitleTextBox.Text = ""
+        MetaDescriptionTextBox.Text = ""
+        MetaKeywordsTextBox.Text = ""
+        txtAllowedQuantities.Text = ""
+        txtParentProductid.Text = "0"
+        chkLimitedToStores.Checked = False
+        chkMarkAsNew.Checked = False
+        chkPreOrder.Checked = False
         tmpSENameTextBox = ""
         tmpCreatedOnDateTimePicker = ""
         tmpUpdatedOnDateTimePicker = ""
