@@ -192,7 +192,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             'such a date/time. At this point we can take that value and move it to the database.
 
             Dim tmpCreatedUpdatedOn As DateTime = DateTime.Now
-            Dim tmpUpdatedOnUtc As DateTime = DateTime.Now
+            Dim tmpUpdatedOnUtc As DateTime = DateTime.UtcNow
 
             '
             '---------------------------------------------
@@ -224,6 +224,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             If IsNumeric(tmpProductCost) = False Then tmpProductCost = 0
 
             If IsNumeric(tmpDownloadExpirationDays) = False Then tmpDownloadExpirationDays = 9999
+            If IsNumeric(tmpMaxDownloads) = False Then tmpMaxDownloads = 0
 
             If IsNumeric(tmpRecurringCycleLength) = False Then tmpRecurringCycleLength = 0
             If IsNumeric(tmpRecurringCyclePeriod) = False Then tmpRecurringCyclePeriod = 0
