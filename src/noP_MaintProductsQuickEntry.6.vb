@@ -99,6 +99,7 @@ Partial Public Class noP_MaintProductsQuickEntry
 
 
     Private Function CreateWatcher()
+        RemoveHandler watcher.Created, AddressOf watcher_FileCreated
         AddHandler watcher.Created, AddressOf watcher_FileCreated
 
         ' Begin watching
@@ -139,15 +140,15 @@ Partial Public Class noP_MaintProductsQuickEntry
 
             Dim myExt As String = System.IO.Path.GetExtension(e.FullPath)
 
-            If (LCase(myExt) = ".jpg" Or myExt = ".jpeg" Or myExt = ".png") Then
+            If (LCase(myExt) = ".jpg" Or LCase(myExt) = ".jpeg" Or LCase(myExt) = ".png") Then
                 Dim myPVID As String = Me.ProductPictureIDTextbox.Text
 
                 Dim tmpProductID As String = Me.hdnProductID.Text
 
                 Dim newFileStream As System.IO.FileStream = Nothing
                 Try
-                    ' The file is opened up to three times, 2 seconds apart. The third attempt is
-                    ' not caught, so its exception leaves this handler.
+                    ' The file is opened up to three times, 2 seconds apart. If the third attempt
+                    ' fails, the handler stops and the file stays in the watched folder.
                     newFileStream = New System.IO.FileStream(e.FullPath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
 
                 Catch ex As Exception
@@ -158,7 +159,13 @@ Partial Public Class noP_MaintProductsQuickEntry
 
                     Catch ex2 As Exception
                         System.Threading.Thread.Sleep(2000)
-                        newFileStream = New System.IO.FileStream(e.FullPath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                        Try
+                            newFileStream = New System.IO.FileStream(e.FullPath, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                        Catch ex3 As Exception
+                            MessageBox.Show("Could not open image " & e.Name & ": " & ex3.Message)
+                            Me.btnPrint.Enabled = True
+                            Exit Sub
+                        End Try
 
                     End Try
 
@@ -195,6 +202,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                             newFs.Flush()
                             newFs.Close()
                         Catch ex As Exception
+                            Throw
                         End Try
 
                     Else
@@ -215,6 +223,9 @@ Partial Public Class noP_MaintProductsQuickEntry
                     Me.svcProduct.InsertProductPicture(tmpPPM)
 
                 Catch ex As Exception
+                    MessageBox.Show("Could not add image to product: " & ex.Message)
+                    Me.btnPrint.Enabled = True
+                    Exit Sub
                 End Try
 
                 Try
@@ -360,6 +371,8 @@ Partial Public Class noP_MaintProductsQuickEntry
         End If
 
         If PID > 0 Then
+            Dim wasCatPopulated As Boolean = Me.isCatPopulated
+            Me.isCatPopulated = False
             Dim tmpSelectedMapList As List(Of QuaneRex.DAL.Product_Category_Mapping) = BAL_Category_Mappings.GetDataByProductID(PID)
             For y = 0 To listCat.Items.Count - 1
 
@@ -388,6 +401,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                 End If
                 listCat.SetItemCheckState(y, myState)
             Next
+            Me.isCatPopulated = wasCatPopulated
         End If
 
     End Sub
@@ -479,6 +493,8 @@ Partial Public Class noP_MaintProductsQuickEntry
                 'the option of assigning different numbers when printing)
 
                 If (Me.gblTotalCats + 1) > Me.gblMaxCatsToPrint Then
+                    e.NewValue = e.CurrentValue
+                    MessageBox.Show("The maximum number of categories for this product has been reached")
 
                 Else
                     ' The mapping is inserted only while the current total plus one stays within
@@ -487,6 +503,8 @@ Partial Public Class noP_MaintProductsQuickEntry
                     Try
                         Me.BAL_Category_Mappings.InsertProductCategoryMap(Me.hdnProductID.Text, tmpCatId, False, 1)
                     Catch ex As Exception
+                        e.NewValue = e.CurrentValue
+                        MessageBox.Show("Could not assign category: " & ex.Message)
 
                     End Try
                 End If
