@@ -11,8 +11,8 @@ Partial Public Class noP_MaintProductsQuickEntry
     Friend WithEvents gvAttrMaster As Telerik.WinControls.UI.MasterGridViewTemplate
 
     ''' <summary>
-    ''' Column names are the keys used for every cell lookup in this form. Errors are ignored, so a
-    ''' failure while loading the attribute list leaves only the columns added before it.
+    ''' Column names are the keys used for every cell lookup in this form. Errors are ignored; a
+    ''' failure while loading the attribute list leaves the name column without choices.
     ''' </summary>
     Sub AddGvattColumns(ByVal gv As RadGridView)
         Try
@@ -23,7 +23,10 @@ Partial Public Class noP_MaintProductsQuickEntry
             gv.Columns.Add(column1)
             'cmbAttr
             Dim cmbAttrx As New GridViewComboBoxColumn("cmbattr", "cmbattr")
-            cmbAttrx.DataSource = svcAttributes.GetAttributes()
+            Try
+                cmbAttrx.DataSource = svcAttributes.GetAttributes()
+            Catch exAttr As Exception
+            End Try
             cmbAttrx.ValueMember = "Id"
             cmbAttrx.DisplayMember = "Name"
             cmbAttrx.HeaderText = "Name"
@@ -173,7 +176,7 @@ Partial Public Class noP_MaintProductsQuickEntry
 
             ElseIf Not e.Row.Cells("cmbattr").Value = Nothing Then
                 'add AttributeValue to PVAV_Mapping and ProductAttributeValue...
-                Dim colNameValue As String = e.Value
+                Dim colNameValue As String = value
                 iGetProductAttrMapValue = 0
                 GetPVAVMap = svcAttributes.Get_PVAVMapByProductIdandProductAttributeId(hdnProductID.Text, AtID)
                 ' An existing mapping for this product and attribute is reused; if several are
@@ -199,7 +202,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                     obj.ValidationMinLength = ValidationMinLength
                     'create new entry and save new entry Id
                     Try
-                        ' If this insert throws, the error is ignored and the mapping id stays 0,
+                        ' If this insert throws, the error is shown and the mapping id stays 0,
                         ' so no attribute value is inserted below.
                         iGetProductAttrMapValue = svcAttributes.InsertProduct_ProductAttribute_Mapping(obj)
                         'Update colType of the rows with this attribute
@@ -210,6 +213,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                         Next
                         Me.gvAttrMaster.Refresh()
                     Catch ex As Exception
+                        MessageBox.Show(ex.Message)
                     End Try
                 End If
 
@@ -233,6 +237,7 @@ Partial Public Class noP_MaintProductsQuickEntry
                     ' the update branch and lets a row delete find its value.
                     e.Row.Cells("colAttrValueId").Value = attvalueid
                     e.Row.Cells("colAtId").Value = AtID
+                    e.Row.Cells("colPVMapId").Value = iGetProductAttrMapValue
                 End If
             End If
         End If
@@ -247,10 +252,12 @@ Partial Public Class noP_MaintProductsQuickEntry
         ' A row that was never saved has no value id, which converts to 0 here.
         Dim iRowVAId As Integer = e.Rows(0).Cells("colAttrValueId").Value
         Try
-            ' Only the attribute value is deleted; its mapping stays. Errors are ignored and the
-            ' row still leaves the grid, because the event is not cancelled.
+            ' Only the attribute value is deleted; its mapping stays. If the delete fails, the
+            ' error is shown and the row stays in the grid, because the event is cancelled.
             svcAttributes.DeleteProductAttributeValuesById(iRowVAId)
         Catch ex As Exception
+            e.Cancel = True
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Sub chkIsDownload_CheckedChanged(sender As Object, e As System.EventArgs) Handles chkIsDownload.CheckedChanged
