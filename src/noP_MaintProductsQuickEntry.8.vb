@@ -182,11 +182,11 @@ Partial Public Class noP_MaintProductsQuickEntry
         End If
 
         'remove the extension from the filename
-        Dim pos As Integer = InStr(newFile.Name, ".", vbTextCompare)
-        ' InStr finds the first dot, so everything after it is dropped from the stored name while
-        ' FileInfo.Extension keeps only the last part. For "manual.v2.pdf", pos is 7, Filename is
-        ' "manual" and Extension is ".pdf".
-        Dim filenameExt As String = Mid(newFile.Name, 1, pos - 1)
+        Dim pos As Integer = InStrRev(newFile.Name, ".")
+        ' InStrRev finds the last dot, so only the part FileInfo.Extension keeps is dropped from
+        ' the stored name. For "manual.v2.pdf", pos is 10, Filename is "manual.v2" and Extension
+        ' is ".pdf". A name with no dot is stored whole.
+        Dim filenameExt As String = If(pos > 0, Mid(newFile.Name, 1, pos - 1), newFile.Name)
 
         Dim fs As New FileStream(DownloadFileName, FileMode.Open)
         ' VB array bounds are inclusive, so a 1,000-byte file gives imageData(999), which holds
@@ -222,7 +222,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 
@@ -244,8 +244,8 @@ Partial Public Class noP_MaintProductsQuickEntry
         End If
 
         'remove the extension from the filename
-        Dim pos As Integer = InStr(newFile.Name, ".", vbTextCompare)
-        Dim filenameExt As String = Mid(newFile.Name, 1, pos - 1)
+        Dim pos As Integer = InStrRev(newFile.Name, ".")
+        Dim filenameExt As String = If(pos > 0, Mid(newFile.Name, 1, pos - 1), newFile.Name)
 
         Dim fs As New FileStream(DownloadFileName, FileMode.Open)
         Dim imageData(fs.Length - 1) As Byte
@@ -271,7 +271,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
 
 
@@ -292,7 +292,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             ' stored record.
             pg.Controls("lblhdnDownloadID").Text = "0"
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
     Private Sub btnRemoveSampleDownload_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRemoveSampleDownload.Click
@@ -341,7 +341,8 @@ Partial Public Class noP_MaintProductsQuickEntry
 
         Else
             ' Each match overwrites the editor, so the last value wins. If nothing matches, the
-            ' editor keeps whatever it showed before.
+            ' editor is left empty.
+            fck1.HtmlContent = ""
             For Each p As LocalizedProperty In svcLanguage.GetLocalizedPropertiesForProductIDandLanguageIDandLocale( _
                 ddLanguage.SelectedValue, tmpProductID, "Product", "FullDescription")
                 fck1.HtmlContent = p.LocaleValue
