@@ -113,9 +113,9 @@ Partial Public Class noP_frmConfig
             Next
 
 
-            ' Only the typed version is compared, trimmed, and only after the query succeeds.
+            ' The typed version and the database version are compared, trimmed, and only after the query succeeds.
             ' "3.9" is rejected even though it means the same number.
-            If Trim(txtnopCVersion.Text) <> "3.90" Then
+            If Trim(txtnopCVersion.Text) <> "3.90" OrElse Trim(strControlName) <> "3.90" Then
 
                 lblerr.Text = "Error!  You can only connect to a nopCommerce database version 3.90 using this QuaneRex version.   If you need to maintain a nopCommerce database that is not version 3.90 please get the appropriate version of QuaneRex at http://www.product-downloads.example."
                 btnSet.Enabled = False
@@ -135,6 +135,7 @@ Partial Public Class noP_frmConfig
         Catch ex As Exception
 
             lblerr.Text = "TEST Failed!  You are not able to open this database, error is " & ex.Message
+            btnSet.Enabled = False
 
 
             lblerr.ForeColor = Color.DarkRed
@@ -452,9 +453,10 @@ Partial Public Class noP_frmConfig
     End Sub
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
 
-        ' The dialog result is not checked. On Cancel, SelectedPath keeps its previous value,
-        ' empty the first time, and that value is saved.
-        FolderBrowserDialog1.ShowDialog()
+        ' On Cancel nothing is changed or saved.
+        If FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+            Exit Sub
+        End If
 
         txtLocalImages.Text = FolderBrowserDialog1.SelectedPath
 
@@ -580,10 +582,11 @@ Partial Public Class noP_frmConfig
     End Sub
 
     ''' <summary>
-    ''' CheckedChanged fires on both checking and unchecking, and this handler does not test
-    ''' rbSQL.Checked, so it also runs when rbSQL is cleared.
+    ''' CheckedChanged fires on both checking and unchecking; this handler acts only when
+    ''' rbSQL is checked.
     ''' </summary>
     Private Sub rbSQL_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbSQL.CheckedChanged
+        If Not rbSQL.Checked Then Exit Sub
 
         txtWinAuthUserName.Enabled = False
         rbWindows.Checked = False
@@ -593,6 +596,7 @@ Partial Public Class noP_frmConfig
     End Sub
 
     Private Sub rbWindows_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbWindows.CheckedChanged
+        If Not rbWindows.Checked Then Exit Sub
 
 
         txtUserName.Enabled = False
