@@ -104,6 +104,7 @@ Public Class noP_frmImportLanguages
                 ' On a read failure the sheet name and error are shown and the grid keeps its
                 ' previous contents.
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat1", "") & sheetname & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                con.Close()
                 Exit Sub
             End Try
 
@@ -222,6 +223,8 @@ Public Class noP_frmImportLanguages
             Catch ex As Exception
                 MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportLang1", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
                 Exit Sub
+            Finally
+                con.Close()
             End Try
             AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv46", "") & System.DateTime.Now)
             If dt.Rows.Count > 0 Then
@@ -234,7 +237,6 @@ Public Class noP_frmImportLanguages
 
             AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv48", "") & System.DateTime.Now)
 
-            con.Close()
         End If
     End Sub
     ''' <summary>
@@ -253,7 +255,7 @@ Public Class noP_frmImportLanguages
         For Each row As DataRow In dt.Rows
             ' Only rows whose ProcessThis cell reads True are imported. Every other row is skipped
             ' without a list entry.
-            If row("ProcessThis") = "True" Then
+            If Not IsDBNull(row("ProcessThis")) AndAlso row("ProcessThis") = "True" Then
                 Dim LanguageId As Integer = 0
                 Dim SKU As String = ""
                 Dim ProductName As String = ""
@@ -268,8 +270,7 @@ Public Class noP_frmImportLanguages
                 Try
 
 
-                    ' If any cell fails to read, the fields not yet read keep their empty
-                    ' defaults, LanguageId stays 0, and the row still goes on to validation.
+                    ' If any cell fails to read, the error is shown and the row is skipped.
                     LanguageId = (row("LanguageId"))
                     SKU = cmn.replNulls(row("SKU"))
                     ProductName = cmn.replNulls(row("ProductName"))
@@ -283,6 +284,7 @@ Public Class noP_frmImportLanguages
                     VariantDescription = cmn.replNulls(row("VariantDescription"))
                 Catch ex As Exception
                     MsgBox(" Error Encountered.   Error is " & ex.Message)
+                    Continue For
 
                 End Try
                 'now validate language
@@ -313,7 +315,9 @@ Public Class noP_frmImportLanguages
                             ProcessLanguageValue(LanguageId, p.Id, "ProductVariant", "Description", VariantDescription, SKU)
                             ' Keeps the product's URL record for this language in step with the
                             ' imported name and search-engine name.
-                            svcUrlRec.InsertOrUpdateUrlRecord(p.Id, LanguageId, "Product", ProductName, SearchEngineName, False)
+                            If chkAttr1.Checked = False Then
+                                svcUrlRec.InsertOrUpdateUrlRecord(p.Id, LanguageId, "Product", ProductName, SearchEngineName, False)
+                            End If
 
                         Next
                     Else
