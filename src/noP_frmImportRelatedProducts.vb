@@ -73,6 +73,7 @@ Public Class noP_frmImportRelatedProducts
             Catch ex As Exception
                 ' When the sheet cannot be read, the grid keeps its previous contents.
                 MessageBox.Show("Please Select a Valid File", "ERROR", MessageBoxButtons.OK)
+                conn.Close()
                 Exit Sub
             End Try
             rg.DataSource = tbl
@@ -195,6 +196,7 @@ Public Class noP_frmImportRelatedProducts
                 ext = "xls"
             End Try
             Dim conn As ExcelConnection = GetConnection(fileName, ext, True)
+            Try
             Dim cmd As New ExcelCommand("RelatedProducts", conn)
             Dim adapter As New ExcelDataAdapter(cmd)
             Dim tbl As New DataTable()
@@ -216,7 +218,9 @@ Public Class noP_frmImportRelatedProducts
             End If
 
             AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv48", "") & Now())
-            conn.Close()
+            Finally
+                conn.Close()
+            End Try
         End If
 
     End Sub
@@ -239,7 +243,7 @@ Public Class noP_frmImportRelatedProducts
         For Each dr As DataRow In dt.Rows
             ' Only rows whose ProcessThis cell equals "True" are handled. Any other value skips
             ' the row.
-            If dr("ProcessThis") = "True" Then
+            If dr("ProcessThis").ToString() = "True" Then
                 AttrPos1 = 1
 
                 gblid = 0
@@ -247,7 +251,7 @@ Public Class noP_frmImportRelatedProducts
                 Select Case AttrPos1
                     Case 1
                         ' get the parentID
-                        gblid = GetProductIdBySku(dr("ParentProductSku").Trim)
+                        gblid = GetProductIdBySku(dr("ParentProductSku").ToString().Trim)
                         If gblid > 0 Then
                             AttrPos1 = 2
 
@@ -255,7 +259,7 @@ Public Class noP_frmImportRelatedProducts
                             ' When the parent is missing, 23 keeps the While loop from running, so
                             ' the whole row is skipped.
                             AttrPos1 = 23
-                            AddToListview("Parent Product Not Valid, cannot find Sku " + dr("ParentProductSku").Trim)
+                            AddToListview("Parent Product Not Valid, cannot find Sku " + dr("ParentProductSku").ToString().Trim)
 
                         End If
                     Case Else
@@ -273,7 +277,7 @@ Public Class noP_frmImportRelatedProducts
 
                                 ' p is 0 when the SKU is not found. The insert below only runs
                                 ' when p > 0.
-                                p = GetProductIdBySku(dr(AttrPos1).Trim)
+                                p = GetProductIdBySku(dr(AttrPos1).ToString().Trim)
 
                                 ' Existing parent-to-related mappings are never inserted twice,
                                 ' including when the same SKU repeats within a row.
@@ -296,7 +300,7 @@ Public Class noP_frmImportRelatedProducts
 
                                             Try
                                                 svcProduct.InsertRelatedProduct(Obj)
-                                                AddToListview("Created Relationship, Parent " & dr("ParentProductSku").Trim & ", Related " & dr(AttrPos1).Trim)
+                                                AddToListview("Created Relationship, Parent " & dr("ParentProductSku").ToString().Trim & ", Related " & dr(AttrPos1).ToString().Trim)
                                             Catch ex As Exception
                                                 If ex.InnerException IsNot Nothing Then
                                                     AddToListview("Error Creating Relationship, error is " & ex.InnerException.ToString)
@@ -308,7 +312,7 @@ Public Class noP_frmImportRelatedProducts
                                             End Try
                                         End If
                                     Else
-                                        AddToListview("Would Have Created Relationship, Parent " & dr("ParentProductSku").Trim & ", Related " & dr(AttrPos1).Trim)
+                                        AddToListview("Would Have Created Relationship, Parent " & dr("ParentProductSku").ToString().Trim & ", Related " & dr(AttrPos1).ToString().Trim)
 
                                     End If
                                 End If
