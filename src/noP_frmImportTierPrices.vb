@@ -69,6 +69,7 @@ Public Class noP_frmImportTierPrices
                 dataAdapter.Fill(dt)
             Catch ex As Exception
                 System.Windows.Forms.MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat1", "") & sheetname & ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), System.Windows.Forms.MessageBoxButtons.OK)
+                excelConnection.Close()
                 Exit Sub
             End Try
 
@@ -200,6 +201,7 @@ Public Class noP_frmImportTierPrices
             End Try
 
             Dim excelConnection As ExcelConnection = GetConnection(filePath, format, True)
+            Try
             Dim excelCommand As New ExcelCommand("QuaneRexTierPrices", excelConnection)
             Dim dataAdapter As New ExcelDataAdapter(excelCommand)
 
@@ -218,7 +220,9 @@ Public Class noP_frmImportTierPrices
                 AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv47", ""))
             End If
             AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv48", "") & DateTime.Now)
-            excelConnection.Close()
+            Finally
+                excelConnection.Close()
+            End Try
         Else
 
         End If
@@ -279,7 +283,7 @@ Public Class noP_frmImportTierPrices
                     End Try
                 End Try
 
-                If QuantityIsOK And PriceIsOK Then
+                If QuantityIsOK And PriceIsOK And Not IsDBNull(dr("ProductId")) Then
                     ProductId = dr("ProductId")
 
                     Dim TierPrice As New QuaneRex.DAL.TierPrice
