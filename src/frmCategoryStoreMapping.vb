@@ -125,7 +125,8 @@ Public Class frmCategoryStoreMapping
         End If
 
 
-        svcStore.UpdateLimitedToStoresFlagByEntityName("Category", CatID, blnLimitToStores)
+        ' A removal leaves the flag set while the category is still mapped to another store.
+        svcStore.UpdateLimitedToStoresFlagByEntityName("Category", CatID, blnLimitToStores OrElse svcStore.HasStoreMapping(CatID, "Category"))
 
         Dim Categories As List(Of Category) = BAL_Categories.GetDataOrderByParentID(CatID)
 

@@ -179,7 +179,9 @@ Public Class frmManufacturerStoreMapping
                     Dim lcStoreID As Integer = CType(selnode.Parent.Name, Integer)
                     Try
                         Call SetStoreMappings("remove", lcCatID, lcStoreID)
-                        svcStore.UpdateLimitedToStoresFlagByEntityName("Manufacturer", lcCatID, False)
+                        If Not svcStore.HasStoreMapping(lcCatID, "Manufacturer") Then
+                            svcStore.UpdateLimitedToStoresFlagByEntityName("Manufacturer", lcCatID, False)
+                        End If
 
                     Catch ex As Exception
 

@@ -233,8 +233,10 @@ Public Class noP_MaintProductStoreMapping
 
                 Try
                     svcStore.DeleteStoreMapByStoreIdEntityId(CatID, ProdID, "Product")
-                    ' Each removal clears the product's limited-to-stores flag.
-                    svcStore.UpdateLimitedToStoresFlagByEntityName("Product", ProdID, False)
+                    ' The product's limited-to-stores flag is cleared once no store mapping is left.
+                    If Not svcStore.HasStoreMapping(ProdID, "Product") Then
+                        svcStore.UpdateLimitedToStoresFlagByEntityName("Product", ProdID, False)
+                    End If
                 Catch ex As Exception
 
                 End Try
