@@ -97,7 +97,7 @@ Partial Public Class frmImportXLSNew
                     If myImageFilename.ToString <> "" Then
                             If IO.File.Exists(myImageFilename.Trim) Then
                                 Try
-                                    mFS = New IO.FileStream(myImageFilename, IO.FileMode.Open)
+                                    mFS = New IO.FileStream(myImageFilename, IO.FileMode.Open, IO.FileAccess.Read)
                                     ReDim mBytes(mFS.Length)
                                     mFS.Read(mBytes, 0, mFS.Length)
                                     mFS.Close()
@@ -130,7 +130,7 @@ Partial Public Class frmImportXLSNew
             ' result goes to the not-found message below.
             If Len(myImageFilename.Trim) > 0 And IO.File.Exists(myImageFilename.Trim) Then
                 Try
-                    mFS = New IO.FileStream(myImageFilename, IO.FileMode.Open)
+                    mFS = New IO.FileStream(myImageFilename, IO.FileMode.Open, IO.FileAccess.Read)
                     ' ReDim takes the upper bound, not the count, so a 2048-byte file needs
                     ' mBytes(2047) to get indices 0 to 2047.
                     ReDim mBytes(mFS.Length - 1)

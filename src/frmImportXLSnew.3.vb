@@ -169,7 +169,7 @@ Partial Public Class frmImportXLSNew
                                     ' In test mode each local image is read in full only to prove
                                     ' it opens and reads, and the bytes are then discarded. Read
                                     ' errors are logged but do not add to intTotExcept.
-                                    fs = New FileStream(fullimagepath, FileMode.Open)
+                                    fs = New FileStream(fullimagepath, FileMode.Open, FileAccess.Read)
                                     ' VB array bounds give the last index. A file larger than
                                     ' Integer.MaxValue makes CInt throw, and the Catch below logs it.
                                     fileDataByte = New [Byte](CInt(fs.Length) - 1) {}
@@ -299,7 +299,7 @@ Partial Public Class frmImportXLSNew
                             If System.IO.File.Exists(fullimagepath.Trim) = True Then
 
                                 Try
-                                    fs = New FileStream(fullimagepath, FileMode.Open)
+                                    fs = New FileStream(fullimagepath, FileMode.Open, FileAccess.Read)
                                     fileDataByte = New [Byte](CInt(fs.Length) - 1) {}
                                     fs.Read(fileDataByte, 0, CInt(fs.Length))
                                     fs.Close()

@@ -252,7 +252,7 @@ Public Class noP_MaintImages
 
             ' The loop runs from 1, so each file is at index x - 1.
             For x As Integer = 1 To MyFiles.Length
-                Dim fs As New FileStream(MyFiles(x - 1), FileMode.Open)
+                Dim fs As New FileStream(MyFiles(x - 1), FileMode.Open, FileAccess.Read)
                 Dim img_bytes(fs.Length - 1) As Byte
                 fs.Read(img_bytes, 0, fs.Length)
                 fs.Close()
@@ -501,7 +501,7 @@ Public Class noP_MaintImages
             MyFiles = e.Data.GetData(DataFormats.FileDrop)
 
             For x As Integer = 1 To MyFiles.Length
-                Dim fs As New FileStream(MyFiles(x - 1), FileMode.Open)
+                Dim fs As New FileStream(MyFiles(x - 1), FileMode.Open, FileAccess.Read)
                 Dim img_bytes(fs.Length - 1) As Byte
                 fs.Read(img_bytes, 0, fs.Length)
                 fs.Close()
@@ -572,7 +572,7 @@ Public Class noP_MaintImages
             For Each filename As String In MyFiles.FileNames
                 ' A file that cannot be opened throws outside the Try and stops the remaining
                 ' files.
-                Dim fs As New FileStream(filename, FileMode.Open)
+                Dim fs As New FileStream(filename, FileMode.Open, FileAccess.Read)
                 Dim img_bytes(fs.Length - 1) As Byte
                 fs.Read(img_bytes, 0, fs.Length)
                 fs.Close()

@@ -379,7 +379,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             Dim theId As String = ProductPictureIDTextbox.Text
             Dim ProductId As String = hdnProductID.Text
             For Each fName As String In dialog2.FileNames
-                Dim photoStream As New FileStream(fName, FileMode.Open)
+                Dim photoStream As New FileStream(fName, FileMode.Open, FileAccess.Read)
                 Dim byteArray(photoStream.Length - 1) As Byte
                 photoStream.Read(byteArray, 0, photoStream.Length)
                 photoStream.Close()
@@ -441,7 +441,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             Dim fName As String() = DirectCast(e.Data.GetData(DataFormats.FileDrop), String())
             ' Runs from 1 to Length, so index - 1 addresses the array.
             For index = 1 To fName.Length
-                Dim photoStream As New FileStream(fName(index - 1), FileMode.Open)
+                Dim photoStream As New FileStream(fName(index - 1), FileMode.Open, FileAccess.Read)
                 Dim byteArray(photoStream.Length - 1) As Byte
                 photoStream.Read(byteArray, 0, photoStream.Length)
                 photoStream.Close()

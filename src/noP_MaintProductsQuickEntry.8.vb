@@ -188,7 +188,7 @@ Partial Public Class noP_MaintProductsQuickEntry
         ' is ".pdf". A name with no dot is stored whole.
         Dim filenameExt As String = If(pos > 0, Mid(newFile.Name, 1, pos - 1), newFile.Name)
 
-        Dim fs As New FileStream(DownloadFileName, FileMode.Open)
+        Dim fs As New FileStream(DownloadFileName, FileMode.Open, FileAccess.Read)
         ' VB array bounds are inclusive, so a 1,000-byte file gives imageData(999), which holds
         ' exactly 1,000 bytes.
         Dim imageData(fs.Length - 1) As Byte
@@ -247,7 +247,7 @@ Partial Public Class noP_MaintProductsQuickEntry
         Dim pos As Integer = InStrRev(newFile.Name, ".")
         Dim filenameExt As String = If(pos > 0, Mid(newFile.Name, 1, pos - 1), newFile.Name)
 
-        Dim fs As New FileStream(DownloadFileName, FileMode.Open)
+        Dim fs As New FileStream(DownloadFileName, FileMode.Open, FileAccess.Read)
         Dim imageData(fs.Length - 1) As Byte
         fs.Read(imageData, 0, fs.Length)
         fs.Close()

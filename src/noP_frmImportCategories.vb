@@ -363,7 +363,7 @@ Public Class noP_frmImportCategories
         Dim bindata() As Byte = Nothing
 
         Try
-            fs = New FileStream(myImage, FileMode.Open)
+            fs = New FileStream(myImage, FileMode.Open, FileAccess.Read)
             ReDim bindata(fs.Length - 1)
             fs.Read(bindata, 0, fs.Length)
             fs.Close()
