@@ -270,7 +270,7 @@ Partial Public Class frmImportXLSNew
                 .AvailableStartDateTimeUtc = CDate("1/1/1900")
 
                 .CallForPrice = tmpCallForPrice
-                .CreatedOnUtc = Now
+                .CreatedOnUtc = Date.UtcNow
                 .CustomerEntersPrice = tmpCustomerEntersPrice
                 .DisableWishlistButton = tmpDisableWishlistButton
                 .RecurringCycleLength = tmpCycleLength

@@ -57,7 +57,7 @@ Partial Public Class frmImportXLSNew
             newItem.AvailableStartDateTimeUtc = CDate("1/1/1900") 'AvailableStartDateTimeUtc
 
             newItem.CallForPrice = tmpCallForPrice 'CallForPrice
-            newItem.CreatedOnUtc = Now 'CreatedOnUtc
+            newItem.CreatedOnUtc = Date.UtcNow 'CreatedOnUtc
             newItem.CustomerEntersPrice = tmpCustomerEntersPrice 'CustomerEntersPrice
             newItem.DisableWishlistButton = tmpDisableWishlistButton 'DisableWishlistButton
             newItem.RecurringCycleLength = tmpCycleLength 'RecurringCycleLength

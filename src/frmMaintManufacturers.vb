@@ -413,7 +413,7 @@ Public Class frmMaintManufacturers
                 cman.SubjectToAcl = chkAcl.Checked
 
                 cman.PictureId = PictureIdTextBox.Text
-                cman.UpdatedOnUtc = Now()
+                cman.UpdatedOnUtc = Date.UtcNow
 
                 ' The URL record is written before the manufacturer update and outside its Try.
                 svcUrlRec.InsertOrUpdateUrlRecord(lblPID.Text, 0, "Manufacturer", NameTextBox.Text, SeNameTextBox.Text, False)
@@ -447,8 +447,8 @@ Public Class frmMaintManufacturers
                     nman.PriceRanges = PriceRangesTextBox.Text
                     nman.Published = PublishedCheckBox.Checked
                     nman.PictureId = PictureIdTextBox.Text
-                    nman.CreatedOnUtc = Now()
-                    nman.UpdatedOnUtc = Now()
+                    nman.CreatedOnUtc = Date.UtcNow
+                    nman.UpdatedOnUtc = Date.UtcNow
 
                 Try
                     ' Holding the new id here means a second Save updates this record instead of

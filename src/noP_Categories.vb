@@ -581,7 +581,7 @@ Public Class noP_Categories
             oldRec.Published = PublishedCheckBox.Checked
             oldRec.ShowOnHomePage = ShowOnHomePageCheckBox.Checked
             oldRec.PictureId = PictureIdTextBox.Text
-            oldRec.UpdatedOnUtc = Date.Now
+            oldRec.UpdatedOnUtc = Date.UtcNow
             Try
                 BAL_Categories.UpdateCategory(oldRec)
                 lblConfirm.Text = "Changes Were Saved Sucessfully"
@@ -608,8 +608,8 @@ Public Class noP_Categories
             newrec.Published = PublishedCheckBox.Checked
             newrec.ShowOnHomePage = ShowOnHomePageCheckBox.Checked
             newrec.PictureId = PictureIdTextBox.Text
-            newrec.CreatedOnUtc = Date.Now
-            newrec.UpdatedOnUtc = Date.Now
+            newrec.CreatedOnUtc = Date.UtcNow
+            newrec.UpdatedOnUtc = Date.UtcNow
             Try
                 ' InsertCategory returns the new Id. Storing it in lblPID lets the URL record use
                 ' it and lets SetTreeview select the new node.

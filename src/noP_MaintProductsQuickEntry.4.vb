@@ -77,7 +77,7 @@ Partial Public Class noP_MaintProductsQuickEntry
             ' A creation time that is not a valid date becomes the current local time, which is
             ' then stored in CreatedOnUtc.
             If Not IsDate(tmpCreatedOn) Then
-                tmpCreatedOn = Now
+                tmpCreatedOn = Date.UtcNow
             End If
             Dim tmpSKU As String = SKUTextBox.Text
 
