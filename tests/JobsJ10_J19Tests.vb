@@ -102,8 +102,9 @@ Public Class JobsJ10_J19Tests
     ''' Runs a mapping screen (trees tvcat1 and tvProducts): the product found by the tag is selected and dropped on
     ''' the target's node, then its copy under the target is selected and dropped back; count gives the mapping rows.
     ''' </summary>
-    Private Sub MapAndUnmap(link As String, targetId As Integer, count As Func(Of Integer, Integer))
+    Private Sub MapAndUnmap(link As String, targetId As Integer, count As Func(Of Integer, Integer), Optional made As Action(Of Integer) = Nothing)
         Dim p = NewProduct("Map")
+        If made IsNot Nothing Then made(p)
         Dim f = Open(Of Form)(link)
         Find(Of TextBox)(f, "txtSearchBy").Text = tag
         Find(Of Button)(f, "btnLoadProducts").PerformClick()
@@ -171,6 +172,27 @@ Public Class JobsJ10_J19Tests
             Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Product WHERE Name = @p0", "Over Limit " & tag)))
         Finally
             Sql("DELETE FROM Category WHERE Id = @p0", catId)
+        End Try
+    End Sub
+
+    ''' <summary>J10: a product mapped to a subcategory loads with that category ticked, and loading it writes no mapping.</summary>
+    <Fact>
+    Public Sub J10_QuickEntryLoadsASubcategoryMappingWithoutWritingIt()
+        Dim top = CInt(Sql("INSERT INTO Category (Name) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "Top " & tag))
+        Dim child = CInt(Sql("INSERT INTO Category (Name, ParentCategoryId) VALUES (@p0, @p1); SELECT CAST(SCOPE_IDENTITY() AS int)", "Sub " & tag, top))
+        Try
+            Dim p = NewProduct("Sub")
+            Sql("INSERT INTO Product_Category_Mapping (ProductId, CategoryId, IsFeaturedProduct, DisplayOrder) VALUES (@p0, @p1, 0, 1)", p, child)
+            Dim f = Open(Of noP_MaintProductsQuickEntry)("lblProductQuickEntry")
+            Find(Of TextBox)(f, "txtSearchBy").Text = tag
+            Find(Of Button)(f, "btnGetProducts").PerformClick()
+            Dim pg = Find(Of RadPageView)(f, "pg")
+            pg.SelectedPage = pg.Pages("pgCat")
+            Dim list = Find(Of CheckedListBox)(f, "listCat")
+            Assert.True(list.GetItemChecked(list.Items.Cast(Of Object)().Select(Function(o) o.ToString()).ToList().FindIndex(Function(s) s.EndsWith("(Id=" & child & ")"))))
+            Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM Product_Category_Mapping WHERE ProductId = @p0", p)))
+        Finally
+            Sql("DELETE FROM Category WHERE Id IN (@p0, @p1)", top, child)
         End Try
     End Sub
 
@@ -264,13 +286,23 @@ Public Class JobsJ10_J19Tests
     <Fact>
     Public Sub J15_ProductDroppedOnAStoreIsLimitedToItAndDroppedBackFreed()
         Dim store = CInt(Sql("INSERT INTO Store (Name) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "Store " & tag))
+        Dim other = CInt(Sql("INSERT INTO Store (Name) VALUES (@p0); SELECT CAST(SCOPE_IDENTITY() AS int)", "Other " & tag))
         Try
             ' The count is the mapping rows, and only while the product is flagged LimitedToStores.
             MapAndUnmap("lblProductStoreMapping", store, Function(p) If(CBool(Sql("SELECT LimitedToStores FROM Product WHERE Id = @p0", p)),
                 CInt(Sql("SELECT COUNT(*) FROM StoreMapping WHERE EntityName = 'Product' AND EntityId = @p0 AND StoreId = @p1", p, store)), 0))
+
+            ' A product still mapped to another store stays limited to stores when dropped back from this one.
+            Dim kept = 0
+            MapAndUnmap("lblProductStoreMapping", store, Function(p) CInt(Sql("SELECT COUNT(*) FROM StoreMapping WHERE EntityName = 'Product' AND EntityId = @p0 AND StoreId = @p1", p, store)),
+                        Sub(p)
+                            kept = p
+                            Sql("INSERT INTO StoreMapping (EntityId, EntityName, StoreId) VALUES (@p0, 'Product', @p1)", p, other)
+                        End Sub)
+            Assert.True(CBool(Sql("SELECT LimitedToStores FROM Product WHERE Id = @p0", kept)))
         Finally
-            Sql("DELETE FROM StoreMapping WHERE StoreId = @p0", store)
-            Sql("DELETE FROM Store WHERE Id = @p0", store)
+            Sql("DELETE FROM StoreMapping WHERE StoreId IN (@p0, @p1)", store, other)
+            Sql("DELETE FROM Store WHERE Id IN (@p0, @p1)", store, other)
         End Try
     End Sub
 

@@ -54,6 +54,7 @@ Public Class JobsJ21_J33Tests
                        "DELETE FROM ProductAttributeValue WHERE ProductAttributeMappingId IN (SELECT Id FROM (SELECT m.Id FROM Product_ProductAttribute_Mapping m JOIN Product p ON p.Id = m.ProductId WHERE p.Sku LIKE @p0) x)",
                        "DELETE FROM Product_ProductAttribute_Mapping WHERE ProductId IN " & ids,
                        "DELETE FROM Product_SpecificationAttribute_Mapping WHERE ProductId IN " & ids,
+                       "DELETE FROM Product_Manufacturer_Mapping WHERE ProductId IN " & ids,
                        "DELETE FROM UrlRecord WHERE EntityName = 'Product' AND EntityId IN " & ids,
                        "DELETE FROM StoreMapping WHERE EntityName = 'Product' AND EntityId IN " & ids,
                        "DELETE FROM Product WHERE Sku LIKE @p0",
@@ -234,6 +235,28 @@ Public Class JobsJ21_J33Tests
             Assert.True(f.DetermineIfSaveToExceedLicense(100 - count))
             Assert.Empty(boxes.Texts)
         End Using
+    End Sub
+
+    ''' <summary>J27: a row's ParentGroupedSku names the parent inserted above it, and every manufacturer of its ManufacturerList is mapped.</summary>
+    <Fact>
+    Public Sub J27_ProductImportFindsTheParentBySkuAndMapsEveryManufacturer()
+        Dim parent = "J13P-" & tag, child = "J13C-" & tag
+        Dim man = Function(name As String) CInt(Sql("INSERT INTO Manufacturer (Name, ManufacturerTemplateId, Published, Deleted, DisplayOrder, CreatedOnUtc, UpdatedOnUtc) " &
+                                                    "VALUES (@p0, 1, 1, 0, 1, GETUTCDATE(), GETUTCDATE()); SELECT CAST(SCOPE_IDENTITY() AS int)", name & " " & tag))
+        Dim m1 = man("Maker1"), m2 = man("Maker2")
+        Dim file = ProductSheet(
+            New DAL.vwExcelExport With {.Sku = parent, .Name = "Set " & tag, .Published = True},
+            New DAL.vwExcelExport With {.Sku = child, .Name = "Part " & tag, .Published = True, .ParentGroupedSku = parent, .ManufacturerList = m1 & ";" & m2, .ProcessManufacturers = True})
+        Using f As New frmImportXLSNew, boxes As New Boxes
+            f.Show()
+            Find(Of TextBox)(f, "txtImport").Text = file
+            OpenPage(f, "pgLoadProducts")
+            Find(Of CheckBox)(f, "chkRunTest").Checked = False
+            RunImport(f, "btnProductImport")
+        End Using
+        Dim childId = Sql("SELECT Id FROM Product WHERE Sku = @p0", child)
+        Assert.Equal(CInt(Sql("SELECT Id FROM Product WHERE Sku = @p0", parent)), CInt(Sql("SELECT ParentGroupedProductId FROM Product WHERE Sku = @p0", child)))
+        Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM Product_Manufacturer_Mapping WHERE ProductId = @p0 AND ManufacturerId IN (@p1, @p2)", childId, m1, m2)))
     End Sub
 
     ''' <summary>J28: the three attribute tabs (shown without a licence, hidden for the free edition): attribute Color, mapped to the product, value Red.</summary>
