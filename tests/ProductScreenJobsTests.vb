@@ -11,7 +11,7 @@ Imports Telerik.WinControls.UI
 ''' carry a fresh tag) and removes them. Message boxes are answered with their first button (OK / Yes) by a timer.
 ''' </summary>
 <Collection("Program")>
-Public Class JobsJ10_J19Tests
+Public Class ProductScreenJobsTests
     Implements IDisposable
 
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)

@@ -5,11 +5,11 @@ Imports quaneRex
 Imports quaneRex.DAL
 
 ''' <summary>
-''' Data layer part 1 (settings, customers, stores, categories, manufacturers) against the SQL Server
+''' Data layer (settings, customers, stores, categories, manufacturers) against the SQL Server
 ''' stand-in. Each test makes its own rows (names carry a fresh suffix) and removes them.
 ''' </summary>
 <Collection("Program")>
-Public Class Dal1Tests
+Public Class DalSettingsAndCatalogueTests
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 10)
 
     <Fact>

@@ -6,13 +6,13 @@ Imports quaneRex
 Imports VM.xPort
 
 ''' <summary>
-''' Issue 13: the Excel jobs J21, J24, J27-J33 through the program's own import and export screens, on
+''' The Excel jobs J21, J24, J27-J33 through the program's own import and export screens, on
 ''' workbooks the test makes (sheets and columns as the screens read them; written by DS2XL, the program's
 ''' own export). Language 1 on the built language database; no licence file (trial).
 ''' Each test makes its own rows (names carry a fresh tag) and removes them.
 ''' </summary>
 <Collection("Program")>
-Public Class JobsJ21_J33Tests
+Public Class ExcelJobsTests
     Implements IDisposable
 
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)

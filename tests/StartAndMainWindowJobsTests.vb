@@ -12,7 +12,7 @@ Imports quaneRex
 ''' program (J1's edition, J2's Save, J9's Close) run in a runner process of their own (RunChild).
 ''' </summary>
 <Collection("Program")>
-Public Class JobsJ01_J09Tests
+Public Class StartAndMainWindowJobsTests
     Implements IDisposable
 
     Private Const FreeCode As String = "NOPFR-EN34B-NNS78-M23IU-9IDD1"
@@ -111,7 +111,7 @@ Public Class JobsJ01_J09Tests
     ''' on the same display, files and database; returns its exit code and output.
     ''' </summary>
     Private Shared Function RunChild(test As String, ByRef output As String) As Integer
-        Dim args = String.Format("""{0}"" ""{1}"" -noshadow -method ""{2}.{3}""", Application.ExecutablePath, GetType(JobsJ01_J09Tests).Assembly.Location, GetType(JobsJ01_J09Tests).FullName, test)
+        Dim args = String.Format("""{0}"" ""{1}"" -noshadow -method ""{2}.{3}""", Application.ExecutablePath, GetType(StartAndMainWindowJobsTests).Assembly.Location, GetType(StartAndMainWindowJobsTests).FullName, test)
         Dim psi As New ProcessStartInfo("mono", args) With {.UseShellExecute = False, .RedirectStandardOutput = True}
         psi.EnvironmentVariables("QX_JOB_CHILD") = test
         Using p = Process.Start(psi)

@@ -10,7 +10,7 @@ Imports quaneRex
 ''' removes them. Message boxes are answered with their first button (Yes / OK) by a timer.
 ''' </summary>
 <Collection("Program")>
-Public Class JobsJ20_J26Tests
+Public Class CategoryManufacturerStoreJobsTests
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 8)
 
     Private Shared Function Ctl(f As Form, name As String) As Object

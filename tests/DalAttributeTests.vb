@@ -5,12 +5,12 @@ Imports quaneRex
 Imports quaneRex.DAL
 
 ''' <summary>
-''' Data layer part 3 (attributes, specifications, the program's attribute groups and grid layouts, and
+''' Data layer (attributes, specifications, the program's attribute groups and grid layouts, and
 ''' the two table scripts) against the SQL Server stand-in. Names carry a fresh suffix; each test removes
 ''' the rows it made.
 ''' </summary>
 <Collection("Program")>
-Public Class Dal3Tests
+Public Class DalAttributeTests
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 10)
     Private ReadOnly attrs As New svcAttributes
     Private ReadOnly groups As New svcQuaneRexAttributes

@@ -4,11 +4,11 @@ Imports System.Data.SqlClient
 Imports quaneRex.DAL
 
 ''' <summary>
-''' Data layer part 2 (svcProduct and the views) against the SQL Server stand-in. Each test makes its own
+''' Data layer (svcProduct and the views) against the SQL Server stand-in. Each test makes its own
 ''' products (Sku and name carry a fresh suffix) and removes what it made.
 ''' </summary>
 <Collection("Program")>
-Public Class Dal2Tests
+Public Class DalProductTests
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 10)
     Private ReadOnly svc As New svcProduct
 

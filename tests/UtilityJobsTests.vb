@@ -10,7 +10,7 @@ Imports quaneRex
 ''' removals, Language Settings and Branding Preferences. Message boxes are answered by a timer on the test's thread.
 ''' </summary>
 <Collection("Program")>
-Public Class JobsJ34_J45Tests
+Public Class UtilityJobsTests
     Private ReadOnly tag As String = Guid.NewGuid().ToString("N").Substring(0, 10)
     Private Shared ReadOnly Cs As String = New EntityConnectionStringBuilder(ConfigurationManager.ConnectionStrings("nopEntities").ConnectionString).ProviderConnectionString
 
