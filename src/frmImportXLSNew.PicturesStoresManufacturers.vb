@@ -47,38 +47,34 @@ Partial Public Class frmImportXLSNew
                 ' Upper bound -1 declares a zero-length array.
                 Dim emptyByte(-1) As Byte
                 'This is all we need to do! Create an empty picture and use the ID in the map table
-                Try
-                    Dim newPic As New Picture()
-                    newPic.PictureBinary = emptyByte
-                    newPic.MimeType = "image/jpeg"
-                    newPic.IsNew = False
-                    newPic.SeoFilename = imgNameNoExt
-                    intPictureID = svcProduct.InsertPicture(newPic)
-                    Dim m As String = "Creating Image at" + myImageDir + "\" & SetImageName(intPictureID) & "for SKU " & tmpSKU
-                    ' This method can run off the UI thread, so the label is only set on the UI
-                    ' thread through Invoke.
-                    If Label1.InvokeRequired Then
-                        Dim d As New SetTextCallback(AddressOf SetText)
-                        Me.Invoke(d, New Object() {m})
-                    Else
-                        Label1.Text = m
-                    End If
+                Dim newPic As New Picture()
+                newPic.PictureBinary = emptyByte
+                newPic.MimeType = "image/jpeg"
+                newPic.IsNew = False
+                newPic.SeoFilename = imgNameNoExt
+                intPictureID = svcProduct.InsertPicture(newPic)
+                Dim m As String = "Creating Image at" + myImageDir + "\" & SetImageName(intPictureID) & "for SKU " & tmpSKU
+                ' This method can run off the UI thread, so the label is only set on the UI
+                ' thread through Invoke.
+                If Label1.InvokeRequired Then
+                    Dim d As New SetTextCallback(AddressOf SetText)
+                    Me.Invoke(d, New Object() {m})
+                Else
+                    Label1.Text = m
+                End If
 
 
-                    ' The picture folder is joined to the file name with no separator, so
-                    ' myImageDir must already end with one.
-                    Using objImageWriter As New FileStream(Me.myImageDir & SetImageName(intPictureID), FileMode.Create, FileAccess.Write)
-                        objImageWriter.Write(imgByte, 0, imgByte.Length)
-                        objImageWriter.Flush()
-                        objImageWriter.Close()
-                    End Using
-                    m = My.Forms.ClsLanguages.GetControlText(My.Forms.frmMDI.LanguageCode, "System.Message", "lv", "lv122", "") + myImageDir + "\" & SetImageName(intPictureID) & My.Forms.ClsLanguages.GetControlText(My.Forms.frmMDI.LanguageCode, "System.Message", "lv", "lv81", "") & tmpSKU
-                    objStreamWriter.WriteLine(m)
+                ' The picture folder is joined to the file name with no separator, so
+                ' myImageDir must already end with one.
+                Using objImageWriter As New FileStream(Me.myImageDir & SetImageName(intPictureID), FileMode.Create, FileAccess.Write)
+                    objImageWriter.Write(imgByte, 0, imgByte.Length)
+                    objImageWriter.Flush()
+                    objImageWriter.Close()
+                End Using
+                m = My.Forms.ClsLanguages.GetControlText(My.Forms.frmMDI.LanguageCode, "System.Message", "lv", "lv122", "") + myImageDir + "\" & SetImageName(intPictureID) & My.Forms.ClsLanguages.GetControlText(My.Forms.frmMDI.LanguageCode, "System.Message", "lv", "lv81", "") & tmpSKU
+                objStreamWriter.WriteLine(m)
 
-                    AddToListview(m)
-                Catch ex As Exception
-                    Throw
-                End Try
+                AddToListview(m)
             Else
                 Dim tmp As String
                 tmp = My.Forms.ClsLanguages.GetControlText(My.Forms.frmMDI.LanguageCode, "System.Message", "lv", "lv106", "") + tmpSKU

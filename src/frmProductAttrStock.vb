@@ -392,7 +392,6 @@ Public Class frmProductAttrStock
                 rInfo.Cells(32).Value = m.AttrValueName8
                 blnAttr8Shown = True
             End If
-            Dim rowinfo2 As New Telerik.WinControls.UI.GridViewDataRowInfo(gvAttr.MasterView)
             Dim mysLIst As SortedList = CreateSortedAttributeList(rInfo)
             ' Fills the stock and combination fields from the database. A row with no stored
             ' combination keeps them empty and is inserted on its first edit.
@@ -509,9 +508,7 @@ Public Class frmProductAttrStock
     Private Sub btnStock_Click(sender As System.Object, e As System.EventArgs) Handles btnStock.Click
         For Each i As Telerik.WinControls.UI.GridViewDataRowInfo In gvAttr.Rows
             Dim mySort As SortedList = CreateSortedAttributeList(i)
-            Dim x As New Telerik.WinControls.UI.GridViewDataRowInfo(gvAttr.MasterView)
-            x = GetStockQty(mySort, i)
-            i = x
+            GetStockQty(mySort, i)
         Next
     End Sub
 

@@ -188,22 +188,18 @@ Partial Public Class noP_MaintProductsQuickEntry
                         ' An upper bound of -1 declares a zero-length array.
                         Dim myEmptyByte(-1) As Byte
 
-                        Try
 
 
-                            Dim tmpPicture As New QuaneRex.DAL.Picture
-                            tmpPicture.PictureBinary = myEmptyByte
-                            tmpPicture.MimeType = "image/jpeg"
-                            tmpPicture.IsNew = False
-                            myPicID = Me.svcProduct.InsertPicture(tmpPicture)
+                        Dim tmpPicture As New QuaneRex.DAL.Picture
+                        tmpPicture.PictureBinary = myEmptyByte
+                        tmpPicture.MimeType = "image/jpeg"
+                        tmpPicture.IsNew = False
+                        myPicID = Me.svcProduct.InsertPicture(tmpPicture)
 
-                            Dim newFs As New System.IO.FileStream(myImageDir & SetImageName(myPicID), System.IO.FileMode.Create, System.IO.FileAccess.Write)
-                            newFs.Write(pictureData, 0, pictureData.Length)
-                            newFs.Flush()
-                            newFs.Close()
-                        Catch ex As Exception
-                            Throw
-                        End Try
+                        Dim newFs As New System.IO.FileStream(myImageDir & SetImageName(myPicID), System.IO.FileMode.Create, System.IO.FileAccess.Write)
+                        newFs.Write(pictureData, 0, pictureData.Length)
+                        newFs.Flush()
+                        newFs.Close()
 
                     Else
                         Dim tmpPicture As New QuaneRex.DAL.Picture
