@@ -112,7 +112,9 @@ Public Class ClsLanguages
                 ' Blank captions skip the lookup, so no rows are created for them.
                 If c.Text.Trim <> "" Then
                     Dim tmps As String = GetControlText(langno, myform.Name, c.GetType.ToString, c.Name, c.Text)
-                    c.Text = tmps
+                    ' Without a stored row the name and a line break come back, and the control
+                    ' keeps its own text.
+                    If tmps <> c.Name & vbCrLf Then c.Text = tmps
                 End If
 
                 If TypeOf c Is Label Then

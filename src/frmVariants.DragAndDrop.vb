@@ -410,7 +410,7 @@ Partial Public Class frmVariants
             Dim QuaneRexAttrDetailId As Integer = svcQuaneRexAttr.InsertNewAttrDetail(AttrDet)
             e.Rows(0).Cells("Id").Value = QuaneRexAttrDetailId
             ' The mapping is written only when a product was picked in gvProducts. "0" means none
-            ' was picked, and "lblpvid" is the label's unchanged designer text (a line break follows it on the form's first open).
+            ' was picked, and "lblpvid" is the label's unchanged designer text.
             If lblPVID.Text <> "0" And Not lblPVID.Text.Trim.ToLower = "lblpvid" Then
                 ''only save attrheaderDetail_pvavmapping if attr is added through choicing a variant and attr
                 ''that is, when you choice only product Attribute from graid then add to it, it should not save

@@ -26,6 +26,14 @@ Public Class LanguageDbTests
                            Assert.Equal("lblIssue8" & vbCrLf, lang.GetControlText("1", "frmIssue8", "System.Windows.Forms.Label", "lblIssue8", "Designer text"))
                            Assert.Equal("Designer text", lang.GetControlText("1", "frmIssue8", "System.Windows.Forms.Label", "lblIssue8", "Designer text"))
                            Assert.Equal(1, RowCount(cs, "frmIssue8", "lblIssue8"))
+
+                           ' A screen's control without a row keeps its own caption.
+                           Using f As New Form With {.Name = "frmNoRow"}
+                               Dim l As New Label With {.Name = "lblNoRow", .Text = "Designer text"}
+                               f.Controls.Add(l)
+                               lang.SetLabels(f)
+                               Assert.Equal("Designer text", l.Text)
+                           End Using
                        End Sub)
     End Sub
 
