@@ -31,7 +31,14 @@ Partial Public Class frmImportXLSNew
             GetFileExt = "xls"
         End Try
 
-        Dim cn As ExcelConnection = GetConnection(GetFilePath, GetFileExt, True)
+        Dim cn As ExcelConnection
+        Try
+            ' A missing, locked or non-workbook file fails here and ends the load with a message.
+            cn = GetConnection(GetFilePath, GetFileExt, True)
+        Catch ex As Exception
+            MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid15", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            Exit Sub
+        End Try
         ClearListViewAttr2("")
 
         Dim cm As New clsCommon
@@ -217,7 +224,14 @@ Partial Public Class frmImportXLSNew
             GetFileExt = "xls"
         End Try
 
-        Dim cn As ExcelConnection = GetConnection(GetFilePath, GetFileExt, True)
+        Dim cn As ExcelConnection
+        Try
+            ' A missing, locked or non-workbook file fails here and ends the load with a message.
+            cn = GetConnection(GetFilePath, GetFileExt, True)
+        Catch ex As Exception
+            MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid16", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            Exit Sub
+        End Try
         ClearListViewAttr3("")
 
         Dim cm As New clsCommon

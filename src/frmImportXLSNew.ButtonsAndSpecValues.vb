@@ -236,7 +236,14 @@ Partial Public Class frmImportXLSNew
             ext = "xls"
         End Try
 
-        Dim myExcelConnection As ExcelConnection = GetConnection(fileName, ext, True)
+        Dim myExcelConnection As ExcelConnection
+        Try
+            ' A missing, locked or non-workbook file fails here and ends the load with a message.
+            myExcelConnection = GetConnection(fileName, ext, True)
+        Catch ex As Exception
+            MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid7", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            Exit Sub
+        End Try
 
         ClearListView("")
         Dim objCommon As New clsCommon

@@ -323,8 +323,6 @@ Partial Public Class frmImportXLSNew
                 .Width = tmpWidth
 
                 .DownloadExpirationDays = tmpDownloadExpirationDays
-                .AvailableStartDateTimeUtc = tmpAvailableStartDateTimeUtc
-                .AvailableEndDateTimeUtc = tmpAvailableEndDateTimeUtc
                 .Deleted = tmpVariantDeleted
                 .DisplayOrder = tmpDisplayOrder
                 .Gtin = tmpGTIN
@@ -361,6 +359,9 @@ Partial Public Class frmImportXLSNew
 
 
                 Try
+                    ' A date text that is no date fails here and is logged as the row's failure.
+                    .AvailableStartDateTimeUtc = tmpAvailableStartDateTimeUtc
+                    .AvailableEndDateTimeUtc = tmpAvailableEndDateTimeUtc
                     ' tmpProductID is updated as well as retProductID, so later steps for this row
                     ' can read the new id from the field.
                     tmpProductID = svcProduct.InsertProductQuery(oProduct)

@@ -42,10 +42,16 @@ Partial Public Class frmImportXLSNew
         Dim conn As ExcelConnection
         ' Passing the extension lets the connection match the file type. When GetExtension failed,
         ' "xls" is assumed.
-        conn = GetConnection(importfile, strExtension, True)
+        Try
+            ' A missing, locked or non-workbook file fails here and ends the load with a message.
+            conn = GetConnection(importfile, strExtension, True)
+        Catch ex As Exception
+            MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid7", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            Exit Sub
+        End Try
 
-        ' The on-screen list is emptied before the file is opened, so a failed open still leaves
-        ' an empty list.
+        ' The on-screen list is emptied before the sheet is read, so a sheet that cannot be read
+        ' still leaves an empty list.
         ClearListView("")
 
         IsOk = True

@@ -37,7 +37,13 @@ Partial Public Class frmImportXLSNew
             extension = "xls"
         End Try
 
-        excelConnection = GetConnection(strFileName, extension, True)
+        Try
+            ' A missing, locked or non-workbook file fails here and ends the load with a message.
+            excelConnection = GetConnection(strFileName, extension, True)
+        Catch ex As Exception
+            MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid21", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            Exit Sub
+        End Try
 
         ClearListViewspec1("")
 
@@ -208,7 +214,13 @@ Partial Public Class frmImportXLSNew
         End Try
 
         ' Each loader opens its own connection to the file named in txtImport at the time it runs.
-        excelConnection = GetConnection(strFileName, extension, True)
+        Try
+            ' A missing, locked or non-workbook file fails here and ends the load with a message.
+            excelConnection = GetConnection(strFileName, extension, True)
+        Catch ex As Exception
+            MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid22", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            Exit Sub
+        End Try
 
         ClearListViewspec2("")
 
@@ -349,7 +361,13 @@ Partial Public Class frmImportXLSNew
             extension = "xls"
         End Try
 
-        excelConnection = GetConnection(strFileName, extension, True)
+        Try
+            ' A missing, locked or non-workbook file fails here and ends the load with a message.
+            excelConnection = GetConnection(strFileName, extension, True)
+        Catch ex As Exception
+            MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid23", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            Exit Sub
+        End Try
 
         ClearListViewspec3("")
 

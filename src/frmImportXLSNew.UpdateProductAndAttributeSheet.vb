@@ -111,15 +111,10 @@ Partial Public Class frmImportXLSNew
 
 
             newItem.DownloadExpirationDays = tmpDownloadExpirationDays 'DownloadExpirationDays
-            ' CDate throws if the string is empty or not a date. This is outside the Try below, so
-            ' that exception leaves UpdateProduct instead of being written to the list and results
-            ' file. The same holds for the String-to-template-id assignment above.
-            newItem.AvailableStartDateTimeUtc = CDate(tmpAvailableStartDateTimeUtc) 'AvailableStartDateTimeUtc
-            newItem.AvailableEndDateTimeUtc = CDate(tmpAvailableEndDateTimeUtc) 'AvailableEndDateTimeUtc
             ' Several fields are assigned more than once, and the last assignment wins. Deleted
             ' ends as tmpVariantDeleted. DisplayOrder ends as tmpDisplayOrder. CreatedOnUtc ends
-            ' as Now. The available start and end dates end as the two strings parsed here. Remove
-            ' the right line when changing one of these.
+            ' as Now. The available start and end dates end as the two strings parsed in the Try
+            ' below. Remove the right line when changing one of these.
             newItem.Deleted = tmpVariantDeleted 'Deleted
             newItem.DisplayOrder = tmpDisplayOrder 'DisplayOrder
             newItem.Gtin = tmpGTIN 'Gtin
@@ -154,6 +149,10 @@ Partial Public Class frmImportXLSNew
 
 
             Try
+                ' CDate throws if the string is not a date; the Catch below logs that as the row's
+                ' failure. The String-to-template-id assignment above is still outside this Try.
+                newItem.AvailableStartDateTimeUtc = CDate(tmpAvailableStartDateTimeUtc) 'AvailableStartDateTimeUtc
+                newItem.AvailableEndDateTimeUtc = CDate(tmpAvailableEndDateTimeUtc) 'AvailableEndDateTimeUtc
                 svcProduct.UpdateProductQueryByID(newItem, retProductID)
                 ' Counts only updates that did not throw. On a test run the Else branch counts
                 ' every row that reached this point, so the total means "would be updated" there.
@@ -313,7 +312,14 @@ Partial Public Class frmImportXLSNew
             Extension = "xls"
         End Try
 
-        Dim excelConn As ExcelConnection = GetConnection(fileName, Extension, True)
+        Dim excelConn As ExcelConnection
+        Try
+            ' A missing, locked or non-workbook file fails here and ends the load with a message.
+            excelConn = GetConnection(fileName, Extension, True)
+        Catch ex As Exception
+            MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid13", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            Exit Sub
+        End Try
         ' The argument is ignored. The String parameter exists only so the method fits
         ' SetTextCallback for the Invoke path.
         ClearListViewAttr1("")

@@ -167,7 +167,14 @@ Public Class noP_frmImportCategories
                 extention = "xls"
             End Try
 
-            Dim conn As VM.xPort.ExcelClient.ExcelConnection = GetConnection(fName, extention, True)
+            Dim conn As VM.xPort.ExcelClient.ExcelConnection
+            Try
+                ' A missing, locked or non-workbook file fails here and ends the load with a message.
+                conn = GetConnection(fName, extention, True)
+            Catch ex As Exception
+                MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat4", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                Exit Sub
+            End Try
 
             Dim cmdXL As New VM.xPort.ExcelClient.ExcelCommand("Categories", conn)
             Dim daXL As New VM.xPort.ExcelClient.ExcelDataAdapter(cmdXL)
@@ -183,7 +190,12 @@ Public Class noP_frmImportCategories
             ' A sheet with a header row but no data rows logs that and creates nothing.
             If dt.Rows.Count > 0 Then
                 AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv45", ""))
-                ProcessCats(dt)
+                Try
+                    ProcessCats(dt)
+                Catch ex As Exception
+                    ' A database error ends the rows here; it is listed and the finish line follows.
+                    AddToListview(ex.Message)
+                End Try
             Else
                 AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv47", ""))
             End If
@@ -200,9 +212,9 @@ Public Class noP_frmImportCategories
             AddToListview(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "lv", "lv5", ""))
         End If
         For Each r As DataRow In dt.Rows
-            ' Only rows whose ProcessThis column reads "True" are imported. The column is found by
-            ' name, which relies on HDR=True in GetConnection.
-            If r("ProcessThis") = "True" Then
+            ' Only rows whose ProcessThis column reads "True" are imported; an empty cell skips the
+            ' row. The column is found by name, which relies on HDR=True in GetConnection.
+            If r("ProcessThis").ToString = "True" Then
                 Dim i, PreviousId As Integer
                 For i = 1 To 15
                     Dim parentId As Integer = 0

@@ -214,7 +214,14 @@ Public Class noP_frmImportLanguages
             Catch ex As Exception
                 ext = "xls"
             End Try
-            Dim con As ExcelConnection = GetConnection(filepath, ext, True)
+            Dim con As ExcelConnection
+            Try
+                ' A missing, locked or non-workbook file fails here and ends the load with a message.
+                con = GetConnection(filepath, ext, True)
+            Catch ex As Exception
+                MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportLang1", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                Exit Sub
+            End Try
             Dim cmd As New ExcelCommand("Languages", con)
             Dim da As New ExcelDataAdapter(cmd)
             Dim dt As New DataTable

@@ -264,7 +264,14 @@ Public Class noP_frmImportManufacturers
             ext = "xls"
         End Try
 
-        Dim conn As VM.xPort.ExcelClient.ExcelConnection = GetConnection(filePath, ext, True)
+        Dim conn As VM.xPort.ExcelClient.ExcelConnection
+        Try
+            ' A missing, locked or non-workbook file fails here and ends the load with a message.
+            conn = GetConnection(filePath, ext, True)
+        Catch ex As Exception
+            MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportLang2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+            Exit Sub
+        End Try
         ' Same sheet name as the preview. A workbook without it fails in Fill and shows the error.
         Dim cmd As New VM.xPort.ExcelClient.ExcelCommand("QuaneRexManufacturers", conn)
         Dim da As New VM.xPort.ExcelClient.ExcelDataAdapter(cmd)
@@ -311,8 +318,8 @@ Public Class noP_frmImportManufacturers
             ' without a status message. The hidden template grid fills this column with "True" for
             ' every row.
             If dr("ProcessThis").ToString = "True" Or dr("ProcessThis").ToString = "'True" Then
-                ' A DBNull Name cell cannot be cast to String. This line sits outside the per-row
-                ' Try, so such a row ends the whole run.
+                ' A row with an empty Name cell is skipped like an unmarked one.
+                If IsDBNull(dr("Name")) Then Continue For
                 Dim mName As String = CType(dr("Name"), String)
 
                 '----------------------------------------------------------------------------------------------------------

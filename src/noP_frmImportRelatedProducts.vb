@@ -195,7 +195,14 @@ Public Class noP_frmImportRelatedProducts
             Catch ex As Exception
                 ext = "xls"
             End Try
-            Dim conn As ExcelConnection = GetConnection(fileName, ext, True)
+            Dim conn As ExcelConnection
+            Try
+                ' A missing, locked or non-workbook file fails here and ends the load with a message.
+                conn = GetConnection(fileName, ext, True)
+            Catch ex As Exception
+                MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportCat4", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                Exit Sub
+            End Try
             Try
             Dim cmd As New ExcelCommand("RelatedProducts", conn)
             Dim adapter As New ExcelDataAdapter(cmd)

@@ -200,7 +200,14 @@ Public Class noP_frmImportTierPrices
                 format = "xls"
             End Try
 
-            Dim excelConnection As ExcelConnection = GetConnection(filePath, format, True)
+            Dim excelConnection As ExcelConnection
+            Try
+                ' A missing, locked or non-workbook file fails here and ends the load with a message.
+                excelConnection = GetConnection(filePath, format, True)
+            Catch ex As Exception
+                MessageBox.Show(ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "ImportLang2", "") & ex.Message, ClsLanguages.GetControlText(frmMDI.LanguageCode, "System.Message", "msg", "LoadGrid14", ""), MessageBoxButtons.OK)
+                Exit Sub
+            End Try
             Try
             Dim excelCommand As New ExcelCommand("QuaneRexTierPrices", excelConnection)
             Dim dataAdapter As New ExcelDataAdapter(excelCommand)
@@ -238,8 +245,8 @@ Public Class noP_frmImportTierPrices
         Dim PriceIsOK As Boolean = False
         For Each dr As DataRow In dt.Rows
             ' Only rows whose ProcessThis cell reads "True" or "'True" are imported; every other
-            ' value skips the row without a log entry.
-            If dr("ProcessThis") = "True" Or dr("ProcessThis") = "'True" Then
+            ' value, an empty cell too, skips the row without a log entry.
+            If dr("ProcessThis").ToString = "True" Or dr("ProcessThis").ToString = "'True" Then
                 Dim ProductId As Integer = 0
                 Dim CustomerRoleId As Object
                 Dim Quantity As String = ""

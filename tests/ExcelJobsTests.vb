@@ -185,7 +185,11 @@ Public Class ExcelJobsTests
 
     ''' <summary>The Products sheet as the program's export writes it (every column the import reads but AllowedQuantities).</summary>
     Private Function ProductSheet(ParamArray items As DAL.vwExcelExport()) As String
-        Dim t = New clsConvertToDataTable().vwExcelExportToDataTable(items.ToList())
+        Return ProductSheet(New clsConvertToDataTable().vwExcelExportToDataTable(items.ToList()))
+    End Function
+
+    ''' <summary>The same from the export's table (its columns hold text).</summary>
+    Private Function ProductSheet(t As DataTable) As String
         Return Workbook(t.TableName, t.Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName).ToArray(),
                         t.Rows.Cast(Of DataRow)().Select(Function(r) r.ItemArray.Select(Function(v) If(v Is DBNull.Value, Nothing, v)).ToArray()).ToArray())
     End Function
@@ -228,6 +232,16 @@ Public Class ExcelJobsTests
             Assert.Equal(21D, CDec(price()))
             Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM Product WHERE Sku = @p0", sku)))
             Assert.Contains("Updated: 1", File.ReadAllText(Path.Combine(Application.StartupPath, "MassUpdate.txt")))
+
+            ' A row whose available date is no date is reported, and the next row is still imported.
+            Dim dated = New clsConvertToDataTable().vwExcelExportToDataTable({New DAL.vwExcelExport With {.Sku = "J13D-" & tag, .Name = "Dated " & tag, .Published = True},
+                                                                              New DAL.vwExcelExport With {.Sku = "J13N-" & tag, .Name = "Next " & tag, .Published = True}}.ToList())
+            dated.Rows(0)("AvailableStartDateTimeUtc") = "someday"
+            Find(Of TextBox)(f, "txtImport").Text = ProductSheet(dated)
+            RunImport(f, "btnProductImport")
+            Assert.Contains("J13D-" & tag, Lines(lv))
+            Assert.Null(Sql("SELECT Id FROM Product WHERE Sku = @p0", "J13D-" & tag))
+            Assert.NotNull(Sql("SELECT Id FROM Product WHERE Sku = @p0", "J13N-" & tag))
 
             ' No licence: 100 products at most.
             Dim count = CInt(Sql("SELECT COUNT(*) FROM Product"))
@@ -339,6 +353,9 @@ Public Class ExcelJobsTests
         made.Add(jpg)
         row(0) = "True" : row(1) = apparel : row(2) = shirts & ";" & jpg & ";2"
         Dim file = XlsWorkbook("Categories", cols, row)
+        ' The rerun's sheet adds a row with an empty ProcessThis cell, which is skipped.
+        Dim unmarked(15) As Object
+        unmarked(1) = "Unmarked " & tag
         Using f As New noP_frmImportCategories, boxes As New Boxes
             f.Show()
             Find(Of TextBox)(f, "txtImport").Text = file
@@ -346,6 +363,7 @@ Public Class ExcelJobsTests
             Assert.Equal(1, Find(Of DataGridView)(f, "gv1").Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
             Find(Of CheckBox)(f, "chkAttr1").Checked = False
             RunImport(f, "btnLoad")
+            Find(Of TextBox)(f, "txtImport").Text = XlsWorkbook("Categories", cols, row, unmarked)
             RunImport(f, "btnLoad")
             Assert.Contains("Finished: ", Lines(Find(Of ListView)(f, "ListView1")))
             Assert.Empty(boxes.Texts)
@@ -353,6 +371,7 @@ Public Class ExcelJobsTests
         Dim parentId = CInt(Sql("SELECT Id FROM Category WHERE Name = @p0 AND ParentCategoryId = 0", apparel))
         Assert.Equal(2, CInt(Sql("SELECT DisplayOrder FROM Category WHERE Name = @p0 AND ParentCategoryId = @p1", shirts, parentId)))
         Assert.Equal(2, CInt(Sql("SELECT COUNT(*) FROM Category WHERE Name IN (@p0, @p1)", apparel, shirts)))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Category WHERE Name = @p0", "Unmarked " & tag)))
         Assert.Equal(IO.File.ReadAllBytes(jpg), CType(Sql("SELECT p.PictureBinary FROM Picture p JOIN Category c ON c.PictureId = p.Id WHERE c.Name = @p0", shirts), Byte()))
     End Sub
 
@@ -379,7 +398,11 @@ Public Class ExcelJobsTests
             mine("Description") = "new"
             Dim added = t.Rows.Add(mine.ItemArray)
             added("Name") = newco
-            For Each r In t.Rows.Cast(Of DataRow)().Where(Function(x) x IsNot mine AndAlso x IsNot added).ToList()
+            ' A marked row with an empty Name is skipped.
+            Dim nameless = t.Rows.Add(mine.ItemArray)
+            nameless("Name") = DBNull.Value
+            nameless("Description") = "nameless " & tag
+            For Each r In t.Rows.Cast(Of DataRow)().Where(Function(x) x IsNot mine AndAlso x IsNot added AndAlso x IsNot nameless).ToList()
                 r.Delete()
             Next
             t.AcceptChanges()
@@ -391,6 +414,7 @@ Public Class ExcelJobsTests
         End Using
         Assert.Equal("new", Sql("SELECT Description FROM Manufacturer WHERE Name = @p0", acme))
         Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM Manufacturer WHERE Name = @p0", newco)))
+        Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM Manufacturer WHERE Description = @p0", "nameless " & tag)))
     End Sub
 
     ''' <summary>J30: a Languages row gives the product its name in another language.</summary>
@@ -419,7 +443,9 @@ Public Class ExcelJobsTests
         Using f As New noP_frmImportTierPrices, boxes As New Boxes
             f.Show()
             Find(Of CheckBox)(f, "chkTiers").Checked = False
-            Find(Of TextBox)(f, "txtImport").Text = Workbook("QuaneRexTierPrices", cols, {"True", pid.ToString(), "J13T-" & tag, Nothing, Nothing, Nothing, "10", "15"})
+            ' The second row, with an empty ProcessThis cell, is skipped.
+            Find(Of TextBox)(f, "txtImport").Text = Workbook("QuaneRexTierPrices", cols, {"True", pid.ToString(), "J13T-" & tag, Nothing, Nothing, Nothing, "10", "15"},
+                                                             {Nothing, pid.ToString(), "J13T-" & tag, Nothing, Nothing, Nothing, "20", "12"})
             RunImport(f, "btnLoad")
             Assert.Equal(15D, CDec(Sql("SELECT Price FROM TierPrice WHERE ProductId = @p0 AND Quantity = 10", pid)))
             Assert.True(CBool(Sql("SELECT HasTierPrices FROM Product WHERE Id = @p0", pid)))
@@ -449,6 +475,35 @@ Public Class ExcelJobsTests
             Assert.Empty(boxes.Texts)
         End Using
         Assert.Equal(2, CInt(Sql("SELECT DisplayOrder FROM RelatedProduct WHERE ProductId1 = @p0 AND ProductId2 = @p1", parent, child)))
+    End Sub
+
+    ''' <summary>J21, J24 and J27-J32: a file that is no workbook ends each import's load with the screen's message.</summary>
+    <Fact>
+    Public Sub J21toJ32ImportOfAFileThatIsNoWorkbookShowsTheMessage()
+        Dim file = Path.Combine(Path.GetTempPath(), "jobs13-" & tag & ".xlsx")
+        made.Add(file)
+        IO.File.WriteAllText(file, "not a workbook")
+        Dim screens As Form() = {New noP_frmImportCategories, New noP_frmImportManufacturers, New noP_frmImportLanguages, New noP_frmImportRelatedProducts, New noP_frmImportTierPrices}
+        For Each screen In screens
+            Using boxes As New Boxes
+                screen.Show()
+                Find(Of TextBox)(screen, "txtImport").Text = file
+                RunImport(screen, "btnLoad")
+                Assert.Single(boxes.Texts)
+            End Using
+            screen.Dispose()
+        Next
+        Using f As New frmImportXLSNew, boxes As New Boxes
+            f.Show()
+            Find(Of TextBox)(f, "txtImport").Text = file
+            Dim loads = {"pgLoadProducts", "btnProductImport", "pgLoadAttributes", "btnAttr1Load", "pgAttrProducts", "btnAttr2Load", "pgAttrDetails", "btnAttr3Load",
+                         "pgSpecifications", "btnspec1Load", "pgSpecDetails", "btnspec2load", "pgSpecProducts", "btnspec3load"}
+            For i = 0 To loads.Length - 1 Step 2
+                OpenPage(f, loads(i))
+                RunImport(f, loads(i + 1))
+                Assert.Equal(i \ 2 + 1, boxes.Texts.Count)
+            Next
+        End Using
     End Sub
 
     ''' <summary>J33: rows 1 to 3 go to an .xlsx of three rows, "Export completed."; without a licence the range stops at 100.</summary>
