@@ -154,6 +154,7 @@ Public Class frmMaintManufacturers
             PriceRangesTextBox.Text = r.PriceRanges
             PublishedCheckBox.Checked = r.Published
             PictureIdTextBox.Text = r.PictureId
+            SeNameTextBox.Text = svcProduct.GetSlugByEntID_EntName_Language(r.Id, 0, "Manufacturer")
             RenderImage()
 
         Next

@@ -172,10 +172,11 @@ Public Class frmManufacturerStoreMapping
             ElseIf LCase(dropNode.TreeView.Name) = "tvman" Then
 
                 For Each selnode As TreeNode In tvStores.SelectedNodes
-
+                    ' A selected store node (top level) is no mapping and stays.
+                    If selnode.Parent Is Nothing Then Continue For
                     Dim lcCatID As Integer = CType(selnode.Name, Integer)
-                    ' On this path each selected node is taken as a manufacturer child: its Name
-                    ' is the manufacturer Id and its Parent's Name is the store Id.
+                    ' Each other selected node is a manufacturer child: its Name is the
+                    ' manufacturer Id and its Parent's Name is the store Id.
                     Dim lcStoreID As Integer = CType(selnode.Parent.Name, Integer)
                     Try
                         Call SetStoreMappings("remove", lcCatID, lcStoreID)
@@ -192,7 +193,7 @@ Public Class frmManufacturerStoreMapping
                 ' being enumerated.
                 Dim nodes As New List(Of TreeNode)
                 For Each lcnode As TreeNode In Me.tvStores.SelectedNodes
-                    nodes.Add(lcnode)
+                    If lcnode.Parent IsNot Nothing Then nodes.Add(lcnode)
                 Next
                 For Each node As TreeNode In nodes
                     node.Remove() ' from its parent: Mono's Nodes.Remove skips a node that is not top level

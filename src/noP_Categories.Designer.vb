@@ -744,7 +744,7 @@ Partial Class noP_Categories
         '
         'chkShowInTopMenu
         '
-        Me.chkShowInTopMenu.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.CategoryBindingSource, "ShowOnHomePage", True))
+        Me.chkShowInTopMenu.DataBindings.Add(New System.Windows.Forms.Binding("CheckState", Me.CategoryBindingSource, "IncludeInTopMenu", True))
         Me.chkShowInTopMenu.Location = New System.Drawing.Point(539, 49)
         Me.chkShowInTopMenu.Name = "chkShowInTopMenu"
         Me.chkShowInTopMenu.Size = New System.Drawing.Size(25, 24)

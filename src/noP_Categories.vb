@@ -17,7 +17,7 @@ Public Class noP_Categories
 
     ''' <summary>
     ''' Order matters here. The menu must exist before SetTreeview, because each node takes docMenu.
-    ''' The template list must be bound before ClearFields, which selects index 1 in it.
+    ''' The template list must be bound before ClearFields, which selects the first template in it.
     ''' </summary>
     Public Sub New()
 
@@ -175,6 +175,7 @@ Public Class noP_Categories
         chkShowInTopMenu.Checked = eachcat.IncludeInTopMenu
         Me.ShowOnHomePageCheckBox.Checked = eachcat.ShowOnHomePage
         Me.PictureIdTextBox.Text = eachcat.PictureId
+        Me.SeNameTextBox.Text = svcProduct.GetSlugByEntID_EntName_Language(eachcat.Id, 0, "Category")
         RenderImage()
 
         For Each eachcat In mylist
@@ -667,8 +668,8 @@ Public Class noP_Categories
         Me.MetaKeywordsTextBox.Text = ""
         chkShowInTopMenu.Checked = False
         Me.MetaTitleTextBox.Text = ""
-        'want an index - which is 1
-        catTemplateList.SelectedIndex = 1
+        ' The first template is the default.
+        catTemplateList.SelectedIndex = 0
         Me.AllowCustomersToSelectPageSizeCheckBox.Checked = 0
         Me.DisplayOrderTextBox.Text = 1
         Me.PageSizeTextBox.Text = 10

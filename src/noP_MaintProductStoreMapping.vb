@@ -228,6 +228,8 @@ Public Class noP_MaintProductStoreMapping
             Dim ProdID As Integer
 
             For Each sourceproductnode As TreeNode In tvcat1.SelectedNodes
+                ' A selected store node (top level) is no mapping and stays.
+                If sourceproductnode.Parent Is Nothing Then Continue For
                 ProdID = CInt(sourceproductnode.Name)
                 CatID = CInt(sourceproductnode.Parent.Name)
 
@@ -247,13 +249,12 @@ Public Class noP_MaintProductStoreMapping
             Dim nodeList As New List(Of TreeNode)
 
             For Each sourceproductnode As TreeNode In tvcat1.SelectedNodes
-                nodeList.Add(sourceproductnode)
+                If sourceproductnode.Parent IsNot Nothing Then nodeList.Add(sourceproductnode)
 
             Next
 
             For Each node As TreeNode In nodeList
-                ' The node detaches itself from its own parent, so product nodes under a store
-                ' are removed too.
+                ' The node detaches itself from its own parent, the store node.
                 node.Remove()
             Next
 

@@ -41,6 +41,8 @@ Public Class CategoryManufacturerStoreJobsTests
 
     <Fact>
     Public Sub J20_CategoriesAreAddedRenamedSavedAndDeletedWithChildrenAndMappings()
+        Dim t1 = CInt(Sql("INSERT INTO CategoryTemplate (Name) VALUES (@p0); SELECT SCOPE_IDENTITY()", "Grid " & tag))
+        Dim t2 = CInt(Sql("INSERT INTO CategoryTemplate (Name) VALUES (@p0); SELECT SCOPE_IDENTITY()", "Lines " & tag))
         Dim f As New noP_Categories
         Dim id As Integer = 0, childId As Integer = 0
         Try
@@ -56,6 +58,8 @@ Public Class CategoryManufacturerStoreJobsTests
             Assert.Equal("Record Was Added Sucessfully", Ctl(f, "lblConfirm").Text)
             id = CInt(Sql("SELECT Id FROM Category WHERE Name = @p0 AND ParentCategoryId = 0", "Shoes " & tag))
             Assert.Equal("shoes-" & tag, Sql("SELECT Slug FROM UrlRecord WHERE EntityName = 'Category' AND EntityId = @p0", id))
+            ' With two templates, the first is a new category's.
+            Assert.Equal(t1, CInt(Sql("SELECT CategoryTemplateId FROM Category WHERE Id = @p0", id)))
 
             ' Right click on it, Add Subcategory: a child with its slug; renamed in the tree.
             ClickNode(tv, NodeByName(tv, id.ToString()))
@@ -67,13 +71,13 @@ Public Class CategoryManufacturerStoreJobsTests
             Raise(tv, "OnAfterLabelEdit", New NodeLabelEditEventArgs(childNode, "Boots " & tag & " (ID=" & childId & ") "))
             Assert.Equal("Boots " & tag, Sql("SELECT Name FROM Category WHERE Id = @p0", childId))
 
-            ' The parent renamed and saved; a product mapped to it.
+            ' The parent renamed and saved (its slug, loaded with it, is kept); a product mapped to it.
             ClickNode(tv, NodeByName(tv, id.ToString()))
             Ctl(f, "NameTextBox").Text = "Sneakers " & tag
             Click(f, "btnSave")
             Assert.Equal("Changes Were Saved Sucessfully", Ctl(f, "lblConfirm").Text)
             Assert.Equal("Sneakers " & tag, Sql("SELECT Name FROM Category WHERE Id = @p0", id))
-            Assert.Equal("sneakers-" & tag, Sql("SELECT Slug FROM UrlRecord WHERE EntityName = 'Category' AND EntityId = @p0", id))
+            Assert.Equal("shoes-" & tag, Sql("SELECT Slug FROM UrlRecord WHERE EntityName = 'Category' AND EntityId = @p0", id))
             Sql("INSERT INTO Product_Category_Mapping (ProductId, CategoryId, IsFeaturedProduct, DisplayOrder) VALUES (0, @p0, 0, 1)", id)
 
             ' Delete, confirmed: the category, its child and its mappings are gone.
@@ -88,6 +92,7 @@ Public Class CategoryManufacturerStoreJobsTests
             Sql("DELETE FROM Product_Category_Mapping WHERE CategoryId = @p0", id)
             Sql("DELETE FROM UrlRecord WHERE EntityName = 'Category' AND EntityId IN (@p0, @p1)", id, childId)
             Sql("DELETE FROM Category WHERE Id = @p0 OR ParentCategoryId = @p0", id)
+            Sql("DELETE FROM CategoryTemplate WHERE Id IN (@p0, @p1)", t1, t2)
         End Try
     End Sub
 
@@ -142,6 +147,11 @@ Public Class CategoryManufacturerStoreJobsTests
             Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM StoreMapping WHERE StoreId = @p0", storeId)))
             Assert.False(CBool(Sql("SELECT LimitedToStores FROM Manufacturer WHERE Id = @p0", manId)))
             Assert.Empty(storeNode.Nodes)
+
+            ' A store node picked and dropped on the manufacturers is no mapping: it stays where it is.
+            ClickNode(tvStores, storeNode)
+            Assert.Empty(Answering(Sub() DropOn(storeNode, manNode)))
+            Assert.Contains(storeNode, tvStores.Nodes.Cast(Of TreeNode)())
         Finally
             f.Close()
             Sql("DELETE FROM StoreMapping WHERE StoreId = @p0", storeId)
@@ -174,6 +184,12 @@ Public Class CategoryManufacturerStoreJobsTests
             Click(f, "btnSave")
             Assert.Equal("Changes Were Saved Sucessfully", Ctl(f, "lblConfirm").Text)
             Assert.Equal("Tools", Sql("SELECT Description FROM Manufacturer WHERE Id = @p0", id))
+
+            ' A slug the store gave it is loaded when it is picked, so a save keeps it.
+            Sql("UPDATE UrlRecord SET Slug = @p0 WHERE EntityName = 'Manufacturer' AND EntityId = @p1", "acme-tools-" & tag, id)
+            ClickNode(tv, NodeByName(tv, id.ToString()))
+            Click(f, "btnSave")
+            Assert.Equal("acme-tools-" & tag, Sql("SELECT Slug FROM UrlRecord WHERE EntityName = 'Manufacturer' AND EntityId = @p0", id))
 
             Ctl(f, "DisplayOrderTextBox").Text = "abc"
             Ctl(f, "DescriptionTextBox").Text = "Not saved"

@@ -300,6 +300,15 @@ Public Class ProductScreenJobsTests
                             Sql("INSERT INTO StoreMapping (EntityId, EntityName, StoreId) VALUES (@p0, 'Product', @p1)", p, other)
                         End Sub)
             Assert.True(CBool(Sql("SELECT LimitedToStores FROM Product WHERE Id = @p0", kept)))
+
+            ' A store node picked and dropped on the products is no mapping: it stays where it is.
+            Dim f = Open(Of Form)("lblProductStoreMapping")
+            Find(Of TextBox)(f, "txtSearchBy").Text = tag
+            Find(Of Button)(f, "btnLoadProducts").PerformClick()
+            Dim tvStores = Find(Of TreeView)(f, "tvcat1"), storeNode = NodeOf(tvStores.Nodes, store)
+            ClickNode(storeNode)
+            DropOn(storeNode, Find(Of TreeView)(f, "tvProducts").Nodes(0))
+            Assert.Contains(storeNode, tvStores.Nodes.Cast(Of TreeNode)())
         Finally
             Sql("DELETE FROM StoreMapping WHERE StoreId IN (@p0, @p1)", store, other)
             Sql("DELETE FROM Store WHERE Id IN (@p0, @p1)", store, other)
