@@ -178,7 +178,9 @@ Public Class noP_MaintImages
 
     End Sub
     Sub GetImages()
-        Dim bSource As BindingSource
+        ' One BindingSource for every call, so the template bindings made on the first call follow
+        ' the product shown now.
+        Static bSource As New BindingSource
         Dim lst As List(Of QuaneRex.DAL.vwProductImages)
 
         Try
@@ -187,10 +189,9 @@ Public Class noP_MaintImages
             If IsNumeric(dgProducts.SelectedRows(0).Cells("ID").Value) Then
                 If gblMediaStoreInDb = True Then
                     lst = vwProductImages.GetAllvwProductImagesByProductID(dgProducts.SelectedRows(0).Cells("ID").Value)
-                    bSource = New BindingSource()
                     bSource.DataSource = lst
-                    ' Bindings are added only on the first call, against that call's
-                    ' BindingSource. Later calls only swap the DataRepeater and navigator sources.
+                    ' Bindings are added only on the first call. Later calls only change the list
+                    ' of the shared BindingSource.
                     If Me.PictureBox2.DataBindings.Count = 0 Then
                         Me.PictureBox2.DataBindings.Add("Image", bSource, "PictureBinary")
                         Me.lblPictureID.DataBindings.Add("Text", bSource, "PictureID")
@@ -206,7 +207,6 @@ Public Class noP_MaintImages
                     Me.imgBindingNavigator.BindingSource = bSource
                 Else
                     lst = vwProductImages.GetAllvwProductImagesByProductIDNoBinary(dgProducts.SelectedRows(0).Cells("ID").Value)
-                    bSource = New BindingSource()
                     bSource.DataSource = lst
                     ' File mode tests lblPictureID because PictureBox2 is not bound here. Its
                     ' image is loaded from disk in drImages_DrawItem.
@@ -242,8 +242,11 @@ Public Class noP_MaintImages
     Private Sub drImages_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) _
    Handles drImages.DragDrop
 
-        ' This is read before the data format is checked, so a drop with no product selected
-        ' throws here.
+        ' A drop with no product selected gets the same message as the browse button.
+        If dgProducts.SelectedRows.Count = 0 Then
+            MessageBox.Show("Please select a product first", "No Product Selected")
+            Exit Sub
+        End If
         Dim prodid As Integer = dgProducts.SelectedRows(0).Cells("ID").Value
 
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
@@ -336,9 +339,10 @@ Public Class noP_MaintImages
             ' without an image.
             If System.IO.File.Exists(myImageDir & strPictureID) Then
                 Try
-                    Dim myImage As New Bitmap(myImageDir & strPictureID)
-                    pbImage.Image = myImage
-                    myImage = Nothing
+                    ' A copy is shown, so the file is released and can be deleted later.
+                    Using myImage As New Bitmap(myImageDir & strPictureID)
+                        pbImage.Image = New Bitmap(myImage)
+                    End Using
                 Catch ex As Exception
                 End Try
             End If
@@ -455,15 +459,15 @@ Public Class noP_MaintImages
             Try
 
                 ' Each update has its own Try, so a failed display-order update does not stop the
-                ' title and alt update. Failures show no message.
+                ' title and alt update. Each failure shows its message.
                 svcProduct.UpdateProductPictureDisplayOrder(pictureDisplayOrder, intProductPictureID)
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
             Try
                 svcProduct.UpdatePictureByID(intPictureId, strAlt, strTitle)
             Catch ex As Exception
-
+                MsgBox(ex.Message)
             End Try
             row = row + 1
         End If
@@ -495,6 +499,10 @@ Public Class noP_MaintImages
     Handles txtDragDrop.DragDrop
         ' This has the same no-selection rule as drImages_DragDrop. Dropped files go through the
         ' same insert steps.
+        If dgProducts.SelectedRows.Count = 0 Then
+            MessageBox.Show("Please select a product first", "No Product Selected")
+            Exit Sub
+        End If
         Dim prodid As Integer = dgProducts.SelectedRows(0).Cells("ID").Value
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             Dim MyFiles() As String

@@ -242,6 +242,10 @@ Public Class ProductScreenJobsTests
     Public Sub J12_DroppedPictureIsAddedToTheProductItsAltTextSavedAndRemoved()
         Dim p = NewProduct("Pic")
         Dim f = Open(Of noP_MaintImages)("lblProductsDragandDropImages")
+        ' A picture dropped before a product is picked gets the message and is added nowhere.
+        For Each box In {"drImages", "txtDragDrop"}
+            Assert.Equal({"Please select a product first"}, Answering(Sub() DropPicture(Find(Of Control)(f, box))))
+        Next
         Find(Of TextBox)(f, "txtSearchBy").Text = tag
         Find(Of Button)(f, "btnLoadProducts").PerformClick()
         Assert.Equal(p, CInt(Find(Of DataGridView)(f, "dgProducts").SelectedRows(0).Cells("ID").Value))
