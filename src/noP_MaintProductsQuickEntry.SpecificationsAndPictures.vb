@@ -108,15 +108,15 @@ Partial Public Class noP_MaintProductsQuickEntry
                 theSaoId = gvspecs.Rows(index).Cells("SpecificationAttributeId").Value.ToString
                 theSaoVal = gvspecs.Rows(index).Cells("SpecificationAttributeOptionId").Value.ToString
                 theSaName = gvspecs.Rows(index).Cells("SpecificationAttributeName").Value.ToString
-                ' Read without ToString, so an empty cell arrives as Nothing rather than throwing.
-                ' The three cells above must hold a value.
+                ' Read without ToString, so an empty cell arrives as Nothing rather than throwing;
+                ' Trim below turns Nothing into "". The three cells above must hold a value.
                 theSaoName = gvspecs.Rows(index).Cells("SpecificationAttributeOptionName").Value
 
                 Dim BlankSpecificationOptionId As Boolean = False
                 ' A zero option id means the product has no value for this attribute yet, so a
                 ' mapping is inserted only when both a name and a value are given.
                 If theSaoVal = 0 Then
-                    If theSaName.Trim <> "" And theSaoName.Trim <> "" Then
+                    If theSaName.Trim <> "" And Trim(theSaoName) <> "" Then
                         'Need to insert specification
                         Dim theOptionId As Integer = 0
                         Dim theSpecList As List(Of DAL.SpecificationAttributeOption)
@@ -195,7 +195,9 @@ Partial Public Class noP_MaintProductsQuickEntry
     End Sub
 
     Private Sub btnProductSubmit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnProductSubmit.Click
-        DoSave()
+        ' A failed step's message replaces the confirmation, so a partial save is not shown as saved.
+        Dim saveResult As String = DoSave()
+        If saveResult <> "OK" Then lblConfirmProduct.Text = saveResult
     End Sub
 
     Public Function DoSave() As String

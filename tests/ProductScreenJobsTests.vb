@@ -148,6 +148,12 @@ Public Class ProductScreenJobsTests
             Assert.Equal(1, CInt(Sql("SELECT COUNT(*) FROM Product WHERE Sku = @p0", "TW-" & tag)))
             Assert.Equal(0, CInt(Sql("SELECT COUNT(*) FROM UrlRecord WHERE EntityName = 'Product' AND EntityId = @p0 AND LanguageId <> 0", id)))
 
+            ' A save that fails shows its error instead of the confirmation.
+            Find(Of TextBox)(f, "txtOverrideGiftCardAmt").Text = "abc"
+            Find(Of Button)(f, "btnProductSubmit").PerformClick()
+            Assert.Contains("abc", Find(Of Control)(f, "lblConfirmProduct").Text)
+            Find(Of TextBox)(f, "txtOverrideGiftCardAmt").Text = "0"
+
             ' Ticking the category on the Categories tab maps the product.
             Dim pg = Find(Of RadPageView)(f, "pg")
             pg.SelectedPage = pg.Pages("pgCat")
