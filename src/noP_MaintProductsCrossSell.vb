@@ -280,7 +280,7 @@ Public Class noP_MaintProductsCrossSell
     End Function
     '/end product treeview==================================================================================================
 
-    Public Sub TreeView_ItemDrag(ByVal sender As Object, ByVal e As ItemDragEventArgs) Handles tvProducts.ItemDrag, tvMap.ItemDrag, tvMap.ItemDrag
+    Public Sub TreeView_ItemDrag(ByVal sender As Object, ByVal e As ItemDragEventArgs) Handles tvProducts.ItemDrag, tvMap.ItemDrag
         Me.DoDragDrop(e.Item, DragDropEffects.Move)
     End Sub
 
@@ -352,10 +352,10 @@ Public Class noP_MaintProductsCrossSell
                     ' leaves the tree matching the stored links.
                     svcProduct.DeleteQueryByProduct1andProduct2CrossSell(parentpid, childpid)
                     nodeAtPoint.Remove()
-                    For Each node As TreeNode In tvProducts.Nodes
-                        If node.Name = childpid Then
-                            node.Remove()
-                        End If
+                    ' Find returns the matching nodes as an array, so removing them does not
+                    ' disturb the walk.
+                    For Each node As TreeNode In tvProducts.Nodes.Find(CStr(childpid), False)
+                        node.Remove()
                     Next
                     ' The clone is inserted at the position of the node it was dropped on. Any
                     ' existing entries in tvProducts for the same product are dropped first, so

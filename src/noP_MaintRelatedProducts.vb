@@ -278,7 +278,7 @@ Public Class noP_MaintRelatedProducts
         End If
         Return mynode
     End Function
-    Public Sub TreeView_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles tvProducts.ItemDrag, tvMap.ItemDrag, tvMap.ItemDrag
+    Public Sub TreeView_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles tvProducts.ItemDrag, tvMap.ItemDrag
 
         DoDragDrop(e.Item, DragDropEffects.Move)
 
@@ -363,8 +363,10 @@ Public Class noP_MaintRelatedProducts
                 ' as they were.
                 svcProduct.DeleteQueryByProduct1andProduct2(iCategory, iProduct)
                 src.Remove()
-                For Each nd As TreeNode In tvProducts.Nodes
-                    If nd.Name = iProduct Then nd.Remove()
+                ' Find returns the matching nodes as an array, so removing them does not disturb
+                ' the walk.
+                For Each nd As TreeNode In tvProducts.Nodes.Find(CStr(iProduct), False)
+                    nd.Remove()
                 Next
                 ' The clone keeps the product Id in Name, so the node can be dragged again from
                 ' tvProducts.
